@@ -1,4 +1,4 @@
-Imports Fensavex.DB
+Imports Dsr.DB
 
 ''' <summary>
 ''' 対応履歴のご担当と顧客を一括変更するダイアログ.

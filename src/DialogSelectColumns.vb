@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 
 Imports System.Windows.Forms
-Imports Fensavex.DB
+Imports Dsr.DB
 
 Public Class DialogSelectColumns
 

@@ -1,4 +1,4 @@
-Imports Fensavex.DB
+Imports Dsr.DB
 
 ''' <summary>
 ''' 顧客一括編集画面クラス

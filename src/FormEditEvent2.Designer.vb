@@ -32,7 +32,7 @@ Partial Class FormEditEvent2
         Me.Label4 = New System.Windows.Forms.Label()
         Me.rdoStatus0 = New System.Windows.Forms.RadioButton()
         Me.pnlFinishDate = New System.Windows.Forms.Panel()
-        Me.dttFinishDate = New Fensavex.Controls.DateTimeTextBox()
+        Me.dttFinishDate = New Dsr.Controls.DateTimeTextBox()
         Me.Label13 = New System.Windows.Forms.Label()
         Me.cmbFinishHour = New System.Windows.Forms.ComboBox()
         Me.cmbFinishMinute = New System.Windows.Forms.ComboBox()
@@ -354,7 +354,7 @@ Partial Class FormEditEvent2
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents rdoStatus0 As System.Windows.Forms.RadioButton
     Friend WithEvents pnlFinishDate As System.Windows.Forms.Panel
-    Friend WithEvents dttFinishDate As Fensavex.Controls.DateTimeTextBox
+    Friend WithEvents dttFinishDate As Dsr.Controls.DateTimeTextBox
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents cmbFinishHour As System.Windows.Forms.ComboBox
     Friend WithEvents cmbFinishMinute As System.Windows.Forms.ComboBox

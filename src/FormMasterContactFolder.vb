@@ -1,4 +1,4 @@
-Imports Fensavex.DB
+Imports Dsr.DB
 
 Public Class FormMasterContactFolder
 

@@ -1,4 +1,4 @@
-Imports Fensavex
+Imports Dsr
 
 Public Class FormMasterUser
     Sub New()

@@ -99,8 +99,8 @@ Partial Class ucCustomerSales
         Me.Column2 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Label5 = New System.Windows.Forms.Label
         Me.Label4 = New System.Windows.Forms.Label
-        Me.dttBaseDateE = New Fensavex.Controls.DateTimeTextBox
-        Me.dttBaseDateS = New Fensavex.Controls.DateTimeTextBox
+        Me.dttBaseDateE = New Dsr.Controls.DateTimeTextBox
+        Me.dttBaseDateS = New Dsr.Controls.DateTimeTextBox
         Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn3 = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -953,8 +953,8 @@ Partial Class ucCustomerSales
     Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents dttBaseDateE As Fensavex.Controls.DateTimeTextBox
-    Friend WithEvents dttBaseDateS As Fensavex.Controls.DateTimeTextBox
+    Friend WithEvents dttBaseDateE As Dsr.Controls.DateTimeTextBox
+    Friend WithEvents dttBaseDateS As Dsr.Controls.DateTimeTextBox
     Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn

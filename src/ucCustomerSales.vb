@@ -1,4 +1,4 @@
-Imports Fensavex.DB.MDBAssist
+Imports Dsr.DB.MDBAssist
 Public Class ucCustomerSales
 
     'メンバ
@@ -186,7 +186,7 @@ Public Class ucCustomerSales
         Dim salesId As Long
         ' The reader on mdb stays open for the whole loop, so the product-name lookups run on a
         ' second connection, mdb2.
-        Using mdb As New Fensavex.DB.MDBAssist(OpenMode.ReadOnly), mdb2 As New Fensavex.DB.MDBAssist(OpenMode.ReadOnly)
+        Using mdb As New Dsr.DB.MDBAssist(OpenMode.ReadOnly), mdb2 As New Dsr.DB.MDBAssist(OpenMode.ReadOnly)
             mdb.ExecuteReader(selCmd, parms)
 
             While mdb.Read
@@ -382,7 +382,7 @@ Public Class ucCustomerSales
         dgvActualResult.Item(1, 4).Value = "0円"
 
         'データを取得
-        Using mdb As New Fensavex.DB.MDBAssist(OpenMode.ReadOnly)
+        Using mdb As New Dsr.DB.MDBAssist(OpenMode.ReadOnly)
             mdb.ExecuteReader(selCmd, parms)
 
             If mdb.Read Then
@@ -468,7 +468,7 @@ Public Class ucCustomerSales
         Dim row2() As Object
         row2 = Nothing
 
-        Using mdb As New Fensavex.DB.MDBAssist(OpenMode.ReadOnly)
+        Using mdb As New Dsr.DB.MDBAssist(OpenMode.ReadOnly)
             mdb.ExecuteReader(selCmd, parms)
 
             While mdb.Read

@@ -93,10 +93,10 @@ Partial Class FormSales
         Me.cmbTantou1 = New System.Windows.Forms.ComboBox()
         Me.rdoSearchType2 = New System.Windows.Forms.RadioButton()
         Me.pnlSearchType1 = New System.Windows.Forms.Panel()
-        Me.dttSalesDate1S = New Fensavex.Controls.DateTimeTextBox()
+        Me.dttSalesDate1S = New Dsr.Controls.DateTimeTextBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.dttSalesDate1E = New Fensavex.Controls.DateTimeTextBox()
+        Me.dttSalesDate1E = New Dsr.Controls.DateTimeTextBox()
         Me.rdoSearchType3 = New System.Windows.Forms.RadioButton()
         Me.gbSearchCondition = New System.Windows.Forms.GroupBox()
         Me.chkUnlink = New System.Windows.Forms.CheckBox()
@@ -104,10 +104,10 @@ Partial Class FormSales
         Me.Label17 = New System.Windows.Forms.Label()
         Me.Label8 = New System.Windows.Forms.Label()
         Me.lblSpecialMaster1 = New System.Windows.Forms.Label()
-        Me.ltbProductCountE = New Fensavex.Controls.LimitedTextBox()
-        Me.ltbTotalE = New Fensavex.Controls.LimitedTextBox()
-        Me.ltbProductCountS = New Fensavex.Controls.LimitedTextBox()
-        Me.ltbTotalS = New Fensavex.Controls.LimitedTextBox()
+        Me.ltbProductCountE = New Dsr.Controls.LimitedTextBox()
+        Me.ltbTotalE = New Dsr.Controls.LimitedTextBox()
+        Me.ltbProductCountS = New Dsr.Controls.LimitedTextBox()
+        Me.ltbTotalS = New Dsr.Controls.LimitedTextBox()
         Me.txtProductName = New System.Windows.Forms.TextBox()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.Label9 = New System.Windows.Forms.Label()
@@ -123,8 +123,8 @@ Partial Class FormSales
         Me.Label15 = New System.Windows.Forms.Label()
         Me.Label16 = New System.Windows.Forms.Label()
         Me.Label14 = New System.Windows.Forms.Label()
-        Me.dttSalesDate2E = New Fensavex.Controls.DateTimeTextBox()
-        Me.dttSalesDate2S = New Fensavex.Controls.DateTimeTextBox()
+        Me.dttSalesDate2E = New Dsr.Controls.DateTimeTextBox()
+        Me.dttSalesDate2S = New Dsr.Controls.DateTimeTextBox()
         Me.btnClear = New System.Windows.Forms.Button()
         Me.btnSearch = New System.Windows.Forms.Button()
         Me.tpAnalyzeDay = New TelreLin.Domain.Form.TabPageEx()
@@ -1097,7 +1097,7 @@ Partial Class FormSales
         'ltbProductCountE
         '
         Me.ltbProductCountE.ImeMode = System.Windows.Forms.ImeMode.Disable
-        Me.ltbProductCountE.InputTextType = Fensavex.Controls.LimitedTextBox.TextType.Number
+        Me.ltbProductCountE.InputTextType = Dsr.Controls.LimitedTextBox.TextType.Number
         Me.ltbProductCountE.Location = New System.Drawing.Point(190, 127)
         Me.ltbProductCountE.MaxLength = 12
         Me.ltbProductCountE.MaxValue = 999999999.0R
@@ -1111,7 +1111,7 @@ Partial Class FormSales
         'ltbTotalE
         '
         Me.ltbTotalE.ImeMode = System.Windows.Forms.ImeMode.Disable
-        Me.ltbTotalE.InputTextType = Fensavex.Controls.LimitedTextBox.TextType.Number
+        Me.ltbTotalE.InputTextType = Dsr.Controls.LimitedTextBox.TextType.Number
         Me.ltbTotalE.Location = New System.Drawing.Point(190, 92)
         Me.ltbTotalE.MaxLength = 12
         Me.ltbTotalE.MaxValue = 999999999.0R
@@ -1125,7 +1125,7 @@ Partial Class FormSales
         'ltbProductCountS
         '
         Me.ltbProductCountS.ImeMode = System.Windows.Forms.ImeMode.Disable
-        Me.ltbProductCountS.InputTextType = Fensavex.Controls.LimitedTextBox.TextType.Number
+        Me.ltbProductCountS.InputTextType = Dsr.Controls.LimitedTextBox.TextType.Number
         Me.ltbProductCountS.Location = New System.Drawing.Point(93, 127)
         Me.ltbProductCountS.MaxLength = 12
         Me.ltbProductCountS.MaxValue = 999999999.0R
@@ -1139,7 +1139,7 @@ Partial Class FormSales
         'ltbTotalS
         '
         Me.ltbTotalS.ImeMode = System.Windows.Forms.ImeMode.Disable
-        Me.ltbTotalS.InputTextType = Fensavex.Controls.LimitedTextBox.TextType.Number
+        Me.ltbTotalS.InputTextType = Dsr.Controls.LimitedTextBox.TextType.Number
         Me.ltbTotalS.Location = New System.Drawing.Point(93, 92)
         Me.ltbTotalS.MaxLength = 12
         Me.ltbTotalS.MaxValue = 999999999.0R

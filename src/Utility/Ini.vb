@@ -1,4 +1,4 @@
-Imports Fensavex.IO
+Imports Dsr.IO
 
 Namespace Utility
 ''' <summary>
@@ -1411,7 +1411,7 @@ Public Class Ini
             End Try
         End If
 
-        Dim ini As New Fensavex.IO.IniStream(MySetting.LicenseFileName)
+        Dim ini As New Dsr.IO.IniStream(MySetting.LicenseFileName)
         ' Both codes are passed through Encrypt.b keyed with My.Computer.Name, and HiddenLoad
         ' decodes them with the same name. The stored values are therefore tied to this computer's
         ' name. They sit in the Error section under Report1 and Report2.

@@ -2,7 +2,7 @@ Imports System
 Imports System.IO
 Imports System.IO.File
 Imports System.Text
-Imports Fensavex.DB
+Imports Dsr.DB
 Imports System.Runtime.InteropServices
 
 #If Not CONFIG = "Debug" Then

@@ -1,6 +1,6 @@
-Imports Fensavex.Utility
+Imports Dsr.Utility
 
-Imports TelreLin.DB, Fensavex.DB
+Imports TelreLin.DB, Dsr.DB
 
 Namespace Utility
 	Public Class User
