@@ -1,0 +1,48 @@
+''' <summary>
+''' A grid in which Enter raises EnterKeyDown for the current cell and then moves to the next
+''' editable cell among MovableColumns, going on to the next row after the last one.
+''' </summary>
+Public Class DataGridViewMove
+    Inherits DataGridView
+
+    Public Event EnterKeyDown As DataGridViewCellEventHandler
+
+    ''' <summary>Column indexes that Enter moves through, in index order.</summary>
+    Public Property MovableColumns As New List(Of Integer)
+
+    Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
+        ' Enter while a cell is being edited.
+        If keyData = Keys.Enter AndAlso EnterMove() Then Return True
+        Return MyBase.ProcessDialogKey(keyData)
+    End Function
+
+    Protected Overrides Function ProcessDataGridViewKey(ByVal e As KeyEventArgs) As Boolean
+        If e.KeyData = Keys.Enter AndAlso EnterMove() Then Return True
+        Return MyBase.ProcessDataGridViewKey(e)
+    End Function
+
+    Private Function EnterMove() As Boolean
+        If CurrentCell Is Nothing OrElse MovableColumns.Count = 0 Then Return False
+        Dim col As Integer = CurrentCell.ColumnIndex
+        Dim row As Integer = CurrentCell.RowIndex
+        If IsCurrentCellInEditMode AndAlso Not EndEdit() Then Return True
+        ' Mono's EndEdit steps down past a new row it commits; the handler expects the edited cell.
+        If CurrentCell Is Nothing OrElse CurrentCell.ColumnIndex <> col OrElse CurrentCell.RowIndex <> row Then CurrentCell = Rows(row).Cells(col)
+        Dim before As DataGridViewCell = CurrentCell
+        RaiseEvent EnterKeyDown(Me, New DataGridViewCellEventArgs(col, row))
+        ' A handler that moved the current cell itself (a search dialog, say) decides where it is.
+        If CurrentCell IsNot before Then Return True
+        Dim cols As List(Of Integer) = MovableColumns.Distinct().OrderBy(Function(i) i).ToList()
+        For r As Integer = row To Rows.Count - 1
+            For Each c As Integer In cols
+                If r = row AndAlso c <= col Then Continue For
+                If c >= Columns.Count OrElse Not Columns(c).Visible Then Continue For
+                If Rows(r).Cells(c).ReadOnly Then Continue For
+                CurrentCell = Rows(r).Cells(c)
+                Return True
+            Next
+        Next
+        Return True
+    End Function
+
+End Class
