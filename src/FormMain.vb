@@ -34,10 +34,120 @@ Public Class FormMain
 
     ''' <summary>Lists the customers again.</summary>
     Friend Sub Search()
+        ' 選んでいた顧客を、一覧を作り直した後も選ぶ
+        Dim current As CustomerData = CurrentCustomer()
+        Dim selectedId As Long = If(current Is Nothing, -1, current.CustomerId)
+        customers = New SortBindingList(Of CustomerData)(CustomerData.GetCustomers("", Nothing, Ini.Customer.RowsLimit))
+        dgvCustomer.DataSource = customers
+        dgvCustomer.ClearSelection()
+        Dim index As Integer = customers.ToList().FindIndex(Function(c) c.CustomerId = selectedId)
+        If 0 <= index AndAlso 0 < dgvCustomer.Columns.Count Then
+            dgvCustomer.CurrentCell = dgvCustomer.Rows(index).Cells(0)
+            dgvCustomer.Rows(index).Selected = True
+        End If
     End Sub
 
     Private Sub mnuExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub
+
+#Region "顧客一覧"
+    Private customers As New SortBindingList(Of CustomerData)
+    ''' <summary>利用者が一覧の列幅を変えた（閉じる時などに M_SYSTEM.LIST_ITEM に残す）</summary>
+    Private columnWidthChanged As Boolean = False
+
+    Private Sub FormMain_LoadCustomers(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        BuildColumns()
+        Search()
+    End Sub
+
+    Private Sub FormMain_SaveColumns(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+        SaveColumnWidths()
+    End Sub
+
+    ''' <summary>M_SYSTEM.LIST_ITEM の項目を、その順と幅（-1 は既定の幅）で一覧の列にする</summary>
+    Private Sub BuildColumns()
+        Dim items As Dictionary(Of String, ColumnInfo) = ColumnInfo.GetCustomerColumnsItemKey()
+        dgvCustomer.AutoGenerateColumns = False
+        dgvCustomer.DataSource = Nothing
+        dgvCustomer.Columns.Clear()
+        For Each line As String In ColumnInfo.GetCustomerListColumns()
+            Dim parts() As String = line.Split(","c)
+            If parts.Length <> 2 OrElse Not items.ContainsKey(parts(0)) Then Continue For
+            Dim info As ColumnInfo = items(parts(0))
+            Dim col As New DataGridViewTextBoxColumn With {.Name = info.PropertyName, .DataPropertyName = info.PropertyName,
+                                                           .HeaderText = info.DisplayName, .SortMode = DataGridViewColumnSortMode.Automatic}
+            col.DefaultCellStyle.Alignment = info.Alignment
+            Dim width As Integer
+            If Integer.TryParse(parts(1), width) AndAlso 0 < width Then col.Width = width
+            dgvCustomer.Columns.Add(col)
+        Next
+        columnWidthChanged = False
+    End Sub
+
+    Private Sub dgvCustomer_ColumnWidthChanged(ByVal sender As Object, ByVal e As DataGridViewColumnEventArgs) Handles dgvCustomer.ColumnWidthChanged
+        columnWidthChanged = True
+    End Sub
+
+    Private Sub SaveColumnWidths()
+        If Not columnWidthChanged OrElse dgvCustomer.Columns.Count = 0 Then Exit Sub
+        If Not DataBase.CheckWritePermission(False) Then Exit Sub
+        Dim values As New Dictionary(Of String, Object)
+        values("LIST_ITEM") = String.Join(vbLf, dgvCustomer.Columns.Cast(Of DataGridViewColumn).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.DataPropertyName & "," & c.Width.ToString()).ToArray())
+        Using ma As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.Transaction)
+            ma.UpdateData("M_SYSTEM", values, "", True, False)
+            ma.Commit()
+        End Using
+        columnWidthChanged = False
+    End Sub
+
+    ''' <summary>一覧で選んでいる顧客（カーソルの行、なければ Nothing）</summary>
+    Private Function CurrentCustomer() As CustomerData
+        If dgvCustomer.CurrentRow Is Nothing OrElse Not dgvCustomer.CurrentRow.Selected Then Return Nothing
+        Return customers(dgvCustomer.CurrentRow.Index)
+    End Function
+
+    ''' <summary>一覧で選んでいる顧客（一覧の順）</summary>
+    Private Function SelectedCustomers() As List(Of CustomerData)
+        Return dgvCustomer.SelectedRows.Cast(Of DataGridViewRow).OrderBy(Function(r) r.Index).Select(Function(r) customers(r.Index)).ToList()
+    End Function
+
+    Private Sub mnuCustomerNew_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCustomerNew.Click, tsbCustomerNew.Click
+        ShowForm(New FormEditCustomer(EditMode.Insert, -1))
+    End Sub
+
+    Private Sub mnuCustomerOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCustomerOpen.Click, tsbCustomerOpen.Click, mnuCustomerDelete.Click, tsbCustomerDelete.Click
+        Dim cd As CustomerData = CurrentCustomer()
+        If cd Is Nothing Then
+            MsgBox("顧客を選択してください。", MsgBoxStyle.Information, Text)
+            Exit Sub
+        End If
+        Dim mode As EditMode = If(sender Is mnuCustomerDelete OrElse sender Is tsbCustomerDelete, EditMode.Delete, EditMode.Update)
+        ShowForm(New FormEditCustomer(mode, cd.CustomerId))
+    End Sub
+
+    Private Sub dgvCustomer_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvCustomer.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
+        mnuCustomerOpen.PerformClick()
+    End Sub
+
+    Private Sub mnuBulk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuBulkEdit.Click, mnuBulkDelete.Click
+        Dim list As List(Of CustomerData) = SelectedCustomers()
+        If list.Count = 0 Then
+            MsgBox("顧客を選択してください。", MsgBoxStyle.Information, Text)
+            Exit Sub
+        End If
+        ShowForm(New FormBulkEditCustomer(If(sender Is mnuBulkEdit, EditMode.Update, EditMode.Delete), list))
+    End Sub
+
+    Private Sub mnuSelectColumns_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSelectColumns.Click
+        SaveColumnWidths()
+        Using dlg As New DialogSelectColumns()
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        End Using
+        BuildColumns()
+        Search()
+    End Sub
+#End Region
 
 End Class

@@ -48,9 +48,13 @@ End Enum
 
 ''' <summary>Tab pages of the customer editor, as numbered in DialogOption's 既定のタブ list.</summary>
 Public Enum CustomerTabIndex
+    Basic = 0
+    Extra = 1
+    Official = 2
     Contact = 3
     Sales = 4
     [Event] = 6
+    Summary = 7
 End Enum
 
 ''' <summary>Ini.Report.DateRangeType as DialogOption writes it: 1 一日, 2 一週間, 3 一ヶ月.</summary>
