@@ -40,4 +40,38 @@ Public Class FormMain
         Me.Close()
     End Sub
 
+    ''' <summary>The code/name masters: the menu item's Tag names the MasterType.</summary>
+    Private Sub mnuMasterCommon_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
+        mnuMasterGroup.Click, mnuMasterJob.Click, mnuMasterTantou.Click, mnuMasterOfficialType.Click,
+        mnuMasterProductGroup.Click, mnuMasterNounyuLimit.Click, mnuMasterNounyuBasyo.Click, mnuMasterYuukouLimit.Click,
+        mnuMasterShiharaiJyouken.Click, mnuMasterJyuchuKakudo.Click, mnuMasterBusinessType.Click, mnuMasterNegotiateType.Click
+        Dim type As MasterType = CType([Enum].Parse(GetType(MasterType), CStr(DirectCast(sender, ToolStripItem).Tag)), MasterType)
+        ' The group and job masters are titled with the names of SpecialItem.
+        SpecialItem.Reload()
+        ShowForm(New FormMasterCommon(type))
+    End Sub
+
+    Private Sub mnuMasterProduct_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuMasterProduct.Click
+        ShowForm(New FormMasterProduct())
+    End Sub
+
+    Private Sub mnuMasterTax_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuMasterTax.Click
+        ' The tax master shows the rate and rounding in force today.
+        SalesConfig.Load()
+        ShowForm(New FormMasterTax())
+    End Sub
+
+    Private Sub mnuMasterHoliday_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuMasterHoliday.Click
+        ShowForm(New FormMasterHoliday())
+        Holiday.Reload()
+    End Sub
+
+    Private Sub mnuMasterSpecialItems_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuMasterSpecialItems.Click
+        ShowForm(New FormEditMasterSpecialItems())
+    End Sub
+
+    Private Sub mnuMasterContactFolder_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuMasterContactFolder.Click
+        ShowForm(New FormMasterContactFolder(-1))
+    End Sub
+
 End Class

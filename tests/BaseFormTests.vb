@@ -2,10 +2,10 @@ Imports System.Reflection
 Imports TelreLin
 
 ''' <summary>
-''' The base form's rules that the edit forms rest on: the save question on closing, Ctrl+S and Esc.
-''' They run through DialogConfirmMakeCustomer, the one first-commit form that opens before the
-''' database layer is in; the test gives it the text box, the exit button and the save handler that
-''' FormMasterTax and FormEditMasterSpecialItems have.
+''' The base form's keys that the edit forms rest on: Ctrl+S and Esc. They run through
+''' DialogConfirmMakeCustomer; the test gives it the text box, the exit button and the save handler that
+''' FormMasterTax and FormEditMasterSpecialItems have. The save question on closing is tested on
+''' FormEditMasterSpecialItems itself (MasterTests).
 ''' </summary>
 Public Class BaseFormTests
 
@@ -88,27 +88,6 @@ Public Class BaseFormTests
         Else
             GetType(Control).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {msg, keys})
         End If
-    End Sub
-
-    <Theory>
-    <InlineData(False, DialogResult.Yes, True, 0, 0, True)>
-    <InlineData(True, DialogResult.Yes, True, 1, 1, True)>
-    <InlineData(True, DialogResult.Yes, False, 1, 1, False)>
-    <InlineData(True, DialogResult.No, True, 1, 0, True)>
-    <InlineData(True, DialogResult.Cancel, True, 1, 0, False)>
-    Public Sub Closing_AsksToSaveAfterAnEdit_AndStaysOpenUnlessSavedOrDeclined(
-            ByVal edit As Boolean, ByVal answer As DialogResult, ByVal saveWorks As Boolean,
-            ByVal expectAsked As Integer, ByVal expectSaves As Integer, ByVal expectClosed As Boolean)
-        Prepare(saveWorks)
-        Dim changedAfterEdit As Boolean
-        Run(answer,
-            Sub() If edit Then input.Text = "山田",
-            Sub() changedAfterEdit = form.IsChanged,
-            Sub() form.Close())
-        Assert.Equal(edit, changedAfterEdit)
-        Assert.Equal(expectAsked, asked)
-        Assert.Equal(expectSaves, saves)
-        Assert.Equal(expectClosed, closed)
     End Sub
 
     <Fact>
