@@ -69,7 +69,7 @@ Public Class DialogContactChangeCustomer
         ' Takes the combo's text, so a typed name or an empty string is also written.
         values_("OFFICIAL_NAME") = Me.cmbOfficialName.Text
 
-        Using db As New MDBAssist(MDBAssist.OpenMode.ReadWrite)
+        Using db As New MDBAssist(MDBAssist.OpenMode.Transaction)
             For Each item In Me.details
                 ' One where-dictionary is reused, so each pass overwrites the key with that
                 ' record's id. All rows get the same values.

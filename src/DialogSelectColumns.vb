@@ -290,7 +290,7 @@ Public Class DialogSelectColumns
         Dim values As New Dictionary(Of String, Object)
         values.Item("LIST_ITEM") = String.Join(vbLf, listItems.ToArray)
 
-        Using mdb As New MDBAssist(MDBAssist.OpenMode.NoneTrans)
+        Using mdb As New MDBAssist(MDBAssist.OpenMode.Transaction)
             mdb.UpdateData("M_SYSTEM", values, "", True, False)
             mdb.Commit()
         End Using

@@ -805,7 +805,7 @@ Public Class FormBulkEditCustomer
                     ' Runs before the save loop, so empty cells already hold "" or -1 and carry no
                     ' change marking when each customer is saved.
                     clearInputData()
-                    Using mdb As New MDBAssist(MDBAssist.OpenMode.Update Or MDBAssist.OpenMode.Transaction)
+                    Using mdb As New MDBAssist(MDBAssist.OpenMode.ReadWrite Or MDBAssist.OpenMode.Transaction)
                         Dim data As CustomerData
 
                         ' Saves the items of CustomerList, the list given to the constructor and
@@ -882,7 +882,7 @@ Public Class FormBulkEditCustomer
         query_CODE = String.Format(query_CODE, _
                                    String.Join(",", ids.ToArray))
 
-        Using mdb As New MDBAssist(MDBAssist.OpenMode.Read)
+        Using mdb As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
             For Each row As DataGridViewRow In dgvList.Rows
                 Dim strCode As String = row.Cells(codeColumnString).Value
                 Dim strName As String = row.Cells(nameColumnString).Value
@@ -1029,7 +1029,7 @@ Public Class FormBulkEditCustomer
             tsbExit.Enabled = False
             Application.DoEvents()
 
-            Using mdb As New MDBAssist(MDBAssist.OpenMode.Update Or MDBAssist.OpenMode.Transaction)
+            Using mdb As New MDBAssist(MDBAssist.OpenMode.ReadWrite Or MDBAssist.OpenMode.Transaction)
                 For Each data As CustomerData In Me.CustomerList
                     ' cancelFlag is set by cancelDeleteData when the button is clicked again
                     ' during DoEvents. Exit Sub leaves the Using block before mdb.Commit, so a
@@ -1266,7 +1266,7 @@ Public Class FormBulkEditCustomer
         Dim names() As String = Nothing
 
         '一括適用欄の顧客担当者名欄には担当者IDから検索した名前をセット
-        Using mdb As New MDBAssist(MDBAssist.OpenMode.Read)
+        Using mdb As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
             ' The bulk row has no bound object, so its staff ID is read from the cell. List rows
             ' read TantouId from the bound CustomerData instead.
             For Each row As DataGridViewRow In dgvBulk.Rows

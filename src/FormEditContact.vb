@@ -338,7 +338,7 @@ Public Class FormEditContact
 
         ' All head and body writes share one transaction. Commit is only reached after every
         ' write, so an exception skips it.
-        Using ma As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadWriteTransaction)
+        Using ma As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.Transaction)
 
             ' T_CONTACT_HEADへの登録
             If thisEditMode = EditMode.Insert Then
@@ -493,7 +493,7 @@ Public Class FormEditContact
         Dim params As New Dictionary(Of String, Object)
         params("CONTACT_ID") = thisContactId
 
-        Using ma As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadWriteTransaction)
+        Using ma As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.Transaction)
 
             ' The head and every body row of this contact are deleted in one transaction.
             ma.DeleteData("T_CONTACT_HEAD", params, True, False)

@@ -58,7 +58,7 @@ Public Class FormEditEvent2
         args("@wh_ID") = thisEventId
         ' The row key matches SDATE as "yyyy/MM/dd" text. saveData uses the same format.
         args("@wh_SDATE") = thisSDate.ToString("yyyy/MM/dd")
-        Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.read)
+        Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
             db.ExecuteReader(sql, args)
             ' If no row matches, every field stays blank. If several match, the last one wins.
             Do While db.Read
@@ -141,7 +141,7 @@ Public Class FormEditEvent2
 
         key("EVENT_ID") = thisEventId
         key("SDATE") = thisSDate.ToString("yyyy/MM/dd")
-        Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.readwrite)
+        Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.Transaction)
             db.UpdateData("T_EVENT_DATA", fields, key, True, False)
             db.Commit()
         End Using

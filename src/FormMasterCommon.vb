@@ -78,7 +78,7 @@ Public Class FormMasterCommon
         Dim blist As New SortBindingList(Of BindData)
 
         ' The connection is closed when the Using block ends, before the new list is bound.
-        Using ma As New MDBAssist(MDBAssist.OpenMode.Read)
+        Using ma As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
             ma.ExecuteReader(sql)
             While ma.Read()
                 blist.Add(New BindData(ma))

@@ -66,7 +66,7 @@ Public Class FormMasterContactFolder
 
         Me.dgv.Rows.Clear()
 
-        Using mdb1 As New MDBAssist(MDBAssist.OpenMode.MDBAssistB)
+        Using mdb1 As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
             mdb1.ExecuteReader(sql)
             While mdb1.Read
                 Dim lngContactFolderId As Long = CLng(mdb1("CONTACT_FOLDER_ID", -1))

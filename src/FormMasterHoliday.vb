@@ -214,7 +214,7 @@ Public Class FormMasterHoliday
 
         Dim CHECK_SQL As String = "SELECT * FROM M_HOLIDAY WHERE HOLIDAY_DATE = @wh_HOLIDAY_DATE"
         Dim values2 As New Dictionary(Of String, Object)
-        Using db As New MDBAssist(MDBAssist.OpenMode.Writable)
+        Using db As New MDBAssist(MDBAssist.OpenMode.Transaction)
 
             For Each dict As Dictionary(Of String, Object) In new_m_prd
                 values2.Clear()
@@ -289,7 +289,7 @@ Public Class FormMasterHoliday
         Dim sRow As DataGridViewRow
         Dim strSerNum As String
 
-        Using db As New MDBAssist(MDBAssist.OpenMode.Writable)
+        Using db As New MDBAssist(MDBAssist.OpenMode.Transaction)
             For Each sRow In Me.dgv.SelectedRows
 
                 strSerNum = sRow.Cells.Item(0).Value
@@ -340,7 +340,7 @@ Public Class FormMasterHoliday
         values("HOLIDAY_TYPE") = 1
         values("LST_UPD_DATE") = Now.ToString("yyyy/MM/dd HH:mm:ss")
 
-        Using db As New MDBAssist(MDBAssist.OpenMode.Writable)
+        Using db As New MDBAssist(MDBAssist.OpenMode.ReadWrite)
             db.ExecuteReader(CHECK_SQL, values2)
             If db.Read Then
 

@@ -80,7 +80,7 @@ Public Class FormMasterTax
 
         Dim cntRows As Integer = 0
 
-        Using db As New MDBAssist(MDBAssist.OpenMode.Read)
+        Using db As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
             db.ExecuteReader(sql)
             While db.Read
                 ' Six slots in grid column order: id, stored date, displayed start date, rate with
@@ -217,7 +217,7 @@ Public Class FormMasterTax
 
 
         If minDate <> "" Then
-            Using db As New MDBAssist(MDBAssist.OpenMode.Write)
+            Using db As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
                 Dim flg As Integer = 0
                 ' Access date literals in #...#. A match in any of the four document tables only
                 ' asks for confirmation; it never blocks the save.
@@ -248,7 +248,7 @@ Public Class FormMasterTax
         Dim pWhere As New Dictionary(Of String, Object)
         ' M_TAX is fully rebuilt from the grid. TAX_ID is renumbered from 1 in grid order, and
         ' rows without a start date are dropped.
-        Using db As New MDBAssist(MDBAssist.OpenMode.Write)
+        Using db As New MDBAssist(MDBAssist.OpenMode.Transaction)
             '' 全削除
             db.DeleteData("M_TAX", pWhere, True, False) '物理削除
 

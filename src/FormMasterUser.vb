@@ -60,7 +60,7 @@ Public Class FormMasterUser
         End If
 
         Dim bl As New SortBindingList(Of BindData)
-        Using db As New DB.MDBAssist(DB.MDBAssist.OpenMode.ReadOnly)
+        Using db As New DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
             db.ExecuteReader(strSQL)
             While db.Read
                 bl.Add(New BindData(db))

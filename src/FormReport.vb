@@ -136,7 +136,7 @@ Public Class FormReport
             Dim start_date As Date = Today
             Dim findDate As String = ""
 
-            Using ma As New Dsr.DB.MDBAssist(MDBAssist.OpenMode.Read)
+            Using ma As New Dsr.DB.MDBAssist(MDBAssist.OpenMode.ReadOnly)
                 findDate = CStr(ma.ExecuteScalar(
                     "SDATE",
                     "T_REPORT_COMMENT",
@@ -1073,9 +1073,9 @@ Public Class FormReport
         Dim sql_array11 As String = sql_array(10)
         Dim sql_array12 As String = sql_array(11)
 
-        Using ma1 As New Dsr.DB.MDBAssist(MDBAssist.OpenMode.Read)
+        Using ma1 As New Dsr.DB.MDBAssist(MDBAssist.OpenMode.ReadOnly)
 
-            Using ma2 As New Dsr.DB.MDBAssist(MDBAssist.OpenMode.Read)
+            Using ma2 As New Dsr.DB.MDBAssist(MDBAssist.OpenMode.ReadOnly)
 
                 ' Contact queries must run in this order: setContact3 checks the Contact rows that
                 ' setContact1 has already added.

@@ -1,6 +1,6 @@
 Imports TelreLin.Utility
 
-''' <summary>The program's start: the settings, then the main window.</summary>
+''' <summary>The program's start: the settings, the database, then the main window.</summary>
 Public Module Program
 
     <STAThread()>
@@ -10,9 +10,24 @@ Public Module Program
 
         If Not System.IO.File.Exists(MySetting.IniFilename) Then Ini.Create()
         Ini.Load()
+        If Not OpenDataBase() Then Return
 
         MySetting.MainForm = New FormMain()
         Application.Run(MySetting.MainForm)
     End Sub
+
+    ''' <summary>
+    ''' Opens the database at Ini.Basic.DataBasePath, creating it from the schema when the file does not
+    ''' exist, and loads the holidays. False when the program must end.
+    ''' </summary>
+    Public Function OpenDataBase() As Boolean
+        If System.IO.File.Exists(Ini.Basic.DataBasePath) Then
+            Dsr.DB.MDBAssist.DataBasePath = Ini.Basic.DataBasePath
+        ElseIf Not DataBase.CreateNewDataBase(Ini.Basic.DataBasePath) Then
+            Return False
+        End If
+        Holiday.Reload()
+        Return True
+    End Function
 
 End Module

@@ -160,8 +160,8 @@ Public Class ucCustomerEvent
         " " & vbLf & _
         " "
 
-        Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.AdoClient)
-            Using db_tantou As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.AdoClient)
+        Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
+            Using db_tantou As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
                 db.ExecuteReader(sql)
 
                 Dim list As New List(Of Object)
@@ -321,8 +321,8 @@ Public Class ucCustomerEvent
             sql = String.Format(sql, "AND STATUS = 0")
         End If
 
-        Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.AdoClient)
-            Using db_tantou As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.AdoClient)
+        Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
+            Using db_tantou As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
                 db.ExecuteReader(sql)
 
                 Dim list As New List(Of Object)

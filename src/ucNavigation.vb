@@ -426,7 +426,7 @@ Public Class ucNavigation
     ' eight characters of START_DATE, so earlier open schedules are included too.
     param("@wh_START_DATE") = Now.AddDays(Ini.Schedule.NaviRange).ToString("yyyyMMdd")
     '実行
-    ma = New MDBAssist(MDBAssist.OpenMode.MySetting)
+    ma = New MDBAssist(MDBAssist.OpenMode.ReadOnly)
     Using ma
       ma.ExecuteReader(Sql, param)
       Do While ma.Read
@@ -521,7 +521,7 @@ Public Class ucNavigation
     ' match.
     param("@wh_SDATE") = Now.AddDays(Ini.Event.NaviRange).ToString("yyyy/MM/dd 23:59:59")
 
-    Dim ma As New MDBAssist(MDBAssist.OpenMode.MySetting)
+    Dim ma As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
     Using ma
       '自分宛の通知先
       ma.ExecuteReader(sql1, param)
@@ -722,7 +722,7 @@ Public Class ucNavigation
       Sql3 = String.Format(Sql3, User.Current.Id)
     End If
 
-    Dim ma As New MDBAssist(MDBAssist.OpenMode.MySetting)
+    Dim ma As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
     Using ma
       ma.ExecuteReader(Sql1)
       ' If the count query returns no row, the count keeps its Integer default of 0.
@@ -905,7 +905,7 @@ Public Class ucNavigation
       param("@wh_SDATE1") = Now.ToString("yyyy/MM/dd 00:00:00")
       param("@wh_SDATE2") = Now.ToString("yyyy/MM/dd 23:59:59")
 
-      Dim ma As New MDBAssist(MDBAssist.OpenMode.MySetting)
+      Dim ma As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
       Using ma
         ' Nothing means no report row exists for today.
         Id = ma.ExecuteScalar(Sql, param, Nothing)
@@ -943,7 +943,7 @@ Public Class ucNavigation
     ' @wh_ID is set again because the block above sets it only when Ini.Report.Notify is on.
     param("@wh_ID") = User.Current.Id
 
-    Dim maComment As New MDBAssist(MDBAssist.OpenMode.MySetting)
+    Dim maComment As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
     Using maComment
       maComment.ExecuteReader(Sql, param)
       Do While maComment.Read()
@@ -1044,7 +1044,7 @@ Public Class ucNavigation
       param("@wh_TANTOU_ID") = String.Format("%<{0}>%", User.Current.Id)
     End If
 
-    Using Ma As New MDBAssist(MDBAssist.OpenMode.MySetting)
+    Using Ma As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
       Ma.ExecuteReader(Sql, param)
       Do While Ma.Read
         Dim projectId As Integer = Ma.Item("PROJECT_ID", -1)
@@ -1122,7 +1122,7 @@ Public Class ucNavigation
     End If
     param("@wh_ID") = User.Current.Id
 
-    Using Ma As New MDBAssist(MDBAssist.OpenMode.MySetting)
+    Using Ma As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
       Ma.ExecuteReader(Sql, param)
       Do While Ma.Read
         Dim projectId As Integer = Ma.Item("PROJECT_ID", -1)

@@ -952,7 +952,7 @@ Public Class ucSummaryList
         ' flags, so it is the customer's total, not the visible count.
         Dim sql_all As String() = GetSqlArray(CustomerId, -1, Nothing, Nothing)
         Me.AllCount = 0
-        Using ma As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ExecuteReaderOnly)
+        Using ma As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
             For Each s In sql_all
                 ma.ExecuteReader(s)
                 Do While ma.Read
@@ -961,7 +961,7 @@ Public Class ucSummaryList
             Next
 
             ' ma2 is a second connection for lookups made while ma still holds an open reader.
-            Using ma2 As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ExecuteReaderOnly)
+            Using ma2 As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
                 If ShowContact Then
                     ma.ExecuteReader(sqlContact1)
                     SetContact1(ma)

@@ -1290,7 +1290,7 @@ Partial Public Class FormEditSales
         Me.dgv.AllowUserToAddRows = False
 
         ' DBアクセス
-        Using db As New MDBAssist(MDBAssist.OpenMode.Writing)
+        Using db As New MDBAssist(MDBAssist.OpenMode.Transaction)
             ' 売上ID
             Dim lastId As Long = -1
             ' 日付取得
@@ -1451,7 +1451,7 @@ Partial Public Class FormEditSales
         search_data("SALES_ID") = SalesId
 
         ' オープン
-        Using db As MDBAssist = New MDBAssist(MDBAssist.OpenMode.Writing)
+        Using db As MDBAssist = New MDBAssist(MDBAssist.OpenMode.Transaction)
             ' 削除
             db.DeleteData("T_SALES", search_data, True, False)
             db.DeleteData("T_SALES_DETAIL", search_data, True, False)

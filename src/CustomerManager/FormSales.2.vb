@@ -96,7 +96,7 @@ Partial Public Class FormSales
 
     Dim obj_array As Object() = Nothing
     '取得
-    Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.AutoCommit)
+    Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
 
       db.ExecuteReader(asub_sql, param_dic)
       Do While db.Read = True
@@ -242,7 +242,7 @@ Partial Public Class FormSales
           ' as a wildcard.
           asub_param_dic("@wh_NAME") = "%" & txtProductName.Text & "%"
           '取得
-          Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.AutoCommit)
+          Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
             db.ExecuteReader(asub_sql, asub_param_dic)
             Do While db.Read = True
               sales_id_list.Add(CType(db.Item("SALES_ID", -1), String))
@@ -278,7 +278,7 @@ Partial Public Class FormSales
           Dim param_dic2 As New Dictionary(Of String, Object)
           param_dic2("@wh_GROUP_ID") = CInt(cmbGroup.SelectedValue)
           Dim customer_id_list As New List(Of String)
-          Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.AutoCommit)
+          Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
             db.ExecuteReader(asub_sql, param_dic2)
             Do While db.Read = True
               customer_id_list.Add(CType(db.Item("CUSTOMER_ID", -1), String))
@@ -312,7 +312,7 @@ Partial Public Class FormSales
           Dim asub_param_dic As New Dictionary(Of String, Object)
           asub_param_dic("@wh_GROUP_ID") = CInt(cmbProductGroup.SelectedValue)
           '取得
-          Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.AutoCommit)
+          Using db As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
             db.ExecuteReader(asub_sql, asub_param_dic)
             Do While db.Read = True
               sales_id_list.Add(CType(db.Item("SALES_ID", -1), String))

@@ -204,7 +204,7 @@ Partial Public Class FormSales
 
         ' MDB2 runs the per-row product-name lookup on its own connection while MDB1's reader is
         ' still open.
-        Using MDB1 As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.Share), MDB2 As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.Share)
+        Using MDB1 As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly), MDB2 As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
             MDB1.ExecuteReader(sql, param)
 
             Do Until MDB1.Read = False

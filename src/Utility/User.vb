@@ -102,7 +102,7 @@ Namespace Utility
 		Public Sub Reload()
 			Dim sql As String = "SELECT * FROM M_TANTOU WHERE TANTOU_ID = " + Me.Id.ToString
 
-			Using ma As New MDBAssist(MDBAssist.OpenMode.Recordset)
+			Using ma As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
 				ma.ExecuteReader(sql)
 
 				While ma.Read
@@ -126,7 +126,7 @@ Namespace Utility
 			Dim isUserExist As Boolean = False
 			Dim sql As String = "SELECT * FROM M_TANTOU WHERE LOGIN_ID IS NOT NULL AND LOGIN_ID <> '' AND ENABLED = 1 AND TANTOU_ID <> " + User.ADMIN_USER_ID.ToString
 
-			Using ma As New MDBAssist(MDBAssist.OpenMode.Recordset)
+			Using ma As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
 				ma.ExecuteReader(sql)
 
 				' The loop only records that at least one row exists.
