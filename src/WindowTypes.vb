@@ -1,8 +1,0 @@
-''' <summary>
-''' 開く画面の種類（Utility.Limitter.CountOpenWindow）
-''' </summary>
-Public Enum WindowTypes
-    ContactUs
-    ContactUsData
-    AlermList
-End Enum
