@@ -40,4 +40,22 @@ Public Class FormMain
         Me.Close()
     End Sub
 
+    Private Sub FormMain_ShownLoginUser(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+        ShowLoginUser()
+        ' Returns at once unless the admin is logged in; else offers the user master when no user can log in.
+        User.CheckExistLoginUser(Me)
+        ShowLoginUser()
+    End Sub
+
+    Private Sub mnuMasterUser_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuMasterUser.Click
+        ShowForm(New FormMasterUser())
+        ' The list reloads User.Current when the logged-in user was edited.
+        ShowLoginUser()
+    End Sub
+
+    ''' <summary>Shows who is logged in in the status bar.</summary>
+    Private Sub ShowLoginUser()
+        tsslUser.Text = "ログインユーザー：" & User.Current.Name
+    End Sub
+
 End Class

@@ -69,6 +69,10 @@ Public Class FormMasterUser
         ' Rebinding raises DataBindingComplete, which reads Tag, so Tag must be set before this
         ' line.
         bs.DataSource = bl
+        ' Mono maps the columns to BindData's properties only when the grid binds, and the grid bound
+        ' bs while it was still empty: binding it again fills the cells.
+        Me.dgv.DataSource = Nothing
+        Me.dgv.DataSource = bs
         Me.dgv.Sort(Me.colCode, System.ComponentModel.ListSortDirection.Ascending)
     End Sub
 

@@ -12,6 +12,16 @@ Public Module Program
         Ini.Load()
         If Not OpenDataBase() Then Return
 
+        ' The login, when a user other than the admin can log in; cancelling it ends the program.
+        ' Else the built-in admin starts, with its name from its row.
+        If DialogLogin.ExistLoginUser() Then
+            Using dlg As New DialogLogin()
+                If dlg.ShowDialog() <> DialogResult.OK Then Return
+            End Using
+        Else
+            User.Current.Reload()
+        End If
+
         MySetting.MainForm = New FormMain()
         Application.Run(MySetting.MainForm)
     End Sub
