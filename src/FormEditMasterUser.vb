@@ -40,9 +40,6 @@ Public Class FormEditMasterUser
                 tsbDelete.Visible = True
         End Select
 
-        ''// 管理者は無効にできない（無効にすると誰もユーザーマスターを修正できなくなる）
-        If thisId = Utility.User.ADMIN_USER_ID Then chkEnabled.Enabled = False
-
         IsChanged = False
     End Sub
 
@@ -131,11 +128,6 @@ Public Class FormEditMasterUser
     ''' <summary>削除する（一覧は ENABLED = 1 のユーザーだけを出すので、無効にする）</summary>
     Private Sub DeleteData()
         If Not DataBase.CheckWritePermission(True) Then Exit Sub
-
-        If thisId = Utility.User.ADMIN_USER_ID Then
-            MsgBox("管理者は削除できません。", MsgBoxStyle.Information, Me.Text)
-            Exit Sub
-        End If
 
         Dim msg As String = String.Format("現在表示中のユーザーを削除します。{0}よろしいですか？", vbLf)
         If MsgBox(msg, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Me.Text) <> MsgBoxResult.Yes Then Exit Sub
