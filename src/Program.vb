@@ -1,6 +1,6 @@
 Imports TelreLin.Utility
 
-''' <summary>The program's start: the settings, then the main window.</summary>
+''' <summary>The program's start: the settings, the database, then the main window.</summary>
 Public Module Program
 
     <STAThread()>
@@ -10,9 +10,34 @@ Public Module Program
 
         If Not System.IO.File.Exists(MySetting.IniFilename) Then Ini.Create()
         Ini.Load()
+        If Not OpenDataBase() Then Return
+
+        ' The login, when a user other than the admin can log in; cancelling it ends the program.
+        ' Else the built-in admin starts, with its name from its row.
+        If DialogLogin.ExistLoginUser() Then
+            Using dlg As New DialogLogin()
+                If dlg.ShowDialog() <> DialogResult.OK Then Return
+            End Using
+        Else
+            User.Current.Reload()
+        End If
 
         MySetting.MainForm = New FormMain()
         Application.Run(MySetting.MainForm)
     End Sub
+
+    ''' <summary>
+    ''' Opens the database at Ini.Basic.DataBasePath, creating it from the schema when the file does not
+    ''' exist, and loads the holidays. False when the program must end.
+    ''' </summary>
+    Public Function OpenDataBase() As Boolean
+        If System.IO.File.Exists(Ini.Basic.DataBasePath) Then
+            Dsr.DB.MDBAssist.DataBasePath = Ini.Basic.DataBasePath
+        ElseIf Not DataBase.CreateNewDataBase(Ini.Basic.DataBasePath) Then
+            Return False
+        End If
+        Holiday.Reload()
+        Return True
+    End Function
 
 End Module
