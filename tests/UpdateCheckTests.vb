@@ -14,4 +14,31 @@ Public Class UpdateCheckTests
         If expected = ComUpdate.CheckUpdateResult.Update Then Assert.Equal(url, ComUpdate.DownLoadUrl)
     End Sub
 
+    ''' <summary>The start offers the download page only when the check is on and finds a newer version.</summary>
+    <Theory>
+    <InlineData(True, True, 1, True)>
+    <InlineData(True, True, 0, False)>
+    <InlineData(True, False, 1, False)>
+    <InlineData(False, True, 1, False)>
+    Public Sub Start_ShowsDialogUpdateConfirmOnlyForAnUpdate(
+            ByVal autoCheck As Boolean, ByVal running As Boolean, ByVal newer As Integer, ByVal expectShown As Boolean)
+        Ini.Basic.AutoVersionCheck = autoCheck
+        Dim shownUrl As String = Nothing
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick,
+            Sub()
+                For Each d As DialogUpdateConfirm In Application.OpenForms.OfType(Of DialogUpdateConfirm).ToList()
+                    shownUrl = d.Controls("lblUrl").Text
+                    CType(d.Controls("btnCancel"), Button).PerformClick()
+                Next
+            End Sub
+        closer.Start()
+        Using New UpdateServer(running, UpdateServer.RunningVersionPlus(newer), "http://www.vendor-updates.example/dl.html")
+            Program.CheckUpdateOnStart(Nothing)
+        End Using
+        closer.Dispose()
+        Ini.Basic.AutoVersionCheck = True
+        Assert.Equal(If(expectShown, "http://www.vendor-updates.example/dl.html", Nothing), shownUrl)
+    End Sub
+
 End Class
