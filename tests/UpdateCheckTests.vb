@@ -24,19 +24,15 @@ Public Class UpdateCheckTests
             ByVal autoCheck As Boolean, ByVal running As Boolean, ByVal newer As Integer, ByVal expectShown As Boolean)
         Ini.Basic.AutoVersionCheck = autoCheck
         Dim shownUrl As String = Nothing
-        Dim closer As New Timer With {.Interval = 100}
-        AddHandler closer.Tick,
-            Sub()
-                For Each d As DialogUpdateConfirm In Application.OpenForms.OfType(Of DialogUpdateConfirm).ToList()
-                    shownUrl = d.Controls("lblUrl").Text
-                    CType(d.Controls("btnCancel"), Button).PerformClick()
-                Next
-            End Sub
-        closer.Start()
-        Using New UpdateServer(running, UpdateServer.RunningVersionPlus(newer), "http://www.vendor-updates.example/dl.html")
-            Program.CheckUpdateOnStart(Nothing)
+        Using New DialogDriver(Of DialogUpdateConfirm)(DialogResult.OK,
+            Sub(d)
+                shownUrl = d.Controls("lblUrl").Text
+                CType(d.Controls("btnCancel"), Button).PerformClick()
+            End Sub)
+            Using New UpdateServer(running, UpdateServer.RunningVersionPlus(newer), "http://www.vendor-updates.example/dl.html")
+                Program.CheckUpdateOnStart(Nothing)
+            End Using
         End Using
-        closer.Dispose()
         Ini.Basic.AutoVersionCheck = True
         Assert.Equal(If(expectShown, "http://www.vendor-updates.example/dl.html", Nothing), shownUrl)
     End Sub
