@@ -121,4 +121,42 @@ Public Class DataBase
         Return If(Path.DirectorySeparatorChar = "/"c, filePath.Replace("\"c, "/"c), filePath)
     End Function
 
+    Public Class Master
+
+        ''' <summary>対応履歴の見出しのテンプレート（M_SYSTEM.CONTACT_HEADER）</summary>
+        Public Shared Function GetContactHeader() As String
+            Return GetSystemText("CONTACT_HEADER")
+        End Function
+
+        Public Shared Sub SetContactHeader(ByVal value As String)
+            SetSystemText("CONTACT_HEADER", value)
+        End Sub
+
+        ''' <summary>日報のテンプレート（M_SYSTEM.DAILY_REPORT_TEMPLATE）</summary>
+        Public Shared Function GetDailyReportTemplate() As String
+            Return GetSystemText("DAILY_REPORT_TEMPLATE")
+        End Function
+
+        Public Shared Sub SetDailyReportTemplate(ByVal value As String)
+            SetSystemText("DAILY_REPORT_TEMPLATE", value)
+        End Sub
+
+        ''' <summary>A text column of the one M_SYSTEM row; "" for NULL.</summary>
+        Private Shared Function GetSystemText(ByVal column As String) As String
+            Using mdb As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
+                Return CStr(mdb.ExecuteScalar(column, "M_SYSTEM", "", "", ""))
+            End Using
+        End Function
+
+        Private Shared Sub SetSystemText(ByVal column As String, ByVal value As String)
+            Dim values As New Dictionary(Of String, Object)
+            values.Item(column) = value
+            Using mdb As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.Transaction)
+                mdb.UpdateData("M_SYSTEM", values, "", True, False)
+                mdb.Commit()
+            End Using
+        End Sub
+
+    End Class
+
 End Class

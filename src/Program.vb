@@ -1,6 +1,6 @@
 Imports TelreLin.Utility
 
-''' <summary>The program's start: the settings, the database, then the main window.</summary>
+''' <summary>The program's start: the settings, the database, the login, then the main window and the update check.</summary>
 Public Module Program
 
     <STAThread()>
