@@ -121,4 +121,29 @@ Public Class DataBase
         Return If(Path.DirectorySeparatorChar = "/"c, filePath.Replace("\"c, "/"c), filePath)
     End Function
 
+    ''' <summary>マスタの読み出し</summary>
+    Public Class Master
+
+        ''' <summary>
+        ''' 対応分類（フォルダ）のコンボボックス：先頭は firstText の「なし」（-1）、続いて共通フォルダ、
+        ''' customerId が 0 より大きければその顧客の個別フォルダ
+        ''' </summary>
+        Public Shared Sub InitContactFolderComboBox(ByVal cmb As ComboBox, ByVal customerId As Long, ByVal firstText As String)
+            Dim items As New List(Of ComboItem)
+            items.Add(New ComboItem(-1, firstText))
+            Dim sql As String = "SELECT * FROM M_CONTACT_FOLDER WHERE (SHARE_TYPE = -1 OR SHARE_TYPE = @wh_CUSTOMER_ID) AND ENABLED = 1" &
+                                " ORDER BY SHARE_TYPE, VAL(CONTACT_FOLDER_CODE)"
+            Using ma As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
+                ma.ExecuteReader(sql, New Dictionary(Of String, Object) From {{"@wh_CUSTOMER_ID", If(0 < customerId, customerId, -1)}})
+                While ma.Read
+                    items.Add(New ComboItem(CInt(ma("CONTACT_FOLDER_ID", -1)), CStr(ma("CONTACT_FOLDER_NAME", ""))))
+                End While
+            End Using
+            cmb.DisplayMember = "Name"
+            cmb.ValueMember = "Id"
+            cmb.DataSource = items
+        End Sub
+
+    End Class
+
 End Class

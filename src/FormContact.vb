@@ -53,6 +53,19 @@ Public Class FormContact
 
     Private moveEditForm As Boolean
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' Lists only that record and opens it for editing at once (the navigation's due contacts).
+    ''' </summary>
+    Public Sub New(ByVal contactId As Long)
+        Me.New()
+        Me.TargetContactId = contactId
+        Me.moveEditForm = True
+    End Sub
+
     ''' <summary>フォルダをドラッグ中かを示す値</summary>
     Private isDragging As Boolean
     ''' <summary>有効なフォルダにドロップされたかを示す値</summary>
