@@ -1,7 +1,7 @@
 Imports System.Drawing.Printing
 
 ''' <summary>
-''' 対応履歴の印刷（一覧型、A4横）：内容1件を1行とする表（対応日時・顧客名・ご担当・対応分類・概要・
+''' 対応履歴の印刷（一覧型、A4縦）：内容1件を1行とする表（対応日時・顧客名・ご担当・対応分類・概要・
 ''' 内容・担当者・記録者・完了状態）。見出し行はページごとに繰り返す。
 ''' </summary>
 Public Class rptContactListOld
@@ -18,12 +18,12 @@ Public Class rptContactListOld
 
     Private Shared ReadOnly Headers As String() = {"対応日時", "顧客名", "ご担当", "対応分類", "概要", "内容", "担当者", "記録者", "状態"}
     ''' <summary>The columns' shares of the width.</summary>
-    Private Shared ReadOnly Widths As Single() = {12, 13, 9, 9, 14, 31, 9, 8, 5}
+    Private Shared ReadOnly Widths As Single() = {11, 12, 9, 8, 13, 31, 8, 8, 5}
 
     Private ReadOnly datas As List(Of PrintData)
     Private ReadOnly fontTitle As New Font("MS UI Gothic", 14, FontStyle.Bold)
-    Private ReadOnly fontHead As New Font("MS UI Gothic", 9, FontStyle.Bold)
-    Private ReadOnly fontText As New Font("MS UI Gothic", 9)
+    Private ReadOnly fontHead As New Font("MS UI Gothic", 8, FontStyle.Bold)
+    Private ReadOnly fontText As New Font("MS UI Gothic", 8)
     Private ReadOnly fontSmall As New Font("MS UI Gothic", 8)
     Private rowIndex As Integer
     Private pageNo As Integer
@@ -32,7 +32,6 @@ Public Class rptContactListOld
     Public Sub New(ByVal datas As List(Of PrintData))
         Me.datas = datas
         Me.DocumentName = "対応履歴一覧"
-        Me.DefaultPageSettings.Landscape = True
         Me.DefaultPageSettings.Margins = New Margins(40, 40, 40, 40)
     End Sub
 
