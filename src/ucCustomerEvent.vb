@@ -558,7 +558,7 @@ Public Class ucCustomerEvent
         If e.ColumnIndex = Me.colEvent2Status.Index Then
             '### チェックボックスON/OFF
             Dim val As Boolean = CBool(row.Cells(e.ColumnIndex).GetEditedFormattedValue(e.RowIndex, DataGridViewDataErrorContexts.Display))
-            TelreLin.Utility.Update.SetEventStatus(event_id, s_date, True)
+            TelreLin.Utility.Update.SetEventStatus(event_id, s_date, val)
         ElseIf e.ColumnIndex = Me.colEvent2ChangeButton.Index Then
             '### 変更ボタン
             Call event2DoubleClickFunction()
