@@ -43,7 +43,9 @@ Namespace Dsr.DB
             Dim cs As New SqliteConnectionStringBuilder()
             cs.DataSource = NativePath(DataBasePath)
             cs.FailIfMissing = True
-            _connection = New SqliteConnection(cs.ConnectionString)
+            ' Mono's Open sets the journal mode the string names, DELETE when it names none, and waits for
+            ' that while another object has a reader open; its builder knows no WAL, so it is written here.
+            _connection = New SqliteConnection(cs.ConnectionString & ";Journal Mode=WAL")
             _connection.Open()
             Try
                 ' WAL lets one object read while another writes and commits.
