@@ -10,6 +10,56 @@ Public Class DataGridViewMove
     ''' <summary>Column indexes that Enter moves through, in index order.</summary>
     Public Property MovableColumns As New List(Of Integer)
 
+    ''' <summary>
+    ''' Mono counts a hidden column's width against the room a Fill column takes, so a hidden column
+    ''' keeps only its minimum width.
+    ''' </summary>
+    Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+        For Each c As DataGridViewColumn In Columns
+            If Not c.Visible Then c.Width = c.MinimumWidth
+        Next
+        MyBase.OnHandleCreated(e)
+        OnResize(EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Mono raises CellEndEdit for a cell of the new row before it adds the row and stores the typed
+    ''' value; the event is held until Mono has added the row (UserAddedRow), or until the current
+    ''' message is done when it adds none.
+    ''' </summary>
+    Private heldEndEdit As DataGridViewCellEventArgs
+
+    Protected Overrides Sub OnCellEndEdit(ByVal e As DataGridViewCellEventArgs)
+        If e.RowIndex >= 0 AndAlso e.RowIndex < Rows.Count AndAlso Rows(e.RowIndex).IsNewRow AndAlso IsHandleCreated Then
+            heldEndEdit = e
+            BeginInvoke(New MethodInvoker(AddressOf RaiseHeldEndEdit))
+            Return
+        End If
+        MyBase.OnCellEndEdit(e)
+    End Sub
+
+    Private Sub RaiseHeldEndEdit()
+        Dim e As DataGridViewCellEventArgs = heldEndEdit
+        heldEndEdit = Nothing
+        If e IsNot Nothing AndAlso e.RowIndex < Rows.Count Then MyBase.OnCellEndEdit(e)
+    End Sub
+
+    ''' <summary>Mono raises no RowsAdded for the new row, which .NET raises when it shows a new row.</summary>
+    Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
+        MyBase.OnUserAddedRow(e)
+        RaiseNewRowAdded()
+        RaiseHeldEndEdit()
+    End Sub
+
+    Protected Overrides Sub OnAllowUserToAddRowsChanged(ByVal e As EventArgs)
+        MyBase.OnAllowUserToAddRowsChanged(e)
+        RaiseNewRowAdded()
+    End Sub
+
+    Private Sub RaiseNewRowAdded()
+        If AllowUserToAddRows AndAlso NewRowIndex >= 0 Then OnRowsAdded(New DataGridViewRowsAddedEventArgs(NewRowIndex, 1))
+    End Sub
+
     Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
         ' Enter while a cell is being edited.
         If keyData = Keys.Enter AndAlso EnterMove() Then Return True
