@@ -121,4 +121,33 @@ Public Class DataBase
         Return If(Path.DirectorySeparatorChar = "/"c, filePath.Replace("\"c, "/"c), filePath)
     End Function
 
+    ''' <summary>
+    ''' 取引データ（売上・見積など）の参照
+    ''' </summary>
+    Public Class Data
+
+        ''' <summary>
+        ''' 売上の商品名（明細の行順）
+        ''' </summary>
+        Public Shared Function GetSalesProductNames(ByVal ma As Dsr.DB.MDBAssist, ByVal salesId As Long) As String()
+            Return GetProductNames(ma, "T_SALES_DETAIL", salesId)
+        End Function
+
+        ''' <summary>
+        ''' 明細テーブル T_X_DETAIL の、X_ID が id の行の商品名（PRODUCT_NO 順）
+        ''' </summary>
+        Public Shared Function GetProductNames(ByVal ma As Dsr.DB.MDBAssist, ByVal detailTable As String, ByVal id As Long) As String()
+            Dim idColumn As String = detailTable.Substring(2, detailTable.Length - 2 - "_DETAIL".Length) & "_ID"
+            Dim param As New Dictionary(Of String, Object)
+            param("@wh_ID") = id
+            Dim names As New List(Of String)
+            ma.ExecuteReader("SELECT PRODUCT_NAME FROM " & detailTable & " WHERE " & idColumn & " = @wh_ID ORDER BY PRODUCT_NO", param)
+            Do While ma.Read
+                names.Add(CStr(ma("PRODUCT_NAME", "")))
+            Loop
+            Return names.ToArray()
+        End Function
+
+    End Class
+
 End Class
