@@ -93,7 +93,7 @@ Partial Public Class FormEditSales
         Dim current_customer_name As String
 
         ' 担当コンボボックス初期化
-        InitTantouComboBox(Me.cmbTantou, "")
+        Master.InitTantouComboBox(Me.cmbTantou, "")
 
         ' 権限なしユーザーは現在のユーザーIDに変更
         If User.Current.IsAdmin = False Then
