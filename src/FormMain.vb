@@ -36,6 +36,10 @@ Public Class FormMain
     Friend Sub Search()
     End Sub
 
+    Private Sub mnuDataBase_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataBase.Click
+        ShowForm(New DialogNewDataBase())
+    End Sub
+
     Private Sub mnuExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub

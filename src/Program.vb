@@ -18,7 +18,8 @@ Public Module Program
 
     ''' <summary>
     ''' Opens the database at Ini.Basic.DataBasePath, creating it from the schema when the file does not
-    ''' exist, and loads the holidays. False when the program must end.
+    ''' exist, loads the holidays and asks the database's start-up password (M_INFO) when it has one.
+    ''' False when the program must end.
     ''' </summary>
     Public Function OpenDataBase() As Boolean
         If System.IO.File.Exists(Ini.Basic.DataBasePath) Then
@@ -27,6 +28,11 @@ Public Module Program
             Return False
         End If
         Holiday.Reload()
+
+        DialogConfirmPassword.ReloadPassword()
+        Using dlg As New DialogConfirmPassword()
+            If dlg.HasPassword AndAlso dlg.ShowDialog() <> DialogResult.OK Then Return False
+        End Using
         Return True
     End Function
 

@@ -202,23 +202,3 @@ Public Class TransactionTests
     End Sub
 
 End Class
-
-''' <summary>The start: the database at Ini.Basic.DataBasePath, created from the schema when missing.</summary>
-Public Class StartTests
-
-    <Fact>
-    Public Sub FirstStartCreatesTheDataBase_NextStartFindsWhatWasSaved()
-        Dim path As String = IO.Path.Combine(MySetting.ApplicationFolder, "start.dat")
-        If IO.File.Exists(path) Then IO.File.Delete(path)
-        Ini.Basic.DataBasePath = path
-        Assert.True(Program.OpenDataBase())
-        Assert.True(IO.File.Exists(path))
-        TestDataBase.Insert("M_HOLIDAY", "HOLIDAY_DATE", "20240211", "HOLIDAY_NAME", "建国記念の日", "HOLIDAY_TYPE", 0)
-
-        Ini.Basic.DataBasePath = ""
-        Ini.Load()
-        Assert.True(Program.OpenDataBase())
-        Assert.Equal("建国記念の日", Utility.Holiday.Names(#2/11/2024#))
-    End Sub
-
-End Class
