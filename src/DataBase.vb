@@ -121,4 +121,91 @@ Public Class DataBase
         Return If(Path.DirectorySeparatorChar = "/"c, filePath.Replace("\"c, "/"c), filePath)
     End Function
 
+    Public Class Master
+
+        ''' <summary>対応履歴の見出しのテンプレート（M_SYSTEM.CONTACT_HEADER）</summary>
+        Public Shared Function GetContactHeader() As String
+            Return GetSystemText("CONTACT_HEADER")
+        End Function
+
+        Public Shared Sub SetContactHeader(ByVal value As String)
+            SetSystemText("CONTACT_HEADER", value)
+        End Sub
+
+        ''' <summary>日報のテンプレート（M_SYSTEM.DAILY_REPORT_TEMPLATE）</summary>
+        Public Shared Function GetDailyReportTemplate() As String
+            Return GetSystemText("DAILY_REPORT_TEMPLATE")
+        End Function
+
+        Public Shared Sub SetDailyReportTemplate(ByVal value As String)
+            SetSystemText("DAILY_REPORT_TEMPLATE", value)
+        End Sub
+
+        ''' <summary>A text column of the one M_SYSTEM row; "" for NULL.</summary>
+        Private Shared Function GetSystemText(ByVal column As String) As String
+            Using mdb As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
+                Return CStr(mdb.ExecuteScalar(column, "M_SYSTEM", "", "", ""))
+            End Using
+        End Function
+
+        Private Shared Sub SetSystemText(ByVal column As String, ByVal value As String)
+            Dim values As New Dictionary(Of String, Object)
+            values.Item(column) = value
+            Using mdb As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.Transaction)
+                mdb.UpdateData("M_SYSTEM", values, "", True, False)
+                mdb.Commit()
+            End Using
+        End Sub
+
+        ''' <summary>
+        ''' 対応分類（フォルダ）のコンボボックス：先頭は firstText の「なし」（-1）、続いて共通フォルダ、
+        ''' customerId が 0 より大きければその顧客の個別フォルダ
+        ''' </summary>
+        Public Shared Sub InitContactFolderComboBox(ByVal cmb As ComboBox, ByVal customerId As Long, ByVal firstText As String)
+            Dim items As New List(Of ComboItem)
+            items.Add(New ComboItem(-1, firstText))
+            Dim sql As String = "SELECT * FROM M_CONTACT_FOLDER WHERE (SHARE_TYPE = -1 OR SHARE_TYPE = @wh_CUSTOMER_ID) AND ENABLED = 1" &
+                                " ORDER BY SHARE_TYPE, VAL(CONTACT_FOLDER_CODE)"
+            Using ma As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
+                ma.ExecuteReader(sql, New Dictionary(Of String, Object) From {{"@wh_CUSTOMER_ID", If(0 < customerId, customerId, -1)}})
+                While ma.Read
+                    items.Add(New ComboItem(CInt(ma("CONTACT_FOLDER_ID", -1)), CStr(ma("CONTACT_FOLDER_NAME", ""))))
+                End While
+            End Using
+            cmb.DisplayMember = "Name"
+            cmb.ValueMember = "Id"
+            cmb.DataSource = items
+        End Sub
+
+    End Class
+
+    ''' <summary>
+    ''' 取引データ（売上・見積など）の参照
+    ''' </summary>
+    Public Class Data
+
+        ''' <summary>
+        ''' 売上の商品名（明細の行順）
+        ''' </summary>
+        Public Shared Function GetSalesProductNames(ByVal ma As Dsr.DB.MDBAssist, ByVal salesId As Long) As String()
+            Return GetProductNames(ma, "T_SALES_DETAIL", salesId)
+        End Function
+
+        ''' <summary>
+        ''' 明細テーブル T_X_DETAIL の、X_ID が id の行の商品名（PRODUCT_NO 順）
+        ''' </summary>
+        Public Shared Function GetProductNames(ByVal ma As Dsr.DB.MDBAssist, ByVal detailTable As String, ByVal id As Long) As String()
+            Dim idColumn As String = detailTable.Substring(2, detailTable.Length - 2 - "_DETAIL".Length) & "_ID"
+            Dim param As New Dictionary(Of String, Object)
+            param("@wh_ID") = id
+            Dim names As New List(Of String)
+            ma.ExecuteReader("SELECT PRODUCT_NAME FROM " & detailTable & " WHERE " & idColumn & " = @wh_ID ORDER BY PRODUCT_NO", param)
+            Do While ma.Read
+                names.Add(CStr(ma("PRODUCT_NAME", "")))
+            Loop
+            Return names.ToArray()
+        End Function
+
+    End Class
+
 End Class
