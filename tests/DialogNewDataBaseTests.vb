@@ -4,24 +4,20 @@ Imports Dsr.DB
 Public Class DialogNewDataBaseTests
 
     ''' <summary>Opens the dialog, chooses a method (0 = none) and a path, runs, and returns how the dialog
-    ''' ended (it is closed if it stayed open).</summary>
+    ''' ended (it is closed if it stayed open); the message boxes get answers.</summary>
     Private Shared Function Run(ByVal method As Integer, ByVal path As String, ByVal answers() As DialogResult, ByRef messages As List(Of String)) As DialogResult
+        Dim runner As New FormRunner(answers)
         Dim dlg As New DialogNewDataBase()
-        Dim choose As Action =
+        Dim result As DialogResult = runner.Run(dlg,
             Sub()
                 For i As Integer = 1 To 3
-                    ModalDriver.Find(Of RadioButton)(dlg, "rdoMethod" & i).Checked = (i = method)
+                    FormRunner.Field(Of RadioButton)(dlg, "rdoMethod" & i).Checked = (i = method)
                 Next
-                ModalDriver.Find(Of TextBox)(dlg, "txtPath").Text = path
-                ModalDriver.Find(Of Button)(dlg, "btnRun").PerformClick()
-            End Sub
-        Using dlg
-            Using driver As New ModalDriver(answers, choose, Sub() If dlg.Visible Then dlg.Close())
-                Dim result As DialogResult = dlg.ShowDialog()
-                messages = driver.Messages
-                Return result
-            End Using
-        End Using
+                FormRunner.Field(Of TextBox)(dlg, "txtPath").Text = path
+                FormRunner.Click(dlg, "btnRun")
+            End Sub)
+        messages = runner.Messages
+        Return result
     End Function
 
     Private Shared Function NewPath(ByVal name As String) As String

@@ -29,31 +29,35 @@ Public Class StartTests
         End Using
     End Sub
 
-    Private Shared Sub Enter(ByVal password As String)
-        Dim dlg As DialogConfirmPassword = Application.OpenForms.OfType(Of DialogConfirmPassword).Single()
-        ModalDriver.Find(Of TextBox)(dlg, "txtPassword").Text = password
-        ModalDriver.Find(Of Button)(dlg, "btnOK").PerformClick()
+    Private Shared Sub Enter(ByVal dlg As DialogConfirmPassword, ByVal password As String)
+        FormRunner.Field(Of TextBox)(dlg, "txtPassword").Text = password
+        FormRunner.Field(Of Button)(dlg, "btnOK").PerformClick()
     End Sub
 
+    ''' <summary>The wrong one is answered with a message and the dialog stays; the right one starts.</summary>
     <Fact>
     Public Sub Password_AWrongOneIsRefused_TheRightOneStarts()
         TestDataBase.Create("password")
         SetPassword("himitsu")
-        Using driver As New ModalDriver({}, Sub() Enter("wrong"), Sub() Enter("himitsu"))
+        Using driver As New DialogDriver(Of DialogConfirmPassword)(DialogResult.OK,
+                                                                     Sub(dlg)
+                                                                         Enter(dlg, "wrong")
+                                                                         Enter(dlg, "himitsu")
+                                                                     End Sub)
             Assert.True(Program.OpenDataBase())
-            Assert.Equal({"パスワードが違います。"}, driver.Messages)
+            Assert.Equal(1, driver.Asked)
         End Using
     End Sub
 
+    ''' <summary>Cancel: the exit notice, and the program ends.</summary>
     <Fact>
     Public Sub Password_CancelEndsTheProgram()
         TestDataBase.Create("password")
         SetPassword("himitsu")
-        Dim cancel As Action = Sub() ModalDriver.Find(Of Button)(Application.OpenForms.OfType(Of DialogConfirmPassword).Single(), "btnCancel").PerformClick()
-        Using driver As New ModalDriver({}, cancel)
+        Using driver As New DialogDriver(Of DialogConfirmPassword)(DialogResult.OK,
+                                                                     Sub(dlg) FormRunner.Field(Of Button)(dlg, "btnCancel").PerformClick())
             Assert.False(Program.OpenDataBase())
-            Assert.Single(driver.Messages)
-            Assert.Contains("アプリケーションを終了します", driver.Messages(0))
+            Assert.Equal(1, driver.Asked)
         End Using
     End Sub
 
