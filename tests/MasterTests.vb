@@ -1,6 +1,6 @@
 Imports Dsr.DB
 Imports TelreLin
-Imports TelreLin.FormRunner
+Imports TelreLin.Tests.FormRunner
 
 ''' <summary>
 ''' The master screens of the main window's マスター menu, each through its own code on a new database,
