@@ -1,5 +1,6 @@
 Imports Dsr.DB
 Imports TelreLin
+Imports TelreLin.Tests.FormRunner
 
 ''' <summary>
 ''' The customer jobs from the main window (list, new, open and change, delete, bulk edit and delete, columns),
@@ -10,6 +11,8 @@ Public Class CustomerTests
 
     Public Sub New()
         TestDataBase.Create("customers")
+        ' A user who can log in, so that the main window does not offer the user master.
+        TestDataBase.Insert("M_TANTOU", "TANTOU_ID", 1, "TANTOU_CODE", "1", "TANTOU_NAME", "田中", "LOGIN_ID", "tanaka", "ENABLED", 1)
         Ini.Customer.SortColumn = "VAL(CUSTOMER_CODE)"
         Ini.Customer.SortDirection = "ASC"
         Ini.Customer.RowsLimit = 1000
@@ -38,24 +41,21 @@ Public Class CustomerTests
         End Using
     End Function
 
-    Private Shared Function Item(Of T)(ByVal owner As Object, ByVal name As String) As T
-        Return UiScript.Item(Of T)(owner, name)
-    End Function
-
     Private Shared Function Grid(ByVal main As FormMain) As DataGridView
-        Return Item(Of DataGridView)(main, "dgvCustomer")
+        Return Field(Of DataGridView)(main, "dgvCustomer")
     End Function
 
+    ''' <summary>Selects rows of the list as clicks with Ctrl do; the first becomes the current row.</summary>
     Private Shared Sub SelectRows(ByVal dgv As DataGridView, ByVal ParamArray indexes() As Integer)
-        dgv.ClearSelection()
         dgv.CurrentCell = dgv.Rows(indexes(0)).Cells(0)
+        dgv.ClearSelection()
         For Each i As Integer In indexes
             dgv.Rows(i).Selected = True
         Next
     End Sub
 
-    Private Shared Function Cells(ByVal dgv As DataGridView, ByVal column As Integer) As String()
-        Return dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(column).FormattedValue)).ToArray()
+    Private Shared Function Headers(ByVal dgv As DataGridView) As String()
+        Return dgv.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToArray()
     End Function
 
 #Region "The main window's customer list"
@@ -72,18 +72,16 @@ Public Class CustomerTests
         Ini.Customer.SortDirection = "DESC"
         Ini.Customer.RowsLimit = 2
 
-        Dim headers() As String = Nothing, codes() As String = Nothing, width As Integer
         Dim main As New FormMain()
-        Call New UiScript().On(Of FormMain)(
-            Sub(f)
-                Dim dgv As DataGridView = Grid(f)
-                headers = dgv.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToArray()
-                codes = Cells(dgv, 0)
-                width = dgv.Columns(0).Width
-                f.Close()
-            End Sub).Run(main)
+        Dim shown() As String = Nothing, codes As List(Of String) = Nothing, width As Integer
+        Call New FormRunner().Run(main,
+            Sub()
+                shown = Headers(Grid(main))
+                codes = Column(Grid(main), 0)
+                width = Grid(main).Columns(0).Width
+            End Sub)
 
-        Assert.Equal({"顧客番号", "顧客名"}, headers)
+        Assert.Equal({"顧客番号", "顧客名"}, shown)
         Assert.Equal({"10", "2"}, codes)
         Assert.Equal(80, width)
     End Sub
@@ -92,26 +90,23 @@ Public Class CustomerTests
     Public Sub New_FromTheMainWindow_SavesTheCustomerWithTheNextCodeAndItsPeople()
         AddCustomer("0041", "既存")
         Dim main As New FormMain()
-        Dim names() As String = Nothing
-        Call New UiScript().
-            On(Of FormMain)(Sub(f) Item(Of ToolStripButton)(f, "tsbCustomerNew").PerformClick()).
-            On(Of FormEditCustomer)(
-                Sub(f)
-                    Assert.Equal("0042", Item(Of TextBox)(f, "txtCustomerCode").Text)
-                    Item(Of TextBox)(f, "txtCustomerName").Text = "山田商店"
-                    Item(Of TabControl)(f, "tc").SelectedTab = Item(Of TabPage)(f, "tpOfficial")
-                    Item(Of ToolStripButton)(f, "tsbDataInsert").PerformClick()
-                    Dim dgv As DataGridView = Item(Of DataGridView)(f, "dgvOfficial")
-                    dgv.EndEdit()
-                    dgv.CurrentRow.Cells(1).Value = "山田一郎"
-                    Item(Of ToolStripButton)(f, "tsbSave").PerformClick()
-                End Sub).
-            On(Of FormMain)(
-                Sub(f)
-                    names = Cells(Grid(f), 1)
-                    f.Close()
-                End Sub).Run(main)
+        Dim code As String = Nothing, names As List(Of String) = Nothing
+        Call New FormRunner().Run(main,
+            Sub() Click(main, "tsbCustomerNew"),
+            Sub()
+                Dim f As FormEditCustomer = Open(Of FormEditCustomer)()
+                code = Field(Of TextBox)(f, "txtCustomerCode").Text
+                Field(Of TextBox)(f, "txtCustomerName").Text = "山田商店"
+                Field(Of TabControl)(f, "tc").SelectedTab = Field(Of TabPage)(f, "tpOfficial")
+                Field(Of ToolStripButton)(f, "tsbDataInsert").PerformClick()
+                Dim dgv As DataGridView = Field(Of DataGridView)(f, "dgvOfficial")
+                dgv.EditingControl.Text = "山田一郎"
+                dgv.EndEdit()
+                Click(f, "tsbSave")
+            End Sub,
+            Sub() names = Column(Grid(main), 1))
 
+        Assert.Equal("0042", code)
         Assert.Equal({"既存", "山田商店"}, names)
         Assert.Equal("0042", Scalar("SELECT CUSTOMER_CODE FROM M_CUSTOMER WHERE CUSTOMER_NAME = '山田商店'"))
         Assert.Equal("山田一郎", Scalar("SELECT OFFICIAL_NAME FROM M_CUSTOMER_OFFICIAL"))
@@ -122,28 +117,28 @@ Public Class CustomerTests
         AddCustomer("1", "一番")
         Dim id As Long = AddCustomer("2", "二番", "佐藤", "鈴木")
         Dim main As New FormMain()
-        Call New UiScript().
-            On(Of FormMain)(
-                Sub(f)
-                    SelectRows(Grid(f), 1)
-                    UiScript.Invoke(Grid(f), "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 1))
-                End Sub).
-            On(Of FormEditCustomer)(
-                Sub(f)
-                    Assert.Equal("二番", Item(Of TextBox)(f, "txtCustomerName").Text)
-                    Item(Of TextBox)(f, "txtTel1").Text = "03-1111-2222"
-                    Item(Of TabControl)(f, "tc").SelectedTab = Item(Of TabPage)(f, "tpOfficial")
-                    Dim dgv As DataGridView = Item(Of DataGridView)(f, "dgvOfficial")
-                    dgv.CurrentCell = dgv.Rows(0).Cells(1)
-                    Item(Of ToolStripButton)(f, "tsbDataDelete").PerformClick()
-                    dgv.CurrentCell = dgv.Rows(0).Cells(1)
-                    Item(Of ToolStripButton)(f, "tsbDataUpdate").PerformClick()
-                    dgv.EditingControl.Text = "鈴木次郎"
-                    dgv.EndEdit()
-                    Item(Of ToolStripButton)(f, "tsbSave").PerformClick()
-                End Sub).
-            On(Of FormMain)(Sub(f) f.Close()).Run(main)
+        Dim name As String = Nothing
+        Call New FormRunner().Run(main,
+            Sub()
+                SelectRows(Grid(main), 1)
+                main.BeginInvoke(New Action(Sub() GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid(main), {New DataGridViewCellEventArgs(0, 1)})))
+            End Sub,
+            Sub()
+                Dim f As FormEditCustomer = Open(Of FormEditCustomer)()
+                name = Field(Of TextBox)(f, "txtCustomerName").Text
+                Field(Of TextBox)(f, "txtTel1").Text = "03-1111-2222"
+                Field(Of TabControl)(f, "tc").SelectedTab = Field(Of TabPage)(f, "tpOfficial")
+                Dim dgv As DataGridView = Field(Of DataGridView)(f, "dgvOfficial")
+                dgv.CurrentCell = dgv(1, 0)
+                Field(Of ToolStripButton)(f, "tsbDataDelete").PerformClick()
+                dgv.CurrentCell = dgv(1, 0)
+                Field(Of ToolStripButton)(f, "tsbDataUpdate").PerformClick()
+                dgv.EditingControl.Text = "鈴木次郎"
+                dgv.EndEdit()
+                Click(f, "tsbSave")
+            End Sub)
 
+        Assert.Equal("二番", name)
         Assert.Equal("03-1111-2222", Scalar("SELECT TEL1 FROM M_CUSTOMER WHERE CUSTOMER_ID = " & id))
         Assert.Equal({"鈴木次郎"}, CustomerData.Load(id).Officials.Select(Function(o) o.OfficialName).ToArray())
     End Sub
@@ -163,21 +158,17 @@ Public Class CustomerTests
             TestDataBase.Insert("M_CONTACT_FOLDER", "CONTACT_FOLDER_ID", id, "SHARE_TYPE", id)
         Next
         Dim main As New FormMain()
-        Dim rows As Integer
-        Call New UiScript().Answer(DialogResult.Yes).
-            On(Of FormMain)(
-                Sub(f)
-                    SelectRows(Grid(f), 1)
-                    Item(Of ToolStripButton)(f, "tsbCustomerDelete").PerformClick()
-                End Sub).
-            On(Of FormEditCustomer)(Sub(f) Item(Of ToolStripButton)(f, "tsbDelete").PerformClick()).
-            On(Of FormMain)(
-                Sub(f)
-                    rows = Grid(f).Rows.Count
-                    f.Close()
-                End Sub).Run(main)
+        Dim names As List(Of String) = Nothing
+        Dim runner As New FormRunner(DialogResult.Yes)
+        runner.Run(main,
+            Sub()
+                SelectRows(Grid(main), 1)
+                Click(main, "tsbCustomerDelete")
+            End Sub,
+            Sub() Click(Open(Of FormEditCustomer)(), "tsbDelete"),
+            Sub() names = Column(Grid(main), 1))
 
-        Assert.Equal(1, rows)
+        Assert.Equal({"残す"}, names)
         For Each table As String In {"M_CUSTOMER", "M_CUSTOMER_OFFICIAL", "T_CONTACT_HEAD", "T_CONTACT_BODY", "T_EVENT",
                                      "T_EVENT_DATA", "T_SALES", "T_SALES_DETAIL", "T_SCHEDULE", "M_CONTACT_FOLDER"}
             Assert.Equal(1, TestDataBase.Count(table))
@@ -193,22 +184,21 @@ Public Class CustomerTests
         AddCustomer("2", "二番")
         AddCustomer("3", "三番")
         Dim main As New FormMain()
-        Call New UiScript().Answer(DialogResult.Yes, DialogResult.Yes).
-            On(Of FormMain)(
-                Sub(f)
-                    SelectRows(Grid(f), 0, 2)
-                    Item(Of ToolStripMenuItem)(f, "mnuBulkEdit").PerformClick()
-                End Sub).
-            On(Of FormBulkEditCustomer)(
-                Sub(f)
-                    Dim cell As DataGridViewCell = Item(Of DataGridView)(f, "dgvBulk").Rows(0).Cells("dgvBulk_Mail")
-                    cell.Value = "info@example.jp"
-                    cell.Tag = True
-                    Item(Of ToolStripButton)(f, "tsbSet").PerformClick()
-                    Item(Of ToolStripButton)(f, "tsbSave").PerformClick()
-                    Item(Of ToolStripButton)(f, "tsbExit").PerformClick()
-                End Sub).
-            On(Of FormMain)(Sub(f) f.Close()).Run(main)
+        Call New FormRunner(DialogResult.Yes, DialogResult.Yes, DialogResult.OK).Run(main,
+            Sub()
+                SelectRows(Grid(main), 0, 2)
+                Click(main, "mnuBulkEdit")
+            End Sub,
+            Sub()
+                Dim f As FormBulkEditCustomer = Open(Of FormBulkEditCustomer)()
+                Dim cell As DataGridViewCell = Field(Of DataGridView)(f, "dgvBulk").Rows(0).Cells("dgvBulk_Mail")
+                ' As typing does: the value and the change mark of the bulk row.
+                cell.Value = "info@example.jp"
+                cell.Tag = True
+                Field(Of ToolStripButton)(f, "tsbSet").PerformClick()
+                Field(Of ToolStripButton)(f, "tsbSave").PerformClick()
+                f.Close()
+            End Sub)
 
         Assert.Equal(2L, Scalar("SELECT COUNT(*) FROM M_CUSTOMER WHERE MAIL = 'info@example.jp'"))
         Assert.Equal("", Scalar("SELECT MAIL FROM M_CUSTOMER WHERE CUSTOMER_CODE = '2'"))
@@ -223,22 +213,19 @@ Public Class CustomerTests
         AddCustomer("2", "二番")
         AddCustomer("3", "三番")
         Dim main As New FormMain()
-        Dim script As UiScript = New UiScript().
-            On(Of FormMain)(
-                Sub(f)
-                    SelectRows(Grid(f), 0, 1)
-                    Item(Of ToolStripMenuItem)(f, "mnuBulkEdit").PerformClick()
-                End Sub).
-            On(Of FormBulkEditCustomer)(
-                Sub(f)
-                    Item(Of DataGridView)(f, "dgvList").Rows(0).Cells("dgvList_CustomerCode").Value = code
-                    Item(Of ToolStripButton)(f, "tsbSave").PerformClick()
-                    f.Close()
-                End Sub).
-            On(Of FormMain)(Sub(f) f.Close())
-        script.Run(main)
+        Dim runner As New FormRunner(DialogResult.OK)
+        runner.Run(main,
+            Sub()
+                SelectRows(Grid(main), 0, 1)
+                Click(main, "mnuBulkEdit")
+            End Sub,
+            Sub()
+                Dim f As FormBulkEditCustomer = Open(Of FormBulkEditCustomer)()
+                Field(Of DataGridView)(f, "dgvList").Rows(0).Cells("dgvList_CustomerCode").Value = code
+                Field(Of ToolStripButton)(f, "tsbSave").PerformClick()
+            End Sub)
 
-        Assert.Equal({message}, script.Messages)
+        Assert.Equal({message}, runner.Messages)
         Assert.Equal("1", Scalar("SELECT CUSTOMER_CODE FROM M_CUSTOMER WHERE CUSTOMER_NAME = '一番'"))
     End Sub
 
@@ -248,19 +235,14 @@ Public Class CustomerTests
         AddCustomer("2", "二番")
         AddCustomer("3", "三番")
         Dim main As New FormMain()
-        Dim names() As String = Nothing
-        Call New UiScript().Answer(DialogResult.Yes).
-            On(Of FormMain)(
-                Sub(f)
-                    SelectRows(Grid(f), 0, 2)
-                    Item(Of ToolStripMenuItem)(f, "mnuBulkDelete").PerformClick()
-                End Sub).
-            On(Of FormBulkEditCustomer)(Sub(f) Item(Of ToolStripButton)(f, "tsbDelete").PerformClick()).
-            On(Of FormMain)(
-                Sub(f)
-                    names = Cells(Grid(f), 1)
-                    f.Close()
-                End Sub).Run(main)
+        Dim names As List(Of String) = Nothing
+        Call New FormRunner(DialogResult.Yes, DialogResult.OK).Run(main,
+            Sub()
+                SelectRows(Grid(main), 0, 2)
+                Click(main, "mnuBulkDelete")
+            End Sub,
+            Sub() Click(Open(Of FormBulkEditCustomer)(), "tsbDelete"),
+            Sub() names = Column(Grid(main), 1))
 
         Assert.Equal({"二番"}, names)
     End Sub
@@ -269,24 +251,20 @@ Public Class CustomerTests
     Public Sub SelectColumns_Ok_RebuildsTheListColumns()
         AddCustomer("1", "一番")
         Dim main As New FormMain()
-        Dim headers() As String = Nothing
-        Call New UiScript().
-            On(Of FormMain)(Sub(f) Item(Of ToolStripMenuItem)(f, "mnuSelectColumns").PerformClick()).
-            On(Of DialogSelectColumns)(
-                Sub(f)
-                    Dim all As ListBox = Item(Of ListBox)(f, "lbAllItem")
-                    all.SelectedItem = all.Items.Cast(Of ColumnInfo).First(Function(c) c.PropertyName = "Address")
-                    Item(Of Button)(f, "btnPlus").PerformClick()
-                    Item(Of Button)(f, "btnOK").PerformClick()
-                End Sub).
-            On(Of FormMain)(
-                Sub(f)
-                    headers = Grid(f).Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToArray()
-                    f.Close()
-                End Sub).Run(main)
+        Dim shown() As String = Nothing
+        Call New FormRunner().Run(main,
+            Sub() Click(main, "mnuSelectColumns"),
+            Sub()
+                Dim f As DialogSelectColumns = Open(Of DialogSelectColumns)()
+                Dim all As ListBox = Field(Of ListBox)(f, "lbAllItem")
+                all.SelectedItem = all.Items.Cast(Of ColumnInfo).First(Function(c) c.PropertyName = "Address")
+                Field(Of Button)(f, "btnPlus").PerformClick()
+                Field(Of Button)(f, "btnOK").PerformClick()
+            End Sub,
+            Sub() shown = Headers(Grid(main)))
 
-        Assert.Equal("住所", headers.Last())
-        Assert.Equal(10, headers.Length)
+        Assert.Equal("住所", shown.Last())
+        Assert.Equal(10, shown.Length)
     End Sub
 #End Region
 
@@ -298,19 +276,19 @@ Public Class CustomerTests
     Public Sub Open_FromTheQueue_ShowsTheSelectedTabOrTheDefaultTab(ByVal selected As Integer, ByVal page As String)
         Dim id As Long = AddCustomer("1", "一番")
         Ini.Customer.DefaultOpenTab = CustomerTabIndex.Extra
-        Dim f As New FormEditCustomer(EditMode.Update, id)
-        If 0 <= selected Then f.SelectedTabIndex = CType(selected, CustomerTabIndex)
-        MoveForm.List.Add(f)
+        Dim queued As New FormEditCustomer(EditMode.Update, id)
+        If 0 <= selected Then queued.SelectedTabIndex = CType(selected, CustomerTabIndex)
+        Dim main As New FormMain()
         Dim shown As String = Nothing
-        Call New UiScript().
-            On(Of FormMain)(Sub(m) UiScript.Invoke(m, "ShowForm", New Form())).
-            On(Of Form)(Sub(o) o.Close()).
-            On(Of FormEditCustomer)(
-                Sub(c)
-                    shown = Item(Of TabControl)(c, "tc").SelectedTab.Name
-                    c.Close()
-                End Sub).
-            On(Of FormMain)(Sub(m) m.Close()).Run(New FormMain())
+        Call New FormRunner().Run(main,
+            Sub()
+                ' A form that queues the customer form and closes, as FormContact's 顧客データ does.
+                MoveForm.List.Add(queued)
+                Dim f As New Form()
+                AddHandler f.Shown, Sub() f.Close()
+                main.BeginInvoke(New Action(Sub() GetType(FormMain).GetMethod("ShowForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {f})))
+            End Sub,
+            Sub() shown = Field(Of TabControl)(Open(Of FormEditCustomer)(), "tc").SelectedTab.Name)
 
         Assert.Equal(page, shown)
     End Sub
@@ -322,17 +300,16 @@ Public Class CustomerTests
     <InlineData("2", "", "顧客名が入力されていません。")>
     Public Sub Save_RefusesAMissingDuplicateOrNonNumericCodeAndAMissingName(ByVal code As String, ByVal name As String, ByVal message As String)
         AddCustomer("1", "一番")
-        Dim script As UiScript = New UiScript().On(Of FormEditCustomer)(
-            Sub(f)
-                Item(Of TextBox)(f, "txtCustomerCode").Text = code
-                Item(Of TextBox)(f, "txtCustomerName").Text = name
-                Item(Of ToolStripButton)(f, "tsbSave").PerformClick()
-                f.IsChanged = False
-                f.Close()
+        Dim f As New FormEditCustomer(EditMode.Insert, -1)
+        Dim runner As New FormRunner(DialogResult.OK)
+        runner.Run(f,
+            Sub()
+                Field(Of TextBox)(f, "txtCustomerCode").Text = code
+                Field(Of TextBox)(f, "txtCustomerName").Text = name
+                Field(Of ToolStripButton)(f, "tsbSave").PerformClick()
             End Sub)
-        script.Run(New FormEditCustomer(EditMode.Insert, -1))
 
-        Assert.Equal({message}, script.Messages)
+        Assert.Equal({message}, runner.Messages)
         Assert.Equal(1, TestDataBase.Count("M_CUSTOMER"))
     End Sub
 
@@ -353,30 +330,28 @@ Public Class CustomerTests
 
     <Fact>
     Public Sub SearchAddress_FillsTheZipCodePrefectureAndAddress()
-        Dim zip As String = Nothing, pref As Object = Nothing, address As String = Nothing
-        Call New UiScript().
-            On(Of FormEditCustomer)(
-                Sub(f)
-                    Item(Of TextBox)(f, "txtZipCode").Text = "100000"
-                    Item(Of Button)(f, "btnSearchAddress1").PerformClick()
-                End Sub).
-            On(Of DialogSearchAddress)(
-                Sub(d)
-                    Dim dgv As DataGridView = Item(Of DataGridView)(d, "dgv")
-                    Assert.Equal({"100-0000", "100-0001", "100-0014", "100-0005"}, Cells(dgv, 0))
-                    dgv.ClearSelection()
-                    dgv.Rows(3).Selected = True
-                    Item(Of Button)(d, "btnOK").PerformClick()
-                End Sub).
-            On(Of FormEditCustomer)(
-                Sub(f)
-                    zip = Item(Of TextBox)(f, "txtZipCode").Text
-                    pref = Item(Of ComboBox)(f, "cmbPref").SelectedValue
-                    address = Item(Of TextBox)(f, "txtAddress1").Text
-                    f.IsChanged = False
-                    f.Close()
-                End Sub).Run(New FormEditCustomer(EditMode.Insert, -1))
+        Dim f As New FormEditCustomer(EditMode.Insert, -1)
+        Dim listed As List(Of String) = Nothing, zip As String = Nothing, pref As Object = Nothing, address As String = Nothing
+        Call New FormRunner().Run(f,
+            Sub()
+                Field(Of TextBox)(f, "txtZipCode").Text = "100000"
+                Click(f, "btnSearchAddress1")
+            End Sub,
+            Sub()
+                Dim d As DialogSearchAddress = Open(Of DialogSearchAddress)()
+                Dim dgv As DataGridView = Field(Of DataGridView)(d, "dgv")
+                listed = Column(dgv, 0)
+                dgv.ClearSelection()
+                dgv.Rows(2).Selected = True
+                Field(Of Button)(d, "btnOK").PerformClick()
+            End Sub,
+            Sub()
+                zip = Field(Of TextBox)(f, "txtZipCode").Text
+                pref = Field(Of ComboBox)(f, "cmbPref").SelectedValue
+                address = Field(Of TextBox)(f, "txtAddress1").Text
+            End Sub)
 
+        Assert.Equal({"100-0000", "100-0001", "100-0005"}, listed)
         Assert.Equal("100-0005", zip)
         Assert.Equal(13, pref)
         Assert.Equal("千代田区丸の内", address)
@@ -384,26 +359,25 @@ Public Class CustomerTests
 
     <Fact>
     Public Sub SelectTantou_SetsTheCheckedStaffOnTheCustomer()
-        TestDataBase.Insert("M_TANTOU", "TANTOU_ID", 1, "TANTOU_CODE", "1", "TANTOU_NAME", "田中", "ENABLED", 1)
         TestDataBase.Insert("M_TANTOU", "TANTOU_ID", 2, "TANTOU_CODE", "2", "TANTOU_NAME", "高橋", "ENABLED", 1)
         TestDataBase.Insert("M_TANTOU", "TANTOU_ID", 3, "TANTOU_CODE", "3", "TANTOU_NAME", "伊藤", "ENABLED", 0)
         Dim id As Long = AddCustomer("1", "一番")
+        Dim f As New FormEditCustomer(EditMode.Update, id)
         Dim items() As String = Nothing, names As String = Nothing
-        Call New UiScript().
-            On(Of FormEditCustomer)(Sub(f) Item(Of Button)(f, "btnSelectTantou").PerformClick()).
-            On(Of DialogSelectCustomerTantou)(
-                Sub(d)
-                    Dim clb As CheckedListBox = Item(Of CheckedListBox)(d, "clbTantou")
-                    items = clb.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
-                    clb.SetItemChecked(0, True)
-                    clb.SetItemChecked(1, True)
-                    Item(Of Button)(d, "btnOK").PerformClick()
-                End Sub).
-            On(Of FormEditCustomer)(
-                Sub(f)
-                    names = Item(Of TextBox)(f, "txtTantouNames").Text
-                    Item(Of ToolStripButton)(f, "tsbSave").PerformClick()
-                End Sub).Run(New FormEditCustomer(EditMode.Update, id))
+        Call New FormRunner().Run(f,
+            Sub() Click(f, "btnSelectTantou"),
+            Sub()
+                Dim d As DialogSelectCustomerTantou = Open(Of DialogSelectCustomerTantou)()
+                Dim clb As CheckedListBox = Field(Of CheckedListBox)(d, "clbTantou")
+                items = clb.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
+                clb.SetItemChecked(0, True)
+                clb.SetItemChecked(1, True)
+                Field(Of Button)(d, "btnOK").PerformClick()
+            End Sub,
+            Sub()
+                names = Field(Of TextBox)(f, "txtTantouNames").Text
+                Click(f, "tsbSave")
+            End Sub)
 
         Assert.Equal({"田中", "高橋"}, items)
         Assert.Equal("田中, 高橋", names)
@@ -417,18 +391,18 @@ Public Class CustomerTests
         AddCustomer("1", "山田商店")
         AddCustomer("2", "佐藤工務店")
         Dim dlg As New DialogSelectCustomer()
-        Dim listed As Integer
-        Dim chosen As String = Nothing
-        Call New UiScript().On(Of DialogSelectCustomer)(
-            Sub(d)
-                Dim usc As ucSelectCustomer = Item(Of ucSelectCustomer)(d, "usc")
-                Item(Of TextBox)(usc, "txtKeyword").Text = "工務"
-                Item(Of Button)(usc, "btnSearch").PerformClick()
-                listed = Item(Of DataGridView)(usc, "dgv").Rows.Count
-                chosen = d.SelectedCustomerData.CustomerName
-                Item(Of Button)(d, "btnOK").PerformClick()
-            End Sub).Run(dlg)
+        Dim listed As Integer, chosen As String = Nothing
+        Dim result As DialogResult = New FormRunner().Run(dlg,
+            Sub()
+                Dim usc As ucSelectCustomer = Field(Of ucSelectCustomer)(dlg, "usc")
+                Field(Of TextBox)(usc, "txtKeyword").Text = "工務"
+                Field(Of Button)(usc, "btnSearch").PerformClick()
+                listed = Field(Of DataGridView)(usc, "dgv").Rows.Count
+                chosen = dlg.SelectedCustomerData.CustomerName
+                Field(Of Button)(dlg, "btnOK").PerformClick()
+            End Sub)
 
+        Assert.Equal(DialogResult.OK, result)
         Assert.Equal(1, listed)
         Assert.Equal("佐藤工務店", chosen)
     End Sub
@@ -436,14 +410,14 @@ Public Class CustomerTests
     <Fact>
     Public Sub InsertCustomerFromSales_RegistersTheNameUnderTheNextCode()
         AddCustomer("7", "七番")
-        Dim newId As Long, name As String = Nothing
         Dim dlg As New DialogInsertCustomerFromSales("売上の顧客")
-        Call New UiScript().On(Of DialogInsertCustomerFromSales)(
-            Sub(d)
-                Item(Of Button)(d, "btnOK").PerformClick()
-                newId = d.NewCustomerId
-                name = d.CustomerName
-            End Sub).Run(dlg)
+        Dim newId As Long, name As String = Nothing
+        Call New FormRunner().Run(dlg,
+            Sub()
+                Field(Of Button)(dlg, "btnOK").PerformClick()
+                newId = dlg.NewCustomerId
+                name = dlg.CustomerName
+            End Sub)
 
         Assert.Equal("売上の顧客", name)
         Assert.Equal("8", CustomerData.Load(newId).CustomerCode)

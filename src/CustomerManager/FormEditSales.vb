@@ -93,7 +93,7 @@ Partial Public Class FormEditSales
         Dim current_customer_name As String
 
         ' 担当コンボボックス初期化
-        InitTantouComboBox(Me.cmbTantou, "")
+        Master.InitTantouComboBox(Me.cmbTantou, "")
 
         ' 権限なしユーザーは現在のユーザーIDに変更
         If User.Current.IsAdmin = False Then
@@ -1290,7 +1290,7 @@ Partial Public Class FormEditSales
         Me.dgv.AllowUserToAddRows = False
 
         ' DBアクセス
-        Using db As New MDBAssist(MDBAssist.OpenMode.Writing)
+        Using db As New MDBAssist(MDBAssist.OpenMode.Transaction)
             ' 売上ID
             Dim lastId As Long = -1
             ' 日付取得
@@ -1451,7 +1451,7 @@ Partial Public Class FormEditSales
         search_data("SALES_ID") = SalesId
 
         ' オープン
-        Using db As MDBAssist = New MDBAssist(MDBAssist.OpenMode.Writing)
+        Using db As MDBAssist = New MDBAssist(MDBAssist.OpenMode.Transaction)
             ' 削除
             db.DeleteData("T_SALES", search_data, True, False)
             db.DeleteData("T_SALES_DETAIL", search_data, True, False)
