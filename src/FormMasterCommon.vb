@@ -86,6 +86,10 @@ Public Class FormMasterCommon
         End Using
 
         bs.DataSource = blist
+        ' Mono fills the cells from BindData only when the grid itself binds, and the grid bound bs
+        ' while it was still empty: binding it again fills the cells.
+        dgv.DataSource = Nothing
+        dgv.DataSource = bs
 
         '該当行を反転する
         For Each dgRow As DataGridViewRow In dgv.Rows

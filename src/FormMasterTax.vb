@@ -379,6 +379,12 @@ Public Class FormMasterTax
         If e.ColumnIndex < 0 Then
             Exit Sub
         End If
+        ' Mono ends the edit of the new row before the typed value reaches the cell and adds the row
+        ' after: the handler runs again once the row is there.
+        If dgv.Rows(e.RowIndex).IsNewRow Then
+            BeginInvoke(New Action(Sub() If Not dgv.Rows(e.RowIndex).IsNewRow Then dgv_CellEndEdit(sender, e)))
+            Exit Sub
+        End If
 
         Dim strDate As String
         Dim strMsg As String

@@ -42,7 +42,9 @@ Friend Class FormRunner
             End Sub
         AddHandler stepTimer.Tick,
             Sub()
-                If MessageBoxes().Count > 0 Then Return
+                ' A box answered in this same pass of the timers is still open: the code that showed it
+                ' goes on only once it has closed.
+                If Application.OpenForms.Cast(Of Form).Any(Function(o) o.GetType().Name = "MessageBoxForm") Then Return
                 stepTimer.Stop()
                 If i < steps.Length Then
                     i += 1
@@ -89,7 +91,7 @@ Friend Class FormRunner
     End Sub
 
     ''' <summary>Types text into a grid cell as the user does: the cell becomes current, is edited and left.</summary>
-    Public Shared Sub Type(ByVal dgv As DataGridView, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
+    Public Shared Sub TypeCell(ByVal dgv As DataGridView, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
         dgv.Focus()
         dgv.CurrentCell = dgv(column, row)
         dgv.BeginEdit(True)

@@ -1,6 +1,6 @@
 Imports Dsr.DB
 Imports TelreLin
-Imports TelreLin.FormRunner
+Imports TelreLin.Tests.FormRunner
 
 ''' <summary>
 ''' The master screens of the main window's マスター menu, each through its own code on a new database,
@@ -167,8 +167,8 @@ Public Class MasterTests
         Dim runner As New FormRunner(DialogResult.No, DialogResult.Yes)
         runner.Run(form,
             Sub()
-                Type(dgv, 0, 2, start.ToString("yyyyMMdd"))
-                Type(dgv, 0, 3, "12")
+                TypeCell(dgv, 0, 2, start.ToString("yyyyMMdd"))
+                TypeCell(dgv, 0, 3, "12")
                 dgv(4, 0).Value = 3
             End Sub,
             Sub() Click(form, "tsbSave"),
@@ -325,15 +325,15 @@ Public Class MasterTests
         Dim runner As New FormRunner(DialogResult.OK)
         runner.Run(form,
             Sub()
-                Type(dgv, 1, 1, "P1")
-                Type(dgv, 1, 2, "りんご")
-                Type(dgv, 1, 4, "1,200")
-                Type(dgv, 1, 5, "800")
+                TypeCell(dgv, 1, 1, "P1")
+                TypeCell(dgv, 1, 2, "りんご")
+                TypeCell(dgv, 1, 4, "1,200")
+                TypeCell(dgv, 1, 5, "800")
                 dgv(6, 1).Value = 1
                 Click(form, "tsbSave")
             End Sub,
             Sub()
-                Type(dgv, 1, 1, "A2")
+                TypeCell(dgv, 1, 1, "A2")
                 Click(form, "tsbSave")
             End Sub)
 
