@@ -1,6 +1,6 @@
 Imports TelreLin.Utility
 
-''' <summary>The program's start: the settings, the database, then the main window.</summary>
+''' <summary>The program's start: the settings, the database, the login, then the main window and the update check.</summary>
 Public Module Program
 
     <STAThread()>
@@ -23,12 +23,14 @@ Public Module Program
         End If
 
         MySetting.MainForm = New FormMain()
+        AddHandler MySetting.MainForm.Shown, Sub() CheckUpdateOnStart(MySetting.MainForm)
         Application.Run(MySetting.MainForm)
     End Sub
 
     ''' <summary>
     ''' Opens the database at Ini.Basic.DataBasePath, creating it from the schema when the file does not
-    ''' exist, and loads the holidays. False when the program must end.
+    ''' exist, loads the holidays and asks the database's start-up password (M_INFO) when it has one.
+    ''' False when the program must end.
     ''' </summary>
     Public Function OpenDataBase() As Boolean
         If System.IO.File.Exists(Ini.Basic.DataBasePath) Then
@@ -37,7 +39,24 @@ Public Module Program
             Return False
         End If
         Holiday.Reload()
+
+        DialogConfirmPassword.ReloadPassword()
+        Using dlg As New DialogConfirmPassword()
+            If dlg.HasPassword AndAlso dlg.ShowDialog() <> DialogResult.OK Then Return False
+        End Using
         Return True
     End Function
+
+    ''' <summary>
+    ''' 起動時のアップデートチェック（Ini.Basic.AutoVersionCheck）：新しいバージョンがあるときだけ知らせ、
+    ''' 失敗は知らせない
+    ''' </summary>
+    Public Sub CheckUpdateOnStart(ByVal owner As Form)
+        If Not Ini.Basic.AutoVersionCheck Then Return
+        If ComUpdate.CheckUpdate <> ComUpdate.CheckUpdateResult.Update Then Return
+        Using u As New DialogUpdateConfirm(ComUpdate.DownLoadUrl)
+            u.ShowDialog(owner)
+        End Using
+    End Sub
 
 End Module
