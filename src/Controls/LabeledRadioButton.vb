@@ -20,6 +20,9 @@ Public Class LabeledRadioButton
                                             .WrapContents = False, .Margin = New Padding(0)}
         flp.Controls.AddRange(New Control() {lblItem, rdoValue1, rdoValue2})
         Controls.Add(flp)
+        ' No margin of its own: under Mono's taller fonts the seven weekday rows of DialogOption then
+        ' still fit their group box one above the other.
+        Margin = New Padding(0)
     End Sub
 
     Public Property ItemName As String
