@@ -62,7 +62,7 @@ Partial Class DialogSelectContactPrintType
         Me.rdoOld.Location = New System.Drawing.Point(16, 46)
         Me.rdoOld.Name = "rdoOld"
         Me.rdoOld.TabIndex = 1
-        Me.rdoOld.Text = "一覧型（A4縦：内容1件を1行とする表）"
+        Me.rdoOld.Text = "一覧型（A4横：内容1件を1行とする表）"
         Me.rdoOld.UseVisualStyleBackColor = True
         '
         'btnOK

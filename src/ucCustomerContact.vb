@@ -223,7 +223,7 @@ Public Class ucCustomerContact
 
                     Dim is_first As Boolean = True
                     Dim idx As Integer = 0
-                    Dim tantou_names As String() = Master.GetTantouNames(mdb2, writer_id)
+                    Dim tantou_names As String() = DataBase.Master.GetTantouNames(mdb2, writer_id)
                     Dim tantou_name As String = String.Join(", ", tantou_names)
 
                     ' Only STATUS = 1 counts as done. NULL and any other value show as not done.
@@ -264,13 +264,13 @@ Public Class ucCustomerContact
                                    "</table>" & _
                                    "</div>" & _
                                    "<div class=""w1"">", _
-                                           ToHtmlEncode(customer_name), _
-                                           ToHtmlEncode(official_name), _
-                                           ToHtmlEncode(action_title), _
-                                           ToHtmlEncode(contact_folder_name), _
-                                           ToHtmlEncode(tantou_name), _
-                                           ToHtmlEncode(limit_date), _
-                                           ToHtmlEncode(If(action_status, "済", "未")))
+                                           Format.ToHtmlEncode(customer_name), _
+                                           Format.ToHtmlEncode(official_name), _
+                                           Format.ToHtmlEncode(action_title), _
+                                           Format.ToHtmlEncode(contact_folder_name), _
+                                           Format.ToHtmlEncode(tantou_name), _
+                                           Format.ToHtmlEncode(limit_date), _
+                                           Format.ToHtmlEncode(If(action_status, "済", "未")))
                     Dim sql As String
                     sql = "SELECT * FROM {0} T1 LEFT OUTER JOIN {1} T2 ON T1.WRITER_ID = T2.TANTOU_ID WHERE CONTACT_ID = {2} ORDER BY SDATE DESC"
                     sql = String.Format(sql, "T_CONTACT_BODY", "M_TANTOU", contact_id)
@@ -380,7 +380,7 @@ Public Class ucCustomerContact
         ' edited value is read instead.
         Dim istatus As Boolean = dgv.Rows(e.RowIndex).Cells(Me.colContactStatus.Index).GetEditedFormattedValue(e.RowIndex, DataGridViewDataErrorContexts.Display)
 
-        Update.SetContactStatus(contact_id, istatus)
+        Utility.Update.SetContactStatus(contact_id, istatus)
     End Sub
 
     Private Sub dgv_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv.CellDoubleClick
@@ -519,7 +519,7 @@ Public Class ucCustomerContact
         isDropped = True
 
         '書き込み権限がなければ操作禁止
-        If CheckWritePermission(True) = False Then
+        If DataBase.CheckWritePermission(True) = False Then
             Exit Sub
         End If
 

@@ -27,4 +27,21 @@ Public Class DataGridViewMouseDownEx
         MyBase.OnMouseDown(e)
     End Sub
 
+    ''' <summary>
+    ''' Drags as Control.DoDragDrop does, and returns after the target has handled the drop, as on
+    ''' Windows: Mono returns when the button is released and delivers the drop after that, so the
+    ''' caller would look at the drop's result before it happened.
+    ''' </summary>
+    Public Shadows Function DoDragDrop(ByVal data As Object, ByVal allowedEffects As DragDropEffects) As DragDropEffects
+        Dim result As DragDropEffects = MyBase.DoDragDrop(data, allowedEffects)
+        If result <> DragDropEffects.None Then
+            Dim until As Date = Now.AddMilliseconds(300)
+            Do
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            Loop While Now < until
+        End If
+        Return result
+    End Function
+
 End Class

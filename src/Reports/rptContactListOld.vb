@@ -1,7 +1,7 @@
 Imports System.Drawing.Printing
 
 ''' <summary>
-''' 対応履歴の印刷（一覧型、A4縦）：内容1件を1行とする表（対応日時・顧客名・ご担当・対応分類・概要・
+''' 対応履歴の印刷（一覧型、A4横）：内容1件を1行とする表（対応日時・顧客名・ご担当・対応分類・概要・
 ''' 内容・担当者・記録者・完了状態）。見出し行はページごとに繰り返す。
 ''' </summary>
 Public Class rptContactListOld
@@ -18,12 +18,12 @@ Public Class rptContactListOld
 
     Private Shared ReadOnly Headers As String() = {"対応日時", "顧客名", "ご担当", "対応分類", "概要", "内容", "担当者", "記録者", "状態"}
     ''' <summary>The columns' shares of the width.</summary>
-    Private Shared ReadOnly Widths As Single() = {11, 12, 9, 8, 13, 31, 8, 8, 5}
+    Private Shared ReadOnly Widths As Single() = {12, 13, 9, 9, 14, 31, 9, 8, 5}
 
     Private ReadOnly datas As List(Of PrintData)
     Private ReadOnly fontTitle As New Font("MS UI Gothic", 14, FontStyle.Bold)
-    Private ReadOnly fontHead As New Font("MS UI Gothic", 8, FontStyle.Bold)
-    Private ReadOnly fontText As New Font("MS UI Gothic", 8)
+    Private ReadOnly fontHead As New Font("MS UI Gothic", 9, FontStyle.Bold)
+    Private ReadOnly fontText As New Font("MS UI Gothic", 9)
     Private ReadOnly fontSmall As New Font("MS UI Gothic", 8)
     Private rowIndex As Integer
     Private pageNo As Integer
@@ -32,6 +32,7 @@ Public Class rptContactListOld
     Public Sub New(ByVal datas As List(Of PrintData))
         Me.datas = datas
         Me.DocumentName = "対応履歴一覧"
+        Me.DefaultPageSettings.Landscape = True
         Me.DefaultPageSettings.Margins = New Margins(40, 40, 40, 40)
     End Sub
 
@@ -79,22 +80,28 @@ Public Class rptContactListOld
         e.HasMorePages = rowIndex < datas.Count
     End Sub
 
+    ''' <summary>Each cell broken into the lines that fit its column.</summary>
+    Private Shared Function CellLines(ByVal g As Graphics, ByVal cells As String(), ByVal font As Font, ByVal lefts As Single()) As List(Of String)()
+        Return cells.Select(Function(c, i) rptContactListPortrait.WrapLines(g, c, font, lefts(i + 1) - lefts(i) - 4)).ToArray()
+    End Function
+
     Private Shared Function RowHeight(ByVal g As Graphics, ByVal cells As String(), ByVal font As Font, ByVal lefts As Single()) As Single
-        Dim h As Single = font.GetHeight(g)
-        For i As Integer = 0 To cells.Length - 1
-            h = Math.Max(h, g.MeasureString(cells(i), font, CInt(lefts(i + 1) - lefts(i) - 4)).Height)
-        Next
-        Return h + 4
+        Return CellLines(g, cells, font, lefts).Max(Function(l) l.Count) * font.GetHeight(g) + 4
     End Function
 
     ''' <summary>Draws one row of cells with its grid lines and returns the y under it.</summary>
     Private Shared Function DrawRow(ByVal g As Graphics, ByVal cells As String(), ByVal font As Font, ByVal lefts As Single(),
                                     ByVal y As Single, ByVal bottom As Single, ByVal shaded As Boolean) As Single
-        Dim h As Single = Math.Min(RowHeight(g, cells, font, lefts), bottom - y)
+        Dim lines As List(Of String)() = CellLines(g, cells, font, lefts)
+        Dim lh As Single = font.GetHeight(g)
+        Dim h As Single = Math.Min(lines.Max(Function(l) l.Count) * lh + 4, bottom - y)
         Dim right As Single = lefts(lefts.Length - 1)
         If shaded Then g.FillRectangle(Brushes.Gainsboro, lefts(0), y, right - lefts(0), h)
         For i As Integer = 0 To cells.Length - 1
-            g.DrawString(cells(i), font, Brushes.Black, New RectangleF(lefts(i) + 2, y + 2, lefts(i + 1) - lefts(i) - 4, h - 4))
+            For n As Integer = 0 To lines(i).Count - 1
+                If y + 2 + (n + 1) * lh > y + h Then Exit For
+                g.DrawString(lines(i)(n), font, Brushes.Black, lefts(i) + 2, y + 2 + n * lh)
+            Next
             g.DrawRectangle(Pens.Gray, lefts(i), y, lefts(i + 1) - lefts(i), h)
         Next
         Return y + h

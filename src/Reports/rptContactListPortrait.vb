@@ -50,6 +50,8 @@ Public Class rptContactListPortrait
         Public Indent As Single
         Public Shaded As Boolean
         Public SpaceBefore As Single
+        ''' <summary>The text broken into the lines that fit the width, when it is first printed.</summary>
+        Public Lines As List(Of String)
     End Class
 
     Private ReadOnly datas As List(Of PrintData)
@@ -59,6 +61,7 @@ Public Class rptContactListPortrait
     Private ReadOnly fontSmall As New Font("MS UI Gothic", 8)
     Private blocks As List(Of Block)
     Private blockIndex As Integer
+    Private lineIndex As Integer
     Private pageNo As Integer
     Private printed As Date
 
@@ -86,6 +89,7 @@ Public Class rptContactListPortrait
             blocks.Add(New Block With {.Text = d.Detail.Replace(vbCrLf, vbLf), .Font = fontText, .Indent = 20})
         Next
         blockIndex = 0
+        lineIndex = 0
         pageNo = 0
         printed = Now
         MyBase.OnBeginPrint(e)
@@ -108,29 +112,59 @@ Public Class rptContactListPortrait
 
         While blockIndex < blocks.Count
             Dim b As Block = blocks(blockIndex)
-            If y > pageTop Then y += b.SpaceBefore
-            Dim width As Single = area.Width - b.Indent
-            Dim fitted As Integer, lines As Integer
-            Dim size As SizeF = g.MeasureString(b.Text, b.Font, New SizeF(width, Math.Max(0, bottom - y)), StringFormat.GenericDefault, fitted, lines)
-            If fitted < b.Text.Length AndAlso (fitted = 0 OrElse b.Shaded) AndAlso y > pageTop Then Exit While
-
-            ' A block longer than what is left of the page is printed up to there and goes on on the next.
-            Dim part As String = If(fitted > 0, b.Text.Substring(0, fitted), b.Text)
-            Dim rect As New RectangleF(area.Left + b.Indent, y, width, If(fitted > 0, size.Height, bottom - y))
-            If b.Shaded Then g.FillRectangle(Brushes.Gainsboro, area.Left, y, area.Width, rect.Height)
-            g.DrawString(part, b.Font, Brushes.Black, rect)
-            y += rect.Height
-            If 0 < fitted AndAlso fitted < b.Text.Length Then
-                b.Text = b.Text.Substring(fitted)
-                Exit While
+            If b.Lines Is Nothing Then b.Lines = WrapLines(g, b.Text, b.Font, area.Width - b.Indent)
+            Dim h As Single = b.Font.GetHeight(g)
+            If lineIndex = 0 AndAlso y > pageTop Then
+                y += b.SpaceBefore
+                ' A header line is not split over two pages.
+                If b.Shaded AndAlso y + h * b.Lines.Count > bottom Then Exit While
             End If
+
+            ' A long text goes on on the next page, line by line.
+            While lineIndex < b.Lines.Count AndAlso (y + h <= bottom OrElse y = pageTop)
+                If b.Shaded Then g.FillRectangle(Brushes.Gainsboro, area.Left, y, area.Width, h)
+                g.DrawString(b.Lines(lineIndex), b.Font, Brushes.Black, area.Left + b.Indent, y)
+                y += h
+                lineIndex += 1
+            End While
+            If lineIndex < b.Lines.Count Then Exit While
             blockIndex += 1
+            lineIndex = 0
         End While
 
         Dim pageText As String = pageNo & " ページ"
         g.DrawString(pageText, fontSmall, Brushes.Black, area.Left + (area.Width - g.MeasureString(pageText, fontSmall).Width) / 2, area.Bottom - fontSmall.GetHeight(g))
         e.HasMorePages = blockIndex < blocks.Count
     End Sub
+
+    ''' <summary>
+    ''' The text broken into lines no wider than width (at its line breaks, and wherever a line is full).
+    ''' Each line is drawn at a point: Mono's printing draws no text laid out in a rectangle, and its
+    ''' count of the characters that fit a rectangle is not reliable.
+    ''' </summary>
+    Friend Shared Function WrapLines(ByVal g As Graphics, ByVal text As String, ByVal font As Font, ByVal width As Single) As List(Of String)
+        Dim lines As New List(Of String)
+        For Each paragraph As String In text.Replace(vbCrLf, vbLf).Split(CChar(vbLf))
+            Dim rest As String = paragraph
+            Do
+                Dim n As Integer = FitCount(g, rest, font, width)
+                lines.Add(rest.Substring(0, n).TrimEnd())
+                rest = rest.Substring(n)
+            Loop While rest <> ""
+        Next
+        Return lines
+    End Function
+
+    ''' <summary>How many characters of text fit in width (at least one).</summary>
+    Private Shared Function FitCount(ByVal g As Graphics, ByVal text As String, ByVal font As Font, ByVal width As Single) As Integer
+        If g.MeasureString(text, font).Width <= width Then Return text.Length
+        Dim low As Integer = 1, high As Integer = text.Length
+        While low < high
+            Dim middle As Integer = (low + high + 1) \ 2
+            If g.MeasureString(text.Substring(0, middle), font).Width <= width Then low = middle Else high = middle - 1
+        End While
+        Return low
+    End Function
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing Then

@@ -4,9 +4,17 @@ Imports System.Drawing.Printing
 
 Namespace ComPrintLibrary
 
-    ''' <summary>印刷プレビュー：帳票をページ単位で表示し、印刷ボタンでプリンタへ送る</summary>
+    ''' <summary>
+    ''' 印刷プレビュー：帳票のページを PrintPreviewControl に表示し、印刷ボタンでプリンタへ送る。
+    ''' The report is drawn once, page by page, onto images of its page size; the preview and the printer
+    ''' get those images. On Mono the preview's own rendering cuts landscape pages, and the printer's
+    ''' graphics draws text at another size than it measures it.
+    ''' </summary>
     Public Class DialogPrint
         Inherits Form
+
+        ''' <summary>Pixels of the page images per 1/100 inch of the page.</summary>
+        Private Const Scale As Integer = 2
 
         Private ReadOnly report As PrintDocument
         Private ReadOnly preview As New PrintPreviewControl()
@@ -17,7 +25,8 @@ Namespace ComPrintLibrary
         Private ReadOnly tslPage As New ToolStripLabel()
         Private ReadOnly tscZoom As New ToolStripComboBox()
         Private ReadOnly tsbExit As New ToolStripButton("閉じる(&X)")
-        Private pageCount As Integer
+        Private pages As New List(Of Image)
+        Private pageSize As Size
 
         ''' <summary>
         ''' title: the window's caption; report: the document to show. Every caller passes False as the
@@ -26,7 +35,7 @@ Namespace ComPrintLibrary
         Public Sub New(ByVal title As String, ByVal report As PrintDocument, ByVal flag As Boolean)
             Me.report = report
             Me.Text = title
-            Me.Size = New Size(900, 760)
+            Me.Size = New Size(880, 700)
             Me.StartPosition = FormStartPosition.CenterParent
             Me.ShowInTaskbar = False
             Me.KeyPreview = True
@@ -39,7 +48,6 @@ Namespace ComPrintLibrary
                                                         New ToolStripSeparator(), tscZoom, tsbExit})
             preview.Dock = DockStyle.Fill
             preview.AutoZoom = True
-            preview.Document = report
             Controls.Add(preview)
             Controls.Add(tsMenu)
 
@@ -51,16 +59,14 @@ Namespace ComPrintLibrary
         End Sub
 
         Protected Overrides Sub OnLoad(ByVal e As EventArgs)
-            ' The pages are counted once through a preview controller, so that paging stops at the last.
-            Dim controller As New PreviewPrintController()
             Dim previous As PrintController = report.PrintController
-            report.PrintController = controller
+            report.PrintController = New PageImageController(Me)
             report.Print()
             report.PrintController = previous
-            pageCount = controller.GetPreviewPageInfo().Length
-            For Each p As PreviewPageInfo In controller.GetPreviewPageInfo()
-                p.Image.Dispose()
-            Next
+
+            Dim view As PrintDocument = PagesDocument(False)
+            view.DefaultPageSettings.PaperSize = New PaperSize("Page", pageSize.Width, pageSize.Height)
+            preview.Document = view
             ShowPage(0)
             MyBase.OnLoad(e)
         End Sub
@@ -72,12 +78,36 @@ Namespace ComPrintLibrary
             MyBase.OnKeyDown(e)
         End Sub
 
+        Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
+            For Each p As Image In pages
+                p.Dispose()
+            Next
+            MyBase.OnFormClosed(e)
+        End Sub
+
+        ''' <summary>A document whose pages are the report's page images, each filling its page.</summary>
+        Private Function PagesDocument(ByVal landscape As Boolean) As PrintDocument
+            Dim doc As New PrintDocument()
+            doc.DocumentName = report.DocumentName
+            doc.DefaultPageSettings.Landscape = landscape
+            doc.DefaultPageSettings.Margins = New Margins(0, 0, 0, 0)
+            Dim i As Integer = 0
+            AddHandler doc.BeginPrint, Sub() i = 0
+            AddHandler doc.PrintPage,
+                Sub(s As Object, ev As PrintPageEventArgs)
+                    If i < pages.Count Then ev.Graphics.DrawImage(pages(i), ev.PageBounds)
+                    i += 1
+                    ev.HasMorePages = i < pages.Count
+                End Sub
+            Return doc
+        End Function
+
         Private Sub ShowPage(ByVal index As Integer)
-            index = Math.Max(0, Math.Min(index, pageCount - 1))
+            index = Math.Max(0, Math.Min(index, pages.Count - 1))
             preview.StartPage = index
-            tslPage.Text = String.Format("{0} / {1} ページ", index + 1, pageCount)
+            tslPage.Text = String.Format("{0} / {1} ページ", index + 1, pages.Count)
             tsbPrev.Enabled = 0 < index
-            tsbNext.Enabled = index < pageCount - 1
+            tsbNext.Enabled = index < pages.Count - 1
         End Sub
 
         Private Sub tscZoom_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
@@ -90,17 +120,49 @@ Namespace ComPrintLibrary
         End Sub
 
         Private Sub tsbPrint_Click(ByVal sender As Object, ByVal e As EventArgs)
-            Using dlg As New PrintDialog()
-                dlg.Document = report
+            Using doc As PrintDocument = PagesDocument(pageSize.Width > pageSize.Height), dlg As New PrintDialog()
+                dlg.Document = doc
                 dlg.UseEXDialog = True
                 If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
                 Try
-                    report.Print()
+                    doc.Print()
                 Catch ex As Exception
                     MsgBox("印刷できませんでした。" & vbLf & vbLf & ex.Message, MsgBoxStyle.Exclamation, Text)
                 End Try
             End Using
         End Sub
+
+        ''' <summary>Draws each page of the report on an image of the page's size (turned for landscape).</summary>
+        Private Class PageImageController
+            Inherits PrintController
+
+            Private ReadOnly owner As DialogPrint
+            Private g As Graphics
+
+            Public Sub New(ByVal owner As DialogPrint)
+                Me.owner = owner
+            End Sub
+
+            Public Overrides Function OnStartPage(ByVal document As PrintDocument, ByVal e As PrintPageEventArgs) As Graphics
+                ' Mono gives a landscape page the paper's upright bounds (its margin bounds are turned).
+                Dim size As Size = e.PageBounds.Size
+                If e.PageSettings.Landscape AndAlso size.Width < size.Height Then size = New Size(size.Height, size.Width)
+                owner.pageSize = size
+                Dim image As New Bitmap(size.Width * Scale, size.Height * Scale)
+                image.SetResolution(100, 100)
+                owner.pages.Add(image)
+                g = Graphics.FromImage(image)
+                g.Clear(Color.White)
+                g.ScaleTransform(Scale, Scale)
+                g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
+                Return g
+            End Function
+
+            Public Overrides Sub OnEndPage(ByVal document As PrintDocument, ByVal e As PrintPageEventArgs)
+                g.Dispose()
+                MyBase.OnEndPage(document, e)
+            End Sub
+        End Class
 
     End Class
 
