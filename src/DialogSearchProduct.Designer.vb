@@ -92,7 +92,7 @@ Partial Class DialogSearchProduct
         Me.lblCount.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.lblCount.Location = New System.Drawing.Point(420, 44)
         Me.lblCount.Name = "lblCount"
-        Me.lblCount.Size = New System.Drawing.Size(152, 12)
+        Me.lblCount.Size = New System.Drawing.Size(152, 18)
         Me.lblCount.TabIndex = 4
         Me.lblCount.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
@@ -113,7 +113,7 @@ Partial Class DialogSearchProduct
         Me.dgv.RowHeadersVisible = False
         Me.dgv.RowTemplate.Height = 21
         Me.dgv.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.dgv.Size = New System.Drawing.Size(560, 340)
+        Me.dgv.Size = New System.Drawing.Size(560, 338)
         Me.dgv.TabIndex = 5
         '
         'colProductId
@@ -171,9 +171,9 @@ Partial Class DialogSearchProduct
         '
         Me.Label2.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Label2.Location = New System.Drawing.Point(12, 414)
+        Me.Label2.Location = New System.Drawing.Point(12, 412)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(560, 14)
+        Me.Label2.Size = New System.Drawing.Size(560, 18)
         Me.Label2.TabIndex = 6
         Me.Label2.Text = "商品を選んで［追加］を押すか、売上の明細へドラッグしてください。"
         '

@@ -70,6 +70,23 @@ Public Class DialogSearchProduct
         Utility.Format.SetLabelCount(lblCount, dgv.Rows.Count)
     End Sub
 
+    ''' <summary>
+    ''' 呼び出し元が閉じたら一緒に閉じる（.NET の所有フォームと同じ。Mono は開いたまま残す）
+    ''' </summary>
+    Protected Overrides Sub OnShown(ByVal e As EventArgs)
+        MyBase.OnShown(e)
+        If Owner IsNot Nothing Then AddHandler Owner.FormClosed, AddressOf Owner_FormClosed
+    End Sub
+
+    Private Sub Owner_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+        Close()
+    End Sub
+
+    Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
+        If Owner IsNot Nothing Then RemoveHandler Owner.FormClosed, AddressOf Owner_FormClosed
+        MyBase.OnFormClosed(e)
+    End Sub
+
     Private Sub btnSearch_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSearch.Click
         Search()
     End Sub
