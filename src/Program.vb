@@ -5,6 +5,7 @@ Public Module Program
 
     <STAThread()>
     Public Sub Main()
+        UseYenSign()
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
 
@@ -24,6 +25,18 @@ Public Module Program
 
         MySetting.MainForm = New FormMain()
         Application.Run(MySetting.MainForm)
+    End Sub
+
+    ''' <summary>
+    ''' Mono's ja-JP writes currency with the full-width ￥ (U+FFE5), which the Shift_JIS CSV files cannot
+    ''' hold; Windows, which the program was written for, writes ¥ (U+00A5).
+    ''' </summary>
+    Public Sub UseYenSign()
+        Dim c As Globalization.CultureInfo = CType(Globalization.CultureInfo.CurrentCulture.Clone(), Globalization.CultureInfo)
+        If c.NumberFormat.CurrencySymbol <> ChrW(&HFFE5) Then Return
+        c.NumberFormat.CurrencySymbol = ChrW(&HA5)
+        Threading.Thread.CurrentThread.CurrentCulture = c
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = c
     End Sub
 
     ''' <summary>
