@@ -1,7 +1,7 @@
 Imports System.Drawing.Printing
 
 ''' <summary>
-''' 購買履歴一覧の帳票：選択された売上を一行ずつ、A4横の用紙に表形式で描く（最後のページに合計）。
+''' 購買履歴一覧の帳票：選択された売上を一行ずつ、A4縦の用紙に表形式で描く（最後のページに合計）。
 ''' </summary>
 Public Class rptSalesList
     Inherits PrintDocument
@@ -22,12 +22,12 @@ Public Class rptSalesList
 
     ''' <summary>列の見出し、幅（用紙幅に対する割合）、右寄せか</summary>
     Private Shared ReadOnly Headers As String() = {"売上日", "顧客名", "関係者名", "商品名", "小計", "調整額", "合計", "内消費税額", "売上入力", "備考"}
-    Private Shared ReadOnly Widths As Single() = {0.13F, 0.14F, 0.09F, 0.2F, 0.08F, 0.07F, 0.08F, 0.07F, 0.07F, 0.07F}
+    Private Shared ReadOnly Widths As Single() = {0.14F, 0.13F, 0.08F, 0.17F, 0.08F, 0.07F, 0.08F, 0.08F, 0.08F, 0.09F}
     Private Const FirstAmountColumn As Integer = 4
     Private Const LastAmountColumn As Integer = 7
 
     Private ReadOnly rows As List(Of PrintData)
-    Private ReadOnly bodyFont As New Font(FontFamily.GenericSansSerif, 8.0F)
+    Private ReadOnly bodyFont As New Font(FontFamily.GenericSansSerif, 6.5F)
     Private ReadOnly titleFont As New Font(FontFamily.GenericSansSerif, 14.0F, FontStyle.Bold)
     Private nextRow As Integer
     Private pageNumber As Integer
@@ -35,10 +35,9 @@ Public Class rptSalesList
     Public Sub New(ByVal data As List(Of PrintData))
         rows = data
         DocumentName = "購買履歴一覧"
-        DefaultPageSettings.Landscape = True
-        DefaultPageSettings.Margins = New Margins(40, 40, 40, 40)
-        Dim a4 As PaperSize = New PaperSize("A4", 827, 1169)
-        DefaultPageSettings.PaperSize = a4
+        ' 縦置き：Mono のプレビューは横置きの用紙を回さずに描く
+        DefaultPageSettings.Margins = New Margins(30, 30, 40, 40)
+        DefaultPageSettings.PaperSize = New PaperSize("A4", 827, 1169)
     End Sub
 
     ''' <summary>一行の各欄の文字（金額欄は 1,234 の形）</summary>
