@@ -1,6 +1,6 @@
 Imports TelreLin.Utility
 
-''' <summary>The program's start: the settings, the database, then the main window.</summary>
+''' <summary>The program's start: the settings, the database, the login, then the main window and the update check.</summary>
 Public Module Program
 
     <STAThread()>
@@ -24,6 +24,7 @@ Public Module Program
         End If
 
         MySetting.MainForm = New FormMain()
+        AddHandler MySetting.MainForm.Shown, Sub() CheckUpdateOnStart(MySetting.MainForm)
         Application.Run(MySetting.MainForm)
     End Sub
 
@@ -52,5 +53,17 @@ Public Module Program
         Holiday.Reload()
         Return True
     End Function
+
+    ''' <summary>
+    ''' 起動時のアップデートチェック（Ini.Basic.AutoVersionCheck）：新しいバージョンがあるときだけ知らせ、
+    ''' 失敗は知らせない
+    ''' </summary>
+    Public Sub CheckUpdateOnStart(ByVal owner As Form)
+        If Not Ini.Basic.AutoVersionCheck Then Return
+        If ComUpdate.CheckUpdate <> ComUpdate.CheckUpdateResult.Update Then Return
+        Using u As New DialogUpdateConfirm(ComUpdate.DownLoadUrl)
+            u.ShowDialog(owner)
+        End Using
+    End Sub
 
 End Module
