@@ -51,7 +51,14 @@ Public Class DataGridViewMove
         RaiseHeldEndEdit()
     End Sub
 
+    ''' <summary>
+    ''' Mono keeps its flag of a new row being edited when the new row is taken away, and then adds no new
+    ''' row when rows may be added again: the last row added is taken for it and lost. The flag goes with
+    ''' the row.
+    ''' </summary>
     Protected Overrides Sub OnAllowUserToAddRowsChanged(ByVal e As EventArgs)
+        Dim editingNewRow As Reflection.FieldInfo = GetType(DataGridView).GetField("new_row_editing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If Not AllowUserToAddRows AndAlso editingNewRow IsNot Nothing Then editingNewRow.SetValue(Me, False)
         MyBase.OnAllowUserToAddRowsChanged(e)
         RaiseNewRowAdded()
     End Sub
