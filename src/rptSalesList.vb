@@ -91,7 +91,7 @@ Public Class rptSalesList
         For c As Integer = FirstAmountColumn To LastAmountColumn
             Dim sum As Decimal = 0
             For Each d As PrintData In rows
-                Dim s As String = Cells(d)(c).Replace(",", "")
+                Dim s As String = If(Cells(d)(c), "").Replace(",", "")
                 If IsNumeric(s) Then sum += CDec(s)
             Next
             sums(c) = sum.ToString("N0")
