@@ -53,6 +53,8 @@ Partial Public Class FormSales
 
   '''<summary>売上情報</summary>
   Private Sub _dgvSales_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvSales.SelectionChanged
+    ' Mono raises this while the closed form is disposed, after the lines' grid has lost its columns.
+    If Disposing Then Exit Sub
     '売上詳細パネルクリア
     ClearPanelSalesDetail()
     ' Totals are recalculated before the single-row check so they stay current for zero or
