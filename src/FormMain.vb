@@ -173,7 +173,7 @@ Public Class FormMain
         ShowForm(New FormEditCustomer(EditMode.Insert, -1))
     End Sub
 
-    Private Sub mnuCustomerOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCustomerOpen.Click, tsbCustomerOpen.Click, mnuCustomerDelete.Click, tsbCustomerDelete.Click
+    Private Sub mnuCustomerOpenDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCustomerOpen.Click, tsbCustomerOpen.Click, mnuCustomerDelete.Click, tsbCustomerDelete.Click
         Dim cd As CustomerData = CurrentCustomer()
         If cd Is Nothing Then
             MsgBox("顧客を選択してください。", MsgBoxStyle.Information, Text)

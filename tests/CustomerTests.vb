@@ -93,18 +93,18 @@ Public Class CustomerTests
         Dim code As String = Nothing, names As List(Of String) = Nothing
         Call New FormRunner().Run(main,
             Sub() Click(main, "tsbCustomerNew"),
-            Sub()
-                Dim f As FormEditCustomer = Open(Of FormEditCustomer)()
-                code = Field(Of TextBox)(f, "txtCustomerCode").Text
-                Field(Of TextBox)(f, "txtCustomerName").Text = "山田商店"
-                Field(Of TabControl)(f, "tc").SelectedTab = Field(Of TabPage)(f, "tpOfficial")
-                Field(Of ToolStripButton)(f, "tsbDataInsert").PerformClick()
-                Dim dgv As DataGridView = Field(Of DataGridView)(f, "dgvOfficial")
-                dgv.EditingControl.Text = "山田一郎"
-                dgv.EndEdit()
-                Click(f, "tsbSave")
-            End Sub,
-            Sub() names = Column(Grid(main), 1))
+            [When](Of FormEditCustomer)(
+                Sub(f)
+                    code = Field(Of TextBox)(f, "txtCustomerCode").Text
+                    Field(Of TextBox)(f, "txtCustomerName").Text = "山田商店"
+                    Field(Of TabControl)(f, "tc").SelectedTab = Field(Of TabPage)(f, "tpOfficial")
+                    Field(Of ToolStripButton)(f, "tsbDataInsert").PerformClick()
+                    Dim dgv As DataGridView = Field(Of DataGridView)(f, "dgvOfficial")
+                    dgv.EditingControl.Text = "山田一郎"
+                    dgv.EndEdit()
+                    Field(Of ToolStripButton)(f, "tsbSave").PerformClick()
+                End Sub),
+            [When](Of FormMain)(Sub(m) names = Column(Grid(m), 1)))
 
         Assert.Equal("0042", code)
         Assert.Equal({"既存", "山田商店"}, names)
@@ -123,20 +123,20 @@ Public Class CustomerTests
                 SelectRows(Grid(main), 1)
                 main.BeginInvoke(New Action(Sub() GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid(main), {New DataGridViewCellEventArgs(0, 1)})))
             End Sub,
-            Sub()
-                Dim f As FormEditCustomer = Open(Of FormEditCustomer)()
-                name = Field(Of TextBox)(f, "txtCustomerName").Text
-                Field(Of TextBox)(f, "txtTel1").Text = "03-1111-2222"
-                Field(Of TabControl)(f, "tc").SelectedTab = Field(Of TabPage)(f, "tpOfficial")
-                Dim dgv As DataGridView = Field(Of DataGridView)(f, "dgvOfficial")
-                dgv.CurrentCell = dgv(1, 0)
-                Field(Of ToolStripButton)(f, "tsbDataDelete").PerformClick()
-                dgv.CurrentCell = dgv(1, 0)
-                Field(Of ToolStripButton)(f, "tsbDataUpdate").PerformClick()
-                dgv.EditingControl.Text = "鈴木次郎"
-                dgv.EndEdit()
-                Click(f, "tsbSave")
-            End Sub)
+            [When](Of FormEditCustomer)(
+                Sub(f)
+                    name = Field(Of TextBox)(f, "txtCustomerName").Text
+                    Field(Of TextBox)(f, "txtTel1").Text = "03-1111-2222"
+                    Field(Of TabControl)(f, "tc").SelectedTab = Field(Of TabPage)(f, "tpOfficial")
+                    Dim dgv As DataGridView = Field(Of DataGridView)(f, "dgvOfficial")
+                    dgv.CurrentCell = dgv(1, 0)
+                    Field(Of ToolStripButton)(f, "tsbDataDelete").PerformClick()
+                    dgv.CurrentCell = dgv(1, 0)
+                    Field(Of ToolStripButton)(f, "tsbDataUpdate").PerformClick()
+                    dgv.EditingControl.Text = "鈴木次郎"
+                    dgv.EndEdit()
+                    Field(Of ToolStripButton)(f, "tsbSave").PerformClick()
+                End Sub))
 
         Assert.Equal("二番", name)
         Assert.Equal("03-1111-2222", Scalar("SELECT TEL1 FROM M_CUSTOMER WHERE CUSTOMER_ID = " & id))
@@ -165,8 +165,8 @@ Public Class CustomerTests
                 SelectRows(Grid(main), 1)
                 Click(main, "tsbCustomerDelete")
             End Sub,
-            Sub() Click(Open(Of FormEditCustomer)(), "tsbDelete"),
-            Sub() names = Column(Grid(main), 1))
+            [When](Of FormEditCustomer)(Sub(f) Field(Of ToolStripButton)(f, "tsbDelete").PerformClick()),
+            [When](Of FormMain)(Sub(m) names = Column(Grid(m), 1)))
 
         Assert.Equal({"残す"}, names)
         For Each table As String In {"M_CUSTOMER", "M_CUSTOMER_OFFICIAL", "T_CONTACT_HEAD", "T_CONTACT_BODY", "T_EVENT",
@@ -189,16 +189,16 @@ Public Class CustomerTests
                 SelectRows(Grid(main), 0, 2)
                 Click(main, "mnuBulkEdit")
             End Sub,
-            Sub()
-                Dim f As FormBulkEditCustomer = Open(Of FormBulkEditCustomer)()
-                Dim cell As DataGridViewCell = Field(Of DataGridView)(f, "dgvBulk").Rows(0).Cells("dgvBulk_Mail")
-                ' As typing does: the value and the change mark of the bulk row.
-                cell.Value = "info@example.jp"
-                cell.Tag = True
-                Field(Of ToolStripButton)(f, "tsbSet").PerformClick()
-                Field(Of ToolStripButton)(f, "tsbSave").PerformClick()
-                f.Close()
-            End Sub)
+            [When](Of FormBulkEditCustomer)(
+                Sub(f)
+                    Dim cell As DataGridViewCell = Field(Of DataGridView)(f, "dgvBulk").Rows(0).Cells("dgvBulk_Mail")
+                    ' As typing does: the value and the change mark of the bulk row.
+                    cell.Value = "info@example.jp"
+                    cell.Tag = True
+                    Field(Of ToolStripButton)(f, "tsbSet").PerformClick()
+                    Field(Of ToolStripButton)(f, "tsbSave").PerformClick()
+                    f.Close()
+                End Sub))
 
         Assert.Equal(2L, Scalar("SELECT COUNT(*) FROM M_CUSTOMER WHERE MAIL = 'info@example.jp'"))
         Assert.Equal("", Scalar("SELECT MAIL FROM M_CUSTOMER WHERE CUSTOMER_CODE = '2'"))
@@ -219,11 +219,11 @@ Public Class CustomerTests
                 SelectRows(Grid(main), 0, 1)
                 Click(main, "mnuBulkEdit")
             End Sub,
-            Sub()
-                Dim f As FormBulkEditCustomer = Open(Of FormBulkEditCustomer)()
-                Field(Of DataGridView)(f, "dgvList").Rows(0).Cells("dgvList_CustomerCode").Value = code
-                Field(Of ToolStripButton)(f, "tsbSave").PerformClick()
-            End Sub)
+            [When](Of FormBulkEditCustomer)(
+                Sub(f)
+                    Field(Of DataGridView)(f, "dgvList").Rows(0).Cells("dgvList_CustomerCode").Value = code
+                    Field(Of ToolStripButton)(f, "tsbSave").PerformClick()
+                End Sub))
 
         Assert.Equal({message}, runner.Messages)
         Assert.Equal("1", Scalar("SELECT CUSTOMER_CODE FROM M_CUSTOMER WHERE CUSTOMER_NAME = '一番'"))
@@ -236,14 +236,17 @@ Public Class CustomerTests
         AddCustomer("3", "三番")
         Dim main As New FormMain()
         Dim names As List(Of String) = Nothing
-        Call New FormRunner(DialogResult.Yes, DialogResult.OK).Run(main,
+        Dim runner As New FormRunner(DialogResult.Yes, DialogResult.OK)
+        runner.Run(main,
             Sub()
                 SelectRows(Grid(main), 0, 2)
                 Click(main, "mnuBulkDelete")
             End Sub,
-            Sub() Click(Open(Of FormBulkEditCustomer)(), "tsbDelete"),
-            Sub() names = Column(Grid(main), 1))
+            [When](Of FormBulkEditCustomer)(Sub(f) Field(Of ToolStripButton)(f, "tsbDelete").PerformClick()),
+            [When](Of FormMain)(Sub(m) names = Column(Grid(m), 1)))
 
+        Assert.Equal({"現在表示中の顧客を全て削除します。" & vbLf & "この動作は取り消すことができません。" & vbLf & vbLf & "実行してもよろしいですか？",
+                      "削除されました。"}, runner.Messages)
         Assert.Equal({"二番"}, names)
     End Sub
 
@@ -254,14 +257,14 @@ Public Class CustomerTests
         Dim shown() As String = Nothing
         Call New FormRunner().Run(main,
             Sub() Click(main, "mnuSelectColumns"),
-            Sub()
-                Dim f As DialogSelectColumns = Open(Of DialogSelectColumns)()
-                Dim all As ListBox = Field(Of ListBox)(f, "lbAllItem")
-                all.SelectedItem = all.Items.Cast(Of ColumnInfo).First(Function(c) c.PropertyName = "Address")
-                Field(Of Button)(f, "btnPlus").PerformClick()
-                Field(Of Button)(f, "btnOK").PerformClick()
-            End Sub,
-            Sub() shown = Headers(Grid(main)))
+            [When](Of DialogSelectColumns)(
+                Sub(f)
+                    Dim all As ListBox = Field(Of ListBox)(f, "lbAllItem")
+                    all.SelectedItem = all.Items.Cast(Of ColumnInfo).First(Function(c) c.PropertyName = "Address")
+                    Field(Of Button)(f, "btnPlus").PerformClick()
+                    Field(Of Button)(f, "btnOK").PerformClick()
+                End Sub),
+            [When](Of FormMain)(Sub(m) shown = Headers(Grid(m))))
 
         Assert.Equal("住所", shown.Last())
         Assert.Equal(10, shown.Length)
@@ -278,17 +281,21 @@ Public Class CustomerTests
         Ini.Customer.DefaultOpenTab = CustomerTabIndex.Extra
         Dim queued As New FormEditCustomer(EditMode.Update, id)
         If 0 <= selected Then queued.SelectedTabIndex = CType(selected, CustomerTabIndex)
-        Dim main As New FormMain()
         Dim shown As String = Nothing
+        AddHandler queued.Shown,
+            Sub()
+                shown = Field(Of TabControl)(queued, "tc").SelectedTab.Name
+                queued.Close()
+            End Sub
+        Dim main As New FormMain()
         Call New FormRunner().Run(main,
             Sub()
                 ' A form that queues the customer form and closes, as FormContact's 顧客データ does.
                 MoveForm.List.Add(queued)
                 Dim f As New Form()
                 AddHandler f.Shown, Sub() f.Close()
-                main.BeginInvoke(New Action(Sub() GetType(FormMain).GetMethod("ShowForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {f})))
-            End Sub,
-            Sub() shown = Field(Of TabControl)(Open(Of FormEditCustomer)(), "tc").SelectedTab.Name)
+                GetType(FormMain).GetMethod("ShowForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {f})
+            End Sub)
 
         Assert.Equal(page, shown)
     End Sub
@@ -337,19 +344,20 @@ Public Class CustomerTests
                 Field(Of TextBox)(f, "txtZipCode").Text = "100000"
                 Click(f, "btnSearchAddress1")
             End Sub,
-            Sub()
-                Dim d As DialogSearchAddress = Open(Of DialogSearchAddress)()
-                Dim dgv As DataGridView = Field(Of DataGridView)(d, "dgv")
-                listed = Column(dgv, 0)
-                dgv.ClearSelection()
-                dgv.Rows(2).Selected = True
-                Field(Of Button)(d, "btnOK").PerformClick()
-            End Sub,
-            Sub()
-                zip = Field(Of TextBox)(f, "txtZipCode").Text
-                pref = Field(Of ComboBox)(f, "cmbPref").SelectedValue
-                address = Field(Of TextBox)(f, "txtAddress1").Text
-            End Sub)
+            [When](Of DialogSearchAddress)(
+                Sub(d)
+                    Dim dgv As DataGridView = Field(Of DataGridView)(d, "dgv")
+                    listed = Column(dgv, 0)
+                    dgv.ClearSelection()
+                    dgv.Rows(2).Selected = True
+                    Field(Of Button)(d, "btnOK").PerformClick()
+                End Sub),
+            [When](Of FormEditCustomer)(
+                Sub(c)
+                    zip = Field(Of TextBox)(c, "txtZipCode").Text
+                    pref = Field(Of ComboBox)(c, "cmbPref").SelectedValue
+                    address = Field(Of TextBox)(c, "txtAddress1").Text
+                End Sub))
 
         Assert.Equal({"100-0000", "100-0001", "100-0005"}, listed)
         Assert.Equal("100-0005", zip)
@@ -366,18 +374,19 @@ Public Class CustomerTests
         Dim items() As String = Nothing, names As String = Nothing
         Call New FormRunner().Run(f,
             Sub() Click(f, "btnSelectTantou"),
-            Sub()
-                Dim d As DialogSelectCustomerTantou = Open(Of DialogSelectCustomerTantou)()
-                Dim clb As CheckedListBox = Field(Of CheckedListBox)(d, "clbTantou")
-                items = clb.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
-                clb.SetItemChecked(0, True)
-                clb.SetItemChecked(1, True)
-                Field(Of Button)(d, "btnOK").PerformClick()
-            End Sub,
-            Sub()
-                names = Field(Of TextBox)(f, "txtTantouNames").Text
-                Click(f, "tsbSave")
-            End Sub)
+            [When](Of DialogSelectCustomerTantou)(
+                Sub(d)
+                    Dim clb As CheckedListBox = Field(Of CheckedListBox)(d, "clbTantou")
+                    items = clb.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
+                    clb.SetItemChecked(0, True)
+                    clb.SetItemChecked(1, True)
+                    Field(Of Button)(d, "btnOK").PerformClick()
+                End Sub),
+            [When](Of FormEditCustomer)(
+                Sub(c)
+                    names = Field(Of TextBox)(c, "txtTantouNames").Text
+                    Field(Of ToolStripButton)(c, "tsbSave").PerformClick()
+                End Sub))
 
         Assert.Equal({"田中", "高橋"}, items)
         Assert.Equal("田中, 高橋", names)

@@ -48,7 +48,11 @@ Friend Class FormRunner
                 stepTimer.Stop()
                 If i < steps.Length Then
                     i += 1
-                    steps(i - 1)()
+                    Try
+                        steps(i - 1)()
+                    Catch ex As NotYetException
+                        i -= 1
+                    End Try
                     stepTimer.Start()
                     Return
                 End If
@@ -66,6 +70,24 @@ Friend Class FormRunner
         form.Dispose()
         Return result
     End Function
+
+    ''' <summary>
+    ''' A step that runs act on the form of type T once that form has been shown and is the last one open;
+    ''' until then the runner tries the step again on the next tick (a click posted by the step before may
+    ''' not have opened or closed its window yet, or the window may still be loading).
+    ''' </summary>
+    Public Shared Function [When](Of T As Form)(ByVal act As Action(Of T)) As Action
+        Return Sub()
+                   Dim last As Form = Application.OpenForms.Cast(Of Form).LastOrDefault()
+                   Dim shown As FieldInfo = GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance)
+                   If Not TypeOf last Is T OrElse (shown IsNot Nothing AndAlso Not CBool(shown.GetValue(last))) Then Throw New NotYetException()
+                   act(CType(last, T))
+               End Sub
+    End Function
+
+    Private Class NotYetException
+        Inherits Exception
+    End Class
 
     Private Shared Function MessageBoxes() As List(Of Form)
         Return Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm" AndAlso o.DialogResult = DialogResult.None).ToList()
