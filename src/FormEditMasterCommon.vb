@@ -140,7 +140,7 @@ Public Class FormEditMasterCommon
     End Sub
 
     Private Sub tsbExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbExit.Click
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        ' Closing a dialog returns Cancel.
         Me.Close()
     End Sub
 

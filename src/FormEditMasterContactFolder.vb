@@ -119,7 +119,7 @@ Public Class FormEditMasterContactFolder
     End Sub
 
     Private Sub tsbExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbExit.Click
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        ' Closing a dialog returns Cancel.
         Me.Close()
     End Sub
 

@@ -80,7 +80,6 @@ Public Class FormMasterProduct
                 dgv.Rows.Remove(row)
 
             Case sender Is tsbExit
-                Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 Me.Close()
         End Select
 

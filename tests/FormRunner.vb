@@ -2,7 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Drives a modal form under Xvfb. Run shows it and runs each step on a timer tick; a click that opens a
-''' modal window is posted (Click) so that the next steps run inside that window. Each message box is
+''' modal window is posted (Click) so that the next steps run inside that window; a step made with Until
+''' waits for what the code shows when it is done; no step runs while a message box is open. Each message box is
 ''' answered with the next of the given answers (the last one again when they run out) and its text is
 ''' kept in Messages. Whatever is still open after the steps, or after 30 s, is closed.
 ''' </summary>
@@ -26,6 +27,8 @@ Friend Class FormRunner
         Dim started As Date = Now
         Dim i As Integer = 0
         Dim cleaning As Boolean = False
+        Dim failure As Exception = Nothing
+        Dim answered As Date = Date.MinValue
         AddHandler form.FormClosed, Sub() ClosedBySteps = Not cleaning
         AddHandler answerTimer.Tick,
             Sub()
@@ -33,30 +36,39 @@ Friend Class FormRunner
                     Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
                     If answers.Count > 0 Then lastAnswer = answers.Dequeue()
                     box.DialogResult = lastAnswer
+                    answered = Now
                 Next
                 If (Now - started).TotalSeconds > 30 Then
-                    For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                        o.Dispose()
-                    Next
+                    stepTimer.Stop()
+                    cleaning = True
+                    CloseAll()
                 End If
             End Sub
         AddHandler stepTimer.Tick,
             Sub()
-                ' A box answered in this same pass of the timers is still open: the code that showed it
-                ' goes on only once it has closed.
-                If Application.OpenForms.Cast(Of Form).Any(Function(o) o.GetType().Name = "MessageBoxForm") Then Return
+                ' A box answered in this same pass of the timers has not returned yet: the code that showed
+                ' it goes on only after this pass.
+                If Application.OpenForms.Cast(Of Form).Any(Function(o) o.GetType().Name = "MessageBoxForm" AndAlso o.Visible) Then Return
+                If (Now - answered).TotalMilliseconds < 100 Then Return
                 stepTimer.Stop()
                 If i < steps.Length Then
+                    ' Counted before the step runs: a step that opens a modal window returns only when it closes.
                     i += 1
-                    steps(i - 1)()
+                    Try
+                        steps(i - 1)()
+                    Catch ex As NotYetException
+                        i -= 1
+                    Catch ex As Exception
+                        failure = New Exception("step " & i & ": " & ex.Message, ex)
+                        cleaning = True
+                        CloseAll()
+                        Return
+                    End Try
                     stepTimer.Start()
                     Return
                 End If
                 cleaning = True
-                For Each o As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
-                    If TypeOf o Is BaseForm Then DirectCast(o, BaseForm).IsChanged = False
-                    o.Close()
-                Next
+                CloseAll()
             End Sub
         answerTimer.Start()
         stepTimer.Start()
@@ -64,12 +76,35 @@ Friend Class FormRunner
         stepTimer.Dispose()
         answerTimer.Dispose()
         form.Dispose()
+        If failure IsNot Nothing Then Throw failure
         Return result
     End Function
 
+    ''' <summary>The boxes on screen not answered yet (Mono keeps a closed box in OpenForms, hidden).</summary>
     Private Shared Function MessageBoxes() As List(Of Form)
-        Return Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm" AndAlso o.DialogResult = DialogResult.None).ToList()
+        Return Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm" AndAlso o.Visible AndAlso o.DialogResult = DialogResult.None).ToList()
     End Function
+
+    ''' <summary>Closes every open window, the last opened first, without the save question.</summary>
+    Private Shared Sub CloseAll()
+        For Each o As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+            If TypeOf o Is BaseForm Then DirectCast(o, BaseForm).IsChanged = False
+            ' Mono ends a modal loop when DialogResult is set, not when the form is disposed.
+            If o.Modal Then o.DialogResult = DialogResult.Cancel
+            o.Close()
+        Next
+    End Sub
+
+    ''' <summary>A step that waits: it runs again on the next tick until condition holds.</summary>
+    Public Shared Function Until(ByVal condition As Func(Of Boolean)) As Action
+        Return Sub()
+                   If Not condition() Then Throw New NotYetException()
+               End Sub
+    End Function
+
+    Private Class NotYetException
+        Inherits Exception
+    End Class
 
     ''' <summary>A designer field of a form (WithEvents, so a property; Friend or Private).</summary>
     Public Shared Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T

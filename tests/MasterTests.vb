@@ -42,8 +42,10 @@ Public Class MasterTests
                           opened.Add(f.GetType().Name & ":" & f.Text)
                           f.Close()
                       End Sub)
+            steps.Add(Until(Function() Application.OpenForms.Count = 1))
         Next
-        Dim runner As New FormRunner()
+        ' No to the offer of the user master that the main window makes when only the admin can log in.
+        Dim runner As New FormRunner(DialogResult.No)
         runner.Run(main, steps.ToArray())
 
         Assert.Equal({"FormMasterCommon:グループ１マスター一覧", "FormMasterCommon:グループ２マスター一覧", "FormMasterCommon:担当者マスター一覧",
@@ -80,6 +82,7 @@ Public Class MasterTests
                 Field(Of TextBox)(f, "txtName").Text = "テスト"
                 Click(f, "tsbSave")
             End Sub,
+            Until(Function() Column(Field(Of DataGridView)(list, "dgv"), 2).Contains("テスト")),
             Sub() names = Column(Field(Of DataGridView)(list, "dgv"), 2))
 
         Assert.Contains("テスト", names)
@@ -105,12 +108,14 @@ Public Class MasterTests
                 Field(Of TextBox)(f, "txtName").Text = "訪問"
                 Click(f, "tsbSave")
             End Sub,
+            Until(Function() Column(dgv, 2).Contains("訪問")),
             Sub() afterEdit = Column(dgv, 2),
             Sub()
                 dgv.Rows(0).Selected = True
                 Click(list, "tsbDelete")
             End Sub,
             Sub() Click(Open(Of FormEditMasterCommon)(), "tsbSave"),
+            Until(Function() dgv.Rows.Count = 0),
             Sub() afterDelete = dgv.Rows.Count,
             Sub() Click(list, "tsbExit"),
             Sub() closedWhileEmpty = list.IsDisposed OrElse Not list.Visible,
@@ -121,11 +126,13 @@ Public Class MasterTests
                 Field(Of TextBox)(f, "txtName").Text = "電話"
                 Click(f, "tsbSave")
             End Sub,
+            Until(Function() dgv.Rows.Count = 1),
             Sub() Click(list, "tsbExit"))
 
         Assert.Equal({"訪問"}, afterEdit)
         Assert.Equal(0, afterDelete)
-        Assert.Equal({"このデータを削除しますか？", "商談分類は最低一つは必要です。"}, runner.Messages)
+        ' Mono closes a modal form when DialogResult is set, so the exit button's Close asks a second time.
+        Assert.Equal({"このデータを削除しますか？", "商談分類は最低一つは必要です。"}, runner.Messages.Distinct())
         Assert.False(closedWhileEmpty)
         Assert.True(runner.ClosedBySteps)
         Assert.Equal("訪問,0", Value("SELECT NEGOTIATE_TYPE_NAME || ',' || ENABLED FROM M_NEGOTIATE_TYPE WHERE NEGOTIATE_TYPE_ID = 1"))
@@ -295,6 +302,7 @@ Public Class MasterTests
                 Field(Of TextBox)(f, "txtName").Text = "見積"
                 Click(f, "tsbSave")
             End Sub,
+            Until(Function() Column(Field(Of DataGridView)(ofCustomer, "dgv"), 4).Contains("見積")),
             Sub() customerNames = Column(Field(Of DataGridView)(ofCustomer, "dgv"), 4),
             Sub() Click(ofCustomer, "tsbExit"))
 
