@@ -32,6 +32,7 @@ Public Class FormMasterProduct
         colGroup.ValueMember = "Id"
         colGroup.DisplayMember = "Name"
         colGroup.DataSource = groups.ToArray()
+        DataGridViewComboItemCell.Use(colGroup)
 
         getProductList(groups)
 

@@ -33,6 +33,9 @@ Public Class FormMasterTax
 
         ' 消費税一覧を取得する
         getTaxList()
+        ' Mono starts editing the current cell (EditOnEnter) before the rows are there, and its empty
+        ' editor would be written back into the first row's start date.
+        dgv.CancelEdit()
         ' Reset after the grid is filled so the initial load does not count as an unsaved edit.
         IsChanged = False
     End Sub
@@ -54,6 +57,8 @@ Public Class FormMasterTax
         tr.ValueMember = "Id"
         tr.DisplayMember = "Name"
         tr.DataSource = list.ToArray()
+        ' Mono's own combo cell would show and store the caption instead of the id.
+        DataGridViewComboItemCell.Use(tr)
     End Sub
 
     ''' <summary>

@@ -190,6 +190,17 @@ Public Class MasterTests
         SalesConfig.Load(start)
         Assert.Equal(12D, SalesConfig.Tax)
         Assert.Equal(SalesConfig.RoundType.Round, SalesConfig.TaxRound)
+
+        ' Opened again: the rounding shows by name, and a changed rate keeps the row's start date.
+        Dim again As New FormMasterTax()
+        Dim grid As DataGridView = Field(Of DataGridView)(again, "dgv")
+        Dim roundShown As Object = Nothing
+        Call New FormRunner(DialogResult.Yes).Run(again,
+            Sub() roundShown = grid(4, 0).FormattedValue,
+            Sub() TypeCell(grid, 0, 3, "8"),
+            Sub() Click(again, "tsbSave"))
+        Assert.Equal("四捨五入", roundShown)
+        Assert.Equal(start.ToString("yyyy/MM/dd") & ",8,3", Value("SELECT substr(TAX_DATE, 1, 10) || ',' || TAX_VALUE || ',' || TAX_ROUND FROM M_TAX"))
     End Sub
 
     ''' <summary>
