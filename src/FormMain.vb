@@ -92,4 +92,28 @@ Public Class FormMain
         ShowForm(New FormMasterContactFolder(-1))
     End Sub
 
+    Private Sub mnuOption_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuOption.Click
+        ShowForm(New DialogOption(DialogOption.TabKind.Basic))
+    End Sub
+
+    ''' <summary>
+    ''' 終了時、バックアップの確認が有効ならデータベースのバックアップを作成するか尋ね、
+    ''' 「はい」で環境設定に表示されるバックアップフォルダへコピーを作成する
+    ''' </summary>
+    Private Sub FormMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+        If Not Ini.Basic.ConfirmBackup Then Return
+        If MsgBox("データベースのバックアップを作成しますか？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, Me.Text) <> MsgBoxResult.Yes Then Return
+
+        ' The folder DialogOption shows: .backup_<assembly name> beside the database.
+        Dim fi As New System.IO.FileInfo(Ini.Basic.DataBasePath)
+        Dim folder As String = fi.DirectoryName & "\.backup_" & My.Application.Info.AssemblyName
+        Try
+            System.IO.Directory.CreateDirectory(folder)
+            DataBase.BackupDataBase(folder & "\" & System.IO.Path.GetFileNameWithoutExtension(fi.Name) & "_" & Now.ToString("yyyyMMddHHmmss") & fi.Extension)
+            Ini.Basic.LastBackupPath = folder
+        Catch ex As Exception
+            MsgBox("バックアップを作成できませんでした。" & vbLf & vbLf & ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+        End Try
+    End Sub
+
 End Class
