@@ -5,6 +5,7 @@ Public Module Program
 
     <STAThread()>
     Public Sub Main()
+        UseYenSign()
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
 
@@ -28,8 +29,21 @@ Public Module Program
     End Sub
 
     ''' <summary>
+    ''' Mono's ja-JP writes currency with the full-width ￥ (U+FFE5), which the Shift_JIS CSV files cannot
+    ''' hold; Windows, which the program was written for, writes ¥ (U+00A5).
+    ''' </summary>
+    Public Sub UseYenSign()
+        Dim c As Globalization.CultureInfo = CType(Globalization.CultureInfo.CurrentCulture.Clone(), Globalization.CultureInfo)
+        If c.NumberFormat.CurrencySymbol <> ChrW(&HFFE5) Then Return
+        c.NumberFormat.CurrencySymbol = ChrW(&HA5)
+        Threading.Thread.CurrentThread.CurrentCulture = c
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = c
+    End Sub
+
+    ''' <summary>
     ''' Opens the database at Ini.Basic.DataBasePath, creating it from the schema when the file does not
-    ''' exist, and loads the holidays. False when the program must end.
+    ''' exist, loads the holidays and asks the database's start-up password (M_INFO) when it has one.
+    ''' False when the program must end.
     ''' </summary>
     Public Function OpenDataBase() As Boolean
         If System.IO.File.Exists(Ini.Basic.DataBasePath) Then
@@ -38,6 +52,11 @@ Public Module Program
             Return False
         End If
         Holiday.Reload()
+
+        DialogConfirmPassword.ReloadPassword()
+        Using dlg As New DialogConfirmPassword()
+            If dlg.HasPassword AndAlso dlg.ShowDialog() <> DialogResult.OK Then Return False
+        End Using
         Return True
     End Function
 
