@@ -835,6 +835,11 @@ Public Class FormEditContact
         tsbSinglePain.Checked = single_pain
         tsbDoublePain.Checked = Not single_pain
 
+        ' Mono makes the grid's window anew when the border below changes, and the grid then selects
+        ' its first row: the entry in the editor is written back first and selected again after.
+        dttSDate_Leave(Me.txtDetail, EventArgs.Empty)
+        Dim selected_row As DataGridViewRow = If(dgv.SelectedRows.Count > 0, dgv.SelectedRows(0), Nothing)
+
         ' Single pane hides the entry list and shows the header insert button. Double pane does
         ' the reverse.
         Me.scBody.Panel1Collapsed = single_pain
@@ -846,6 +851,10 @@ Public Class FormEditContact
             Me.scBody.BorderStyle = BorderStyle.FixedSingle
             Me.btnInsertHeader.Visible = False
 
+        End If
+        If selected_row IsNot Nothing Then
+            dgv.ClearSelection()
+            selected_row.Selected = True
         End If
 
     End Sub

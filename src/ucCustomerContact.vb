@@ -349,8 +349,9 @@ Public Class ucCustomerContact
         Dim file_path As String = r.Cells(Me.colContactFilePath.Index).Value
         Dim detail_html As String = r.Cells(Me.colContactDetail.Index).Value
 
-        wb.Document.OpenNew(True)
-        wb.Document.Write(detail_html)
+        ' Mono's WebBrowser has no engine here and no Document.
+        wb.Document?.OpenNew(True)
+        wb.Document?.Write(detail_html)
         wb.Refresh()
 
         uaAttachment.Clear()
