@@ -61,7 +61,13 @@ Namespace ComPrintLibrary
         Protected Overrides Sub OnLoad(ByVal e As EventArgs)
             Dim previous As PrintController = report.PrintController
             report.PrintController = New PageImageController(Me)
-            report.Print()
+            Try
+                report.Print()
+            Catch ex As InvalidPrinterException
+                ' The pages are laid out on the printer's paper, as in the maker's preview.
+                MsgBox("プリンタが設定されていないため、印刷プレビューを表示できません。", MsgBoxStyle.Exclamation, Text)
+                BeginInvoke(New Action(AddressOf Close))
+            End Try
             report.PrintController = previous
 
             Dim view As PrintDocument = PagesDocument(False)
