@@ -321,7 +321,9 @@ Public Class FormEvent
         dgvEvent1.Sort(colEvent1Repeat, System.ComponentModel.ListSortDirection.Ascending)
 
         ' Numbering runs after the sort so that No matches the displayed order. The first row is
-        ' selected so the detail panel is filled.
+        ' selected so the detail panel is filled. Mono selects it while adding it, before its cells
+        ' hold values, so the selection is cleared first to raise SelectionChanged again.
+        dgvEvent1.ClearSelection()
         For Each row As DataGridViewRow In dgvEvent1.Rows
             If row.Index = 0 Then
                 row.Selected = True
@@ -760,6 +762,13 @@ Public Class FormEvent
             prevDay = Day
 
         Next row
+
+        ' Mono selects the first row while adding it, before its cells hold values; selecting it
+        ' again fills the detail panel with it.
+        If 0 < dgvEvent2.Rows.Count Then
+            dgvEvent2.ClearSelection()
+            dgvEvent2.Rows(0).Selected = True
+        End If
 
         Format.SetLabelCount(lblEvent2Count, dgvEvent2.Rows.Count)
 
