@@ -237,7 +237,6 @@ Partial Class FormEditEvent
         Me.nudRepeatInterval.Name = "nudRepeatInterval"
         Me.nudRepeatInterval.Size = New System.Drawing.Size(45, 19)
         Me.nudRepeatInterval.TabIndex = 16
-        Me.nudRepeatInterval.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudRepeatInterval.Value = New Decimal(New Integer() {2, 0, 0, 0})
         '
         'lblRepeatUnit
@@ -323,7 +322,6 @@ Partial Class FormEditEvent
         Me.nudCallRange.Name = "nudCallRange"
         Me.nudCallRange.Size = New System.Drawing.Size(50, 19)
         Me.nudCallRange.TabIndex = 23
-        Me.nudCallRange.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Label10
         '

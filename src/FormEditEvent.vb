@@ -167,7 +167,7 @@ Public Class FormEditEvent
             Case RepeatMode.EveryDay, RepeatMode.EveryWeek, RepeatMode.EveryMonth, RepeatMode.EveryYear
                 interval = 1
             Case RepeatMode.ConstantWeek, RepeatMode.ConstantMonth, RepeatMode.ConstantYear
-                interval = CInt(Me.nudRepeatInterval.Value)
+                interval = NumberOf(Me.nudRepeatInterval)
         End Select
 
         '指定日の一覧（不定期は年月日、指定月日毎は月日）.
@@ -224,7 +224,7 @@ Public Class FormEditEvent
             fields("SDATE") = s_date.ToString("yyyy/MM/dd")
             fields("REPEAT_MODE") = CInt(mode)
             fields("LAST_DAY") = If(last_day, 1, 0)
-            fields("CALL_RANGE") = CInt(Me.nudCallRange.Value)
+            fields("CALL_RANGE") = NumberOf(Me.nudCallRange)
             fields("REPEAT_INTERVAL") = interval
             fields("REPEAT_END_DATE") = end_date.ToString("yyyy/MM/dd")
             fields("IRREGULAR") = irregular
@@ -432,6 +432,14 @@ Public Class FormEditEvent
             If CInt(item.Id) = CInt(mode) Then Me.cmbRepeatMode.SelectedItem = item
         Next
     End Sub
+    ''' <summary>
+    ''' The number a box shows, within its range: Mono keeps Value at its old number after the user
+    ''' typed one, until the box validates.
+    ''' </summary>
+    Private Shared Function NumberOf(ByVal nud As NumericUpDown) As Integer
+        Return CInt(Math.Max(nud.Minimum, Math.Min(nud.Maximum, CDec(Val(nud.Text)))))
+    End Function
+
     ''' <summary>The rules that run until an end date.</summary>
     Private Shared Function HasEndDate(ByVal mode As RepeatMode) As Boolean
         Return mode <> RepeatMode.None AndAlso mode <> RepeatMode.Irregular
