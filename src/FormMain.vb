@@ -230,4 +230,9 @@ Public Class FormMain
         End Try
     End Sub
 
+    ''' <summary>お知らせ一覧</summary>
+    Private Sub tsbEvent_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbEvent.Click, mnuEvent.Click
+        ShowForm(New FormEvent())
+    End Sub
+
 End Class
