@@ -177,6 +177,94 @@ Public Class DataBase
             cmb.DataSource = items
         End Sub
 
+        ''' <summary>
+        ''' "&lt;id&gt;&lt;id&gt;…" の担当者の名前（並びは ID の順。見つからない ID は除く）
+        ''' </summary>
+        Public Shared Function GetTantouNames(ByVal ma As Dsr.DB.MDBAssist, ByVal tantou_id As String) As String()
+            Dim names As New List(Of String)
+            For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(If(tantou_id, ""), "<(-?\d+)>")
+                Dim params As New Dictionary(Of String, Object)
+                params("@wh_ID") = CLng(m.Groups(1).Value)
+                Dim name As Object = ma.ExecuteScalar("SELECT TANTOU_NAME FROM M_TANTOU WHERE TANTOU_ID = @wh_ID", params, Nothing)
+                If name IsNot Nothing Then names.Add(CStr(name))
+            Next
+            Return names.ToArray()
+        End Function
+
+        Public Shared Function GetTantouNames(ByVal tantou_id As String) As String()
+            Using ma As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
+                Return GetTantouNames(ma, tantou_id)
+            End Using
+        End Function
+
+        ''' <summary>
+        ''' 顧客の顧客担当者の名前（", " 区切り）。tantou_id にその "&lt;id&gt;…"（いなければ "&lt;-1&gt;"）を返す。
+        ''' </summary>
+        Public Shared Function GetCustomerTantouName(ByVal customer_id As Long, ByRef tantou_id As String) As String
+            Dim params As New Dictionary(Of String, Object)
+            params("@wh_ID") = customer_id
+            Using ma As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
+                tantou_id = CStr(ma.ExecuteScalar("SELECT CUSTOMER_TANTOU_ID FROM M_CUSTOMER WHERE CUSTOMER_ID = @wh_ID", params, ""))
+                Dim names() As String = GetTantouNames(ma, tantou_id)
+                If names.Length = 0 Then tantou_id = "<-1>"
+                Return String.Join(", ", names)
+            End Using
+        End Function
+
+        ''' <summary>有効な担当者（管理者を除く、担当者コード順）。blank_name が Nothing でなければ先頭に Id -1 のその項目。</summary>
+        Public Shared Function GetTantouComboItems(ByVal blank_name As String) As ComboItem()
+            Return GetComboItems("SELECT TANTOU_ID AS ID, TANTOU_NAME AS NAME FROM M_TANTOU WHERE ENABLED = 1 AND TANTOU_ID <> -999 ORDER BY VAL(TANTOU_CODE)", blank_name)
+        End Function
+
+        Public Shared Function GetGroupComboItems(ByVal blank_name As String) As ComboItem()
+            Return GetComboItems("SELECT GROUP_ID AS ID, GROUP_NAME AS NAME FROM M_GROUP WHERE ENABLED = 1 ORDER BY VAL(GROUP_CODE)", blank_name)
+        End Function
+
+        Public Shared Function GetJobComboItems(ByVal blank_name As String) As ComboItem()
+            Return GetComboItems("SELECT JOB_ID AS ID, JOB_NAME AS NAME FROM M_JOB WHERE ENABLED = 1 ORDER BY VAL(JOB_CODE)", blank_name)
+        End Function
+
+        Public Shared Function GetOfficialTypeComboItems(ByVal blank_name As String) As ComboItem()
+            Return GetComboItems("SELECT OFFICIAL_TYPE_ID AS ID, OFFICIAL_TYPE_NAME AS NAME FROM M_OFFICIAL_TYPE WHERE ENABLED = 1 ORDER BY VAL(OFFICIAL_TYPE_CODE)", blank_name)
+        End Function
+
+        Public Shared Sub InitTantouComboBox(ByVal cmb As ComboBox, ByVal blank_name As String)
+            InitComboBox(cmb, GetTantouComboItems(blank_name))
+        End Sub
+
+        Public Shared Sub InitTantouToolStripComboBox(ByVal cmb As ToolStripComboBox, ByVal blank_name As String)
+            cmb.Items.Clear()
+            cmb.Items.AddRange(GetTantouComboItems(blank_name))
+        End Sub
+
+        Public Shared Sub InitGroupComboBox(ByVal cmb As ComboBox, ByVal blank_name As String)
+            InitComboBox(cmb, GetGroupComboItems(blank_name))
+        End Sub
+
+        Public Shared Sub InitProductGroupComboBox(ByVal cmb As ComboBox, ByVal blank_name As String)
+            InitComboBox(cmb, GetComboItems("SELECT GROUP_ID AS ID, GROUP_NAME AS NAME FROM M_PRODUCT_GROUP WHERE ENABLED = 1 ORDER BY VAL(GROUP_CODE)", blank_name))
+        End Sub
+
+        ''' <summary>コンボボックスの一覧にする（SelectedValue は Integer の ID）</summary>
+        Private Shared Sub InitComboBox(ByVal cmb As ComboBox, ByVal items As ComboItem())
+            cmb.DataSource = Nothing
+            cmb.ValueMember = "Id"
+            cmb.DisplayMember = "Name"
+            cmb.DataSource = items
+        End Sub
+
+        Private Shared Function GetComboItems(ByVal sql As String, ByVal blank_name As String) As ComboItem()
+            Dim items As New List(Of ComboItem)
+            If blank_name IsNot Nothing Then items.Add(New ComboItem(-1, blank_name))
+            Using ma As New Dsr.DB.MDBAssist(Dsr.DB.MDBAssist.OpenMode.ReadOnly)
+                ma.ExecuteReader(sql)
+                While ma.Read()
+                    items.Add(New ComboItem(CInt(ma("ID", -1)), CStr(ma("NAME", ""))))
+                End While
+            End Using
+            Return items.ToArray()
+        End Function
+
     End Class
 
     ''' <summary>
