@@ -18,6 +18,8 @@ Public Class CustomerTests
         Ini.Customer.RowsLimit = 1000
         Ini.Customer.NewCodeType = 0
         Ini.Customer.DefaultOpenTab = 0
+        ' Closing the main window asks about a backup only when this is on.
+        Ini.Basic.ConfirmBackup = False
         Ini.Customer.InsertedAction = 0
         MoveForm.List.Clear()
     End Sub
