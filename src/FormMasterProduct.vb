@@ -32,6 +32,7 @@ Public Class FormMasterProduct
         colGroup.ValueMember = "Id"
         colGroup.DisplayMember = "Name"
         colGroup.DataSource = groups.ToArray()
+        DataGridViewComboItemCell.Use(colGroup)
 
         getProductList(groups)
 
@@ -80,7 +81,6 @@ Public Class FormMasterProduct
                 dgv.Rows.Remove(row)
 
             Case sender Is tsbExit
-                Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 Me.Close()
         End Select
 
