@@ -235,4 +235,9 @@ Public Class FormMain
         ShowForm(New FormEvent())
     End Sub
 
+    ''' <summary>購買一覧</summary>
+    Private Sub mnuSales_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSales.Click, tsbSales.Click
+        ShowForm(New CustomerManager.FormSales())
+    End Sub
+
 End Class
