@@ -82,9 +82,15 @@ Public Class UserTests
         f.BeginInvoke(New Action(AddressOf item.PerformClick))
     End Sub
 
-    Private Shared Function ListedLoginIds(ByVal list As FormMasterUser) As List(Of String)
+    ' The list reloads after its editor closes: the ids are read once they show what is expected, or after 3 s.
+    Private Shared Function ListedLoginIds(ByVal list As FormMasterUser, ByVal expected As Func(Of List(Of String), Boolean)) As List(Of String)
         Dim dgv As DataGridView = Field(Of DataGridView)(list, "dgv")
-        Return dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(Field(Of DataGridViewColumn)(list, "colLoginId").Index).Value)).ToList()
+        Dim limit As Date = Now.AddSeconds(3)
+        Do
+            Application.DoEvents()
+            Dim ids As List(Of String) = dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(Field(Of DataGridViewColumn)(list, "colLoginId").Index).Value)).ToList()
+            If expected(ids) OrElse limit < Now Then Return ids
+        Loop
     End Function
 
     Private Shared Sub InsertUser(ByVal id As Long, ByVal loginId As String, ByVal password As String, ByVal enabled As Integer)
@@ -108,7 +114,7 @@ Public Class UserTests
                 Field(Of CheckBox)(edit, "chkSalesPermission").Checked = True
                 Click(edit, "tsbSave")
             End Sub,
-            Sub() listed = ListedLoginIds(Open(Of FormMasterUser)()),
+            Sub() listed = ListedLoginIds(Open(Of FormMasterUser)(), Function(ids) ids.Contains("yamada")),
             Sub() Click(Open(Of FormMasterUser)(), "tsbExit"))
 
         Assert.Equal(DialogResult.OK, result)
@@ -136,7 +142,7 @@ Public Class UserTests
                 Click(list, "tsbDelete")
             End Sub,
             Sub() Click(Open(Of FormEditMasterUser)(), "tsbDelete"),
-            Sub() listed = ListedLoginIds(Open(Of FormMasterUser)()))
+            Sub() listed = ListedLoginIds(Open(Of FormMasterUser)(), Function(ids) Not ids.Contains("yamada")))
 
         Assert.Equal(1, asked)
         Assert.DoesNotContain("yamada", listed)
