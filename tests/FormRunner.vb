@@ -111,8 +111,11 @@ Friend Class FormRunner
         Return CType(owner.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(owner, Nothing), T)
     End Function
 
+    ''' <summary>The open window of type T; a step that asks for one not open yet runs again on the next tick.</summary>
     Public Shared Function Open(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().First()
+        Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(o) o.Visible)
+        If f Is Nothing Then Throw New NotYetException()
+        Return f
     End Function
 
     ''' <summary>Clicks a tool-strip button or a button of the form after the current step has returned.</summary>
