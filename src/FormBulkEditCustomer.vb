@@ -773,6 +773,11 @@ Public Class FormBulkEditCustomer
         Next
 
         dgv.Columns.AddRange(cols.ToArray)
+        ' Mono's combo cells show the raw Id and keep the caption when one is chosen; these show the item's
+        ' name and keep its Id.
+        For Each comboCol As DataGridViewComboBoxColumn In cols.OfType(Of DataGridViewComboBoxColumn)()
+            DataGridViewComboItemCell.Use(comboCol)
+        Next
     End Sub
 
     ''' <summary>
