@@ -186,6 +186,7 @@ Public Class CustomerTests
         AddCustomer("2", "二番")
         AddCustomer("3", "三番")
         Dim main As New FormMain()
+        Dim genders As List(Of String) = Nothing
         Call New FormRunner(DialogResult.Yes, DialogResult.Yes, DialogResult.OK).Run(main,
             Sub()
                 SelectRows(Grid(main), 0, 2)
@@ -193,16 +194,20 @@ Public Class CustomerTests
             End Sub,
             [When](Of FormBulkEditCustomer)(
                 Sub(f)
-                    Dim cell As DataGridViewCell = Field(Of DataGridView)(f, "dgvBulk").Rows(0).Cells("dgvBulk_Mail")
-                    ' As typing does: the value and the change mark of the bulk row.
-                    cell.Value = "info@example.jp"
-                    cell.Tag = True
+                    Dim bulk As DataGridViewRow = Field(Of DataGridView)(f, "dgvBulk").Rows(0)
+                    ' As typing and choosing do: the value and the change mark of the bulk row.
+                    bulk.Cells("dgvBulk_Mail").Value = "info@example.jp"
+                    bulk.Cells("dgvBulk_Mail").Tag = True
+                    bulk.Cells("dgvBulk_GenderId").Value = 2
+                    bulk.Cells("dgvBulk_GenderId").Tag = True
                     Field(Of ToolStripButton)(f, "tsbSet").PerformClick()
                     Field(Of ToolStripButton)(f, "tsbSave").PerformClick()
+                    genders = Field(Of DataGridView)(f, "dgvList").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("dgvList_GenderId").FormattedValue)).ToList()
                     f.Close()
                 End Sub))
 
-        Assert.Equal(2L, Scalar("SELECT COUNT(*) FROM M_CUSTOMER WHERE MAIL = 'info@example.jp'"))
+        Assert.Equal({"女性", "女性"}, genders)
+        Assert.Equal(2L, Scalar("SELECT COUNT(*) FROM M_CUSTOMER WHERE MAIL = 'info@example.jp' AND GENDER_ID = 2"))
         Assert.Equal("", Scalar("SELECT MAIL FROM M_CUSTOMER WHERE CUSTOMER_CODE = '2'"))
     End Sub
 
