@@ -235,4 +235,8 @@ Public Class FormMain
         ShowForm(New FormEvent())
     End Sub
 
+    Private Sub mnuContact_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuContact.Click, tsbContact.Click
+        ShowForm(New FormContact())
+    End Sub
+
 End Class
