@@ -603,30 +603,33 @@ Public Class ContactTests
     End Sub
 
     ''' <summary>
-    ''' The customer's contacts tab: it lists that customer's contacts under its folder tree (with its own
-    ''' folder), the done tick and a drop on a folder write at once, and delete goes through the editor.
+    ''' The customer form's 対応履歴 tab (ucCustomerContact): it lists that customer's contacts under its
+    ''' folder tree (with its own folder), the done tick and a drop on a folder write at once, and the
+    ''' form's delete goes through the editor.
     ''' </summary>
     <Fact>
-    Public Sub CustomerTab_ListsTicksFilesAndDeletes()
+    Public Sub CustomerForm_ContactTab_ListsTicksFilesAndDeletes()
         ThreeContacts()
-        Dim host As New Form With {.Size = New Drawing.Size(1000, 700)}
-        Dim uc As New ucCustomerContact With {.Dock = DockStyle.Fill}
-        host.Controls.Add(uc)
-        uc.Customer = New CustomerData With {.CustomerId = 1}
-        uc.OwnerForm = host
+        Dim form As New FormEditCustomer(EditMode.Update, 1) With {.SelectedTabIndex = CustomerTabIndex.Contact}
+        Dim uc As ucCustomerContact = Nothing
         Dim listed As List(Of String) = Nothing, tree As List(Of String) = Nothing, afterDelete As Integer
-        Dim dgv As DataGridView = F(Of DataGridView)(uc, "dgv")
-        Dim tv As TreeView = F(Of TreeView)(uc, "tv")
-        Dim titleCol As Integer = F(Of DataGridViewColumn)(uc, "colContactTitle").Index
-        Dim statusCol As Integer = F(Of DataGridViewColumn)(uc, "colContactStatus").Index
-        Run(host, {DialogResult.Yes},
+        Dim rowOf As Func(Of String, DataGridViewRow) =
+            Function(title) F(Of DataGridView)(uc, "dgv").Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(F(Of DataGridViewColumn)(uc, "colContactTitle").Index).Value) = title)
+        Run(form, {DialogResult.Yes},
             Sub()
-                uc.Reload()
-                listed = dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(titleCol).Value)).ToList()
-                tree = Captions(tv)
+                Dim find As Func(Of Control, ucCustomerContact) = Nothing
+                find = Function(c) If(TypeOf c Is ucCustomerContact, DirectCast(c, ucCustomerContact),
+                                      c.Controls.Cast(Of Control).Select(find).FirstOrDefault(Function(x) x IsNot Nothing))
+                uc = find(form)
+                Dim dgv As DataGridView = F(Of DataGridView)(uc, "dgv")
+                listed = dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(F(Of DataGridViewColumn)(uc, "colContactTitle").Index).Value)).ToList()
+                tree = Captions(F(Of TreeView)(uc, "tv"))
             End Sub,
             Sub()
-                Dim row As DataGridViewRow = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(titleCol).Value) = "見積依頼")
+                Dim dgv As DataGridView = F(Of DataGridView)(uc, "dgv")
+                Dim tv As TreeView = F(Of TreeView)(uc, "tv")
+                Dim statusCol As Integer = F(Of DataGridViewColumn)(uc, "colContactStatus").Index
+                Dim row As DataGridViewRow = rowOf("見積依頼")
                 dgv.ClearSelection()
                 row.Selected = True
                 dgv.CurrentCell = row.Cells(statusCol)
@@ -634,19 +637,19 @@ Public Class ContactTests
                 DirectCast(dgv.CurrentCell, IDataGridViewEditingCell).EditingCellFormattedValue = True
                 GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dgv, {New DataGridViewCellEventArgs(statusCol, row.Index)})
                 dgv.EndEdit()
+                ' What DragOver does: the node under the mouse becomes the selected node.
                 tv.SelectedNode = tv.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Name = "山田様専用")
                 GetType(ucCustomerContact).GetMethod("tvContactFolder_DragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(uc,
                     {tv, New DragEventArgs(New DataObject(New DataGridViewRow() {row}), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
             End Sub,
             Sub()
-                tv.SelectedNode = tv.Nodes(0)
-                Dim row As DataGridViewRow = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(titleCol).Value) = "納品")
-                dgv.ClearSelection()
-                row.Selected = True
-                host.BeginInvoke(New Action(AddressOf uc.DeleteData))
+                F(Of TreeView)(uc, "tv").SelectedNode = F(Of TreeView)(uc, "tv").Nodes(0)
+                F(Of DataGridView)(uc, "dgv").ClearSelection()
+                rowOf("納品").Selected = True
+                FormRunner.Click(form, "tsbDataDelete")
             End Sub,
             Sub() FormRunner.Click(Open(Of FormEditContact)(), "tsbDelete"),
-            Sub() afterDelete = dgv.Rows.Count)
+            Sub() afterDelete = F(Of DataGridView)(uc, "dgv").Rows.Count)
         Assert.Equal({"納品", "見積依頼"}, listed)
         Assert.Equal({"全て (2)", "未分類 (1)", "電話 (1)", "訪問 (0)", "メール (0)", "山田様専用 (0)"}, tree)
         Assert.Equal(1L, HeadValue(1, "STATUS"))
