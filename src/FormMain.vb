@@ -235,6 +235,10 @@ Public Class FormMain
         ShowForm(New FormEvent())
     End Sub
 
+    Private Sub mnuContact_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuContact.Click, tsbContact.Click
+        ShowForm(New FormContact())
+    End Sub
+
     ''' <summary>購買一覧</summary>
     Private Sub mnuSales_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSales.Click, tsbSales.Click
         ShowForm(New CustomerManager.FormSales())
