@@ -54,7 +54,8 @@ Namespace Dsr.DB
             Return Not (t.Contains("CHAR") OrElse t.Contains("CLOB") OrElse t.Contains("TEXT") OrElse t.Contains("BLOB"))
         End Function
 
-        ''' <summary>A column value as Jet gave it back: NULL as DBNull, dates as Date.</summary>
+        ''' <summary>A column value as Jet gave it back: NULL as DBNull, dates as Date, a whole number that
+        ''' fits as Integer (Jet's Long Integer is 32 bits; `Dim id As Integer? = ma.ExecuteScalar(…)` needs it).</summary>
         Friend Function ReadValue(ByVal reader As SqliteDataReader, ByVal i As Integer) As Object
             If reader.IsDBNull(i) Then Return DBNull.Value
             Dim t As String = If(reader.GetDataTypeName(i), "").ToUpperInvariant()
@@ -68,6 +69,7 @@ Namespace Dsr.DB
             If s IsNot Nothing AndAlso StoredDate.IsMatch(s) Then
                 Return Date.ParseExact(s, DateFormat, CultureInfo.InvariantCulture)
             End If
+            If TypeOf value Is Long AndAlso Integer.MinValue <= CLng(value) AndAlso CLng(value) <= Integer.MaxValue Then Return CInt(value)
             Return value
         End Function
 
