@@ -22,6 +22,7 @@ Partial Class FormMain
         Me.ssMain = New System.Windows.Forms.StatusStrip()
         Me.tsslUser = New System.Windows.Forms.ToolStripStatusLabel()
         Me.dgvCustomer = New System.Windows.Forms.DataGridView()
+        Me.nav = New TelreLin.ucNavigation()
         Me.mnuFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuDataBase = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuOption = New System.Windows.Forms.ToolStripMenuItem()
@@ -364,12 +365,25 @@ Partial Class FormMain
         Me.dgvCustomer.Size = New System.Drawing.Size(1008, 610)
         Me.dgvCustomer.TabIndex = 2
         '
+        'nav
+        '
+        Me.nav.ContactButton = Me.tsbContact
+        Me.nav.Dock = System.Windows.Forms.DockStyle.Right
+        Me.nav.EventButton = Me.tsbEvent
+        Me.nav.Location = New System.Drawing.Point(728, 49)
+        Me.nav.Name = "nav"
+        Me.nav.ReportButton = Me.tsbReport
+        Me.nav.ScheduleButton = Me.tsbSchedule
+        Me.nav.Size = New System.Drawing.Size(280, 610)
+        Me.nav.TabIndex = 4
+        '
         'FormMain
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(1008, 681)
         Me.Controls.Add(Me.dgvCustomer)
+        Me.Controls.Add(Me.nav)
         Me.Controls.Add(Me.ssMain)
         Me.Controls.Add(Me.tsMain)
         Me.Controls.Add(Me.msMain)
@@ -393,6 +407,7 @@ Partial Class FormMain
     Friend WithEvents ssMain As System.Windows.Forms.StatusStrip
     Friend WithEvents tsslUser As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents dgvCustomer As System.Windows.Forms.DataGridView
+    Friend WithEvents nav As TelreLin.ucNavigation
     Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuDataBase As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuOption As System.Windows.Forms.ToolStripMenuItem

@@ -30,6 +30,7 @@ Public Class FormMain
             End Using
         Loop
         Search()
+        nav.Search()
     End Sub
 
     ''' <summary>Lists the customers again.</summary>
@@ -56,6 +57,24 @@ Public Class FormMain
     ''' <summary>Shows who is logged in in the status bar.</summary>
     Private Sub ShowLoginUser()
         tsslUser.Text = "ログインユーザー：" & User.Current.Name
+    End Sub
+
+    ''' <summary>The navigation panel lists what is due once the window is shown.</summary>
+    Private Sub FormMain_ShownNavigation(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+        nav.Search()
+    End Sub
+
+    ''' <summary>A double-click in the navigation panel queued a form: it is shown, then both lists again.</summary>
+    Private Sub nav_NeedReload(ByVal sender As Object, ByVal e As EventArgs) Handles nav.NeedReload
+        ShowMovedForms()
+    End Sub
+
+    Private Sub tsbSchedule_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbSchedule.Click, mnuSchedule.Click
+        ShowForm(New FormSchedule())
+    End Sub
+
+    Private Sub tsbReport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbReport.Click, mnuReport.Click
+        ShowForm(New FormReport())
     End Sub
 
 End Class
