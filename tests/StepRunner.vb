@@ -1,0 +1,80 @@
+Imports System.Reflection
+
+''' <summary>
+''' Drives a modal form under Xvfb as FormRunner does, but a step waits: it is tried on each timer tick
+''' until it returns True (On(Of T) waits until a T is the window in front, and ready). So a step never runs
+''' while the window before it is still saving or loading. Message boxes are answered with the given
+''' answers in turn (the last one again when they run out); after 30 s every open form is closed.
+''' </summary>
+Friend Class StepRunner
+
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly answers As New Queue(Of DialogResult)
+    Private lastAnswer As DialogResult = DialogResult.Yes
+
+    Public Sub New(ByVal ParamArray answers() As DialogResult)
+        For Each a As DialogResult In answers
+            Me.answers.Enqueue(a)
+        Next
+    End Sub
+
+    Public Function Run(ByVal form As Form, ByVal ParamArray steps() As Func(Of Boolean)) As DialogResult
+        Dim timer As New Timer With {.Interval = 60}
+        Dim started As Date = Now
+        Dim i As Integer = 0
+        AddHandler timer.Tick,
+            Sub()
+                timer.Stop()
+                Try
+                    For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) IsMessageBox(o) AndAlso o.DialogResult = DialogResult.None).ToList()
+                        Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                        If answers.Count > 0 Then lastAnswer = answers.Dequeue()
+                        box.DialogResult = lastAnswer
+                        Return
+                    Next
+                    If (Now - started).TotalSeconds > 30 Then
+                        For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                            o.Dispose()
+                        Next
+                        Return
+                    End If
+                    If i < steps.Length Then
+                        If steps(i)() Then i += 1
+                        Return
+                    End If
+                    For Each o As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+                        If TypeOf o Is BaseForm Then DirectCast(o, BaseForm).IsChanged = False
+                        o.Close()
+                    Next
+                Finally
+                    If Not "done".Equals(timer.Tag) Then timer.Start()
+                End Try
+            End Sub
+        timer.Start()
+        Dim result As DialogResult = form.ShowDialog()
+        timer.Tag = "done"
+        timer.Dispose()
+        form.Dispose()
+        Return result
+    End Function
+
+    Private Shared Function IsMessageBox(ByVal f As Form) As Boolean
+        Return f.GetType().Name = "MessageBoxForm"
+    End Function
+
+    ''' <summary>The window in front: the last visible one that is not a message box.</summary>
+    Public Shared Function Front() As Form
+        Return Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso Not IsMessageBox(o)).LastOrDefault()
+    End Function
+
+    ''' <summary>A step that waits until a T is in front (and ready says so), then acts on it.</summary>
+    Public Shared Function [On](Of T As Form)(ByVal act As Action(Of T), Optional ByVal ready As Func(Of T, Boolean) = Nothing) As Func(Of Boolean)
+        Return Function()
+                   Dim f As T = TryCast(Front(), T)
+                   If f Is Nothing OrElse (ready IsNot Nothing AndAlso Not ready(f)) Then Return False
+                   act(f)
+                   Return True
+               End Function
+    End Function
+
+End Class
