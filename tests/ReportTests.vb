@@ -103,11 +103,11 @@ Public Class ReportTests
                                         Field(Of TextBox)(edit, "txtDetail").Text &= "テスト商事を訪問"
                                         Click(edit, "tsbSave")
                                     End Sub),
-            OnReport(Sub(f)
-                         listed = Kinds(f)
-                         SelectRow(f, Today)
-                         Click(f, "tsbReport")
-                     End Sub),
+            [On](Of FormReport)(Sub(f)
+                                    listed = Kinds(f)
+                                    SelectRow(f, Today)
+                                    Click(f, "tsbReport")
+                                End Sub, Function(f) Kinds(f).Contains(FormReport.DataTypes.Report)),
             [On](Of FormEditReport)(Sub(edit)
                                         secondTitle = edit.Text
                                         secondText = Field(Of TextBox)(edit, "txtDetail").Text
@@ -139,10 +139,10 @@ Public Class ReportTests
                                          Field(Of TextBox)(edit, "txtDetail").Text = "お疲れさまでした"
                                          Click(edit, "tsbSave")
                                      End Sub),
-            OnReport(Sub(f)
-                         SelectRow(f, ReportData.Day, FormReport.DataTypes.Comment)
-                         Click(f, "tsbOpen")
-                     End Sub),
+            [On](Of FormReport)(Sub(f)
+                                    SelectRow(f, ReportData.Day, FormReport.DataTypes.Comment)
+                                    Click(f, "tsbOpen")
+                                End Sub, Function(f) Kinds(f).Contains(FormReport.DataTypes.Comment)),
             [On](Of FormEditComment)(Sub(edit) afterWriterOpened = Value("SELECT STATUS FROM T_REPORT_COMMENT")))
         Assert.Equal("2,1,2024/01/17,お疲れさまでした", String.Join(",", Value("SELECT FROM_TANTOU_ID FROM T_REPORT_COMMENT"),
             Value("SELECT TO_TANTOU_ID FROM T_REPORT_COMMENT"), CDate(Value("SELECT SDATE FROM T_REPORT_COMMENT")).ToString("yyyy/MM/dd"),

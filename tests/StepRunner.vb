@@ -2,9 +2,10 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Drives a modal form under Xvfb as FormRunner does, but a step waits: it is tried on each timer tick
-''' until it returns True (On(Of T) waits until a T is the window in front, and ready). So a step never runs
-''' while the window before it is still saving or loading. Message boxes are answered with the given
-''' answers in turn (the last one again when they run out); after 30 s every open form is closed.
+''' until it returns True (On(Of T) waits until a T is the window in front, and ready). A dialog that closes
+''' leaves its caller's loop only after the pending messages, so a step that reads what the caller does
+''' after it (a reload) says so with ready. Message boxes are answered with the given answers in turn (the
+''' last one again when they run out); after 30 s every open form is closed.
 ''' </summary>
 Friend Class StepRunner
 
@@ -22,9 +23,13 @@ Friend Class StepRunner
         Dim timer As New Timer With {.Interval = 60}
         Dim started As Date = Now
         Dim i As Integer = 0
+        Dim busy As Boolean = False
+        ' The timer keeps running (Mono loses a timer stopped and started again in its own tick); a tick
+        ' that comes while a step runs does nothing.
         AddHandler timer.Tick,
             Sub()
-                timer.Stop()
+                If busy Then Return
+                busy = True
                 Try
                     For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) IsMessageBox(o) AndAlso o.DialogResult = DialogResult.None).ToList()
                         Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
@@ -33,7 +38,8 @@ Friend Class StepRunner
                         Return
                     Next
                     If (Now - started).TotalSeconds > 30 Then
-                        For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                        timer.Stop()
+                        For Each o As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
                             o.Dispose()
                         Next
                         Return
@@ -47,12 +53,11 @@ Friend Class StepRunner
                         o.Close()
                     Next
                 Finally
-                    If Not "done".Equals(timer.Tag) Then timer.Start()
+                    busy = False
                 End Try
             End Sub
         timer.Start()
         Dim result As DialogResult = form.ShowDialog()
-        timer.Tag = "done"
         timer.Dispose()
         form.Dispose()
         Return result
@@ -62,9 +67,10 @@ Friend Class StepRunner
         Return f.GetType().Name = "MessageBoxForm"
     End Function
 
-    ''' <summary>The window in front: the last visible one that is not a message box.</summary>
+    ''' <summary>The window in front: the last open one that is not a message box, when it is visible.</summary>
     Public Shared Function Front() As Form
-        Return Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso Not IsMessageBox(o)).LastOrDefault()
+        Dim last As Form = Application.OpenForms.Cast(Of Form).Where(Function(o) Not IsMessageBox(o)).LastOrDefault()
+        Return If(last IsNot Nothing AndAlso last.Visible, last, Nothing)
     End Function
 
     ''' <summary>A step that waits until a T is in front (and ready says so), then acts on it.</summary>
