@@ -232,9 +232,11 @@ Public Class DataBase
             InitComboBox(cmb, GetTantouComboItems(blank_name))
         End Sub
 
+        ''' <summary>先頭の項目を選んでおく（FormReport は選べないユーザー（管理者）を選んだ時、選択が外れて先頭の「全員」に戻る）</summary>
         Public Shared Sub InitTantouToolStripComboBox(ByVal cmb As ToolStripComboBox, ByVal blank_name As String)
             cmb.Items.Clear()
             cmb.Items.AddRange(GetTantouComboItems(blank_name))
+            If 0 < cmb.Items.Count Then cmb.SelectedIndex = 0
         End Sub
 
         Public Shared Sub InitGroupComboBox(ByVal cmb As ComboBox, ByVal blank_name As String)
