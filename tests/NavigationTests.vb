@@ -15,6 +15,7 @@ Public Class NavigationTests
     Public Sub New()
         ReportData.Create("navigation")
         MySetting.ForceExit = False
+        Ini.Basic.ConfirmBackup = False
         Ini.Report.Notify = True
         Ini.Report.SearchDataFlag = &HFF
         Ini.Schedule.NaviRange = 7

@@ -24,26 +24,27 @@ Friend Class StepRunner
         Dim started As Date = Now
         Dim i As Integer = 0
         Dim busy As Boolean = False
-        ' The timer keeps running (Mono loses a timer stopped and started again in its own tick); a tick
-        ' that comes while a step runs does nothing.
+        ' The timer keeps running (Mono loses a timer stopped and started again in its own tick). Message
+        ' boxes are answered on every tick, also while a step or the closing waits in one; a step does not
+        ' start while another runs.
         AddHandler timer.Tick,
             Sub()
+                For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) IsMessageBox(o) AndAlso o.DialogResult = DialogResult.None).ToList()
+                    Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                    If answers.Count > 0 Then lastAnswer = answers.Dequeue()
+                    box.DialogResult = lastAnswer
+                    Return
+                Next
+                If (Now - started).TotalSeconds > 30 Then
+                    timer.Stop()
+                    For Each o As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+                        o.Dispose()
+                    Next
+                    Return
+                End If
                 If busy Then Return
                 busy = True
                 Try
-                    For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) IsMessageBox(o) AndAlso o.DialogResult = DialogResult.None).ToList()
-                        Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
-                        If answers.Count > 0 Then lastAnswer = answers.Dequeue()
-                        box.DialogResult = lastAnswer
-                        Return
-                    Next
-                    If (Now - started).TotalSeconds > 30 Then
-                        timer.Stop()
-                        For Each o As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
-                            o.Dispose()
-                        Next
-                        Return
-                    End If
                     If i < steps.Length Then
                         If steps(i)() Then i += 1
                         Return
