@@ -1265,6 +1265,8 @@ Public Class ucSummaryList
         Do While (ma.Read)
             Dim contactId As Integer = ma("CONTACT_ID", -1)
             Dim finishDate As Date = CType(ma("FINISH_DATE", Date.MaxValue), Date)
+            ' Without a period the query also returns open heads; they have no finish to list.
+            If finishDate = Date.MaxValue Then Continue Do
             For Each r As BaseReportData In reports
                 If TypeOf r Is ContactReportData = False Then Continue For
                 Dim cr As ContactReportData = CType(r, ContactReportData)
