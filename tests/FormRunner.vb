@@ -95,6 +95,20 @@ Friend Class FormRunner
         Next
     End Sub
 
+    ''' <summary>
+    ''' A step that runs act on the form of type T once that form has been shown and is the last one open;
+    ''' until then it runs again on the next tick (a click posted by the step before may not have opened or
+    ''' closed its window yet, or the window may still be loading).
+    ''' </summary>
+    Public Shared Function [When](Of T As Form)(ByVal act As Action(Of T)) As Action
+        Return Sub()
+                   Dim last As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible)
+                   Dim shown As FieldInfo = GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance)
+                   If Not TypeOf last Is T OrElse (shown IsNot Nothing AndAlso Not CBool(shown.GetValue(last))) Then Throw New NotYetException()
+                   act(CType(last, T))
+               End Sub
+    End Function
+
     ''' <summary>A step that waits: it runs again on the next tick until condition holds.</summary>
     Public Shared Function Until(ByVal condition As Func(Of Boolean)) As Action
         Return Sub()
