@@ -86,7 +86,7 @@ Friend Class FormRunner
     End Function
 
     ''' <summary>Closes every open window, the last opened first, without the save question.</summary>
-    Private Shared Sub CloseAll()
+    Friend Shared Sub CloseAll()
         For Each o As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
             If TypeOf o Is BaseForm Then DirectCast(o, BaseForm).IsChanged = False
             ' Mono ends a modal loop when DialogResult is set, not when the form is disposed.

@@ -178,12 +178,14 @@ Public Class ReportTests
     End Sub
 
     ''' <summary>A step that answers Mono's save dialog with a full path.</summary>
-    Private Shared Function SaveFileAs(ByVal path As String) As Func(Of Boolean)
+    Friend Shared Function SaveFileAs(ByVal path As String) As Func(Of Boolean)
         Return Function()
                    Dim dlg As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.GetType().Name = "DialogForm" AndAlso o.Visible)
-                   If dlg Is Nothing Then Return False
-                   dlg.Controls.OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(".csv")).Text = path
-                   dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                   ' The file name box gets the suggested name once the dialog has loaded.
+                   Dim name As ComboBox = dlg?.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.Text.EndsWith(".csv"))
+                   If name Is Nothing OrElse dlg.AcceptButton Is Nothing Then Return False
+                   name.Text = path
+                   dlg.AcceptButton.PerformClick()
                    Return True
                End Function
     End Function

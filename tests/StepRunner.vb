@@ -5,7 +5,7 @@ Imports System.Reflection
 ''' until it returns True (On(Of T) waits until a T is the window in front, and ready). A dialog that closes
 ''' leaves its caller's loop only after the pending messages, so a step that reads what the caller does
 ''' after it (a reload) says so with ready. Message boxes are answered with the given answers in turn (the
-''' last one again when they run out); after 30 s every open form is closed.
+''' last one again when they run out); after 30 s every open form is closed, as at the end.
 ''' </summary>
 Friend Class StepRunner
 
@@ -24,6 +24,7 @@ Friend Class StepRunner
         Dim started As Date = Now
         Dim i As Integer = 0
         Dim busy As Boolean = False
+        Dim timedOut As String = Nothing
         ' The timer keeps running (Mono loses a timer stopped and started again in its own tick). Message
         ' boxes are answered on every tick, also while a step or the closing waits in one; a step does not
         ' start while another runs.
@@ -37,9 +38,9 @@ Friend Class StepRunner
                 Next
                 If (Now - started).TotalSeconds > 30 Then
                     timer.Stop()
-                    For Each o As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
-                        o.Dispose()
-                    Next
+                    timedOut = "step " & (i + 1) & " not done in 30 s; open: " &
+                        String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(o) o.GetType().Name & If(o.Visible, "", "(hidden)")))
+                    FormRunner.CloseAll()
                     Return
                 End If
                 If busy Then Return
@@ -49,10 +50,7 @@ Friend Class StepRunner
                         If steps(i)() Then i += 1
                         Return
                     End If
-                    For Each o As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
-                        If TypeOf o Is BaseForm Then DirectCast(o, BaseForm).IsChanged = False
-                        o.Close()
-                    Next
+                    FormRunner.CloseAll()
                 Finally
                     busy = False
                 End Try
@@ -61,6 +59,7 @@ Friend Class StepRunner
         Dim result As DialogResult = form.ShowDialog()
         timer.Dispose()
         form.Dispose()
+        If timedOut IsNot Nothing Then Throw New TimeoutException(timedOut)
         Return result
     End Function
 

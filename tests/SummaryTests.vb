@@ -72,13 +72,7 @@ Public Class SummaryTests
         Dim pages As Integer
         Call New StepRunner(DialogResult.Yes).Run(OpenOnSummary(),
             [On](Of FormEditCustomer)(Sub(f) Click(f, "btnSummaryCsv"), AddressOf Loaded),
-            Function()
-                Dim dlg As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.GetType().Name = "DialogForm" AndAlso o.Visible)
-                If dlg Is Nothing Then Return False
-                dlg.Controls.OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(".csv")).Text = path
-                dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
-                Return True
-            End Function,
+            ReportTests.SaveFileAs(path),
             [On](Of FormEditCustomer)(Sub(f) Click(f, "btnSummaryPrint"), Function(f) IO.File.Exists(path)),
             [On](Of ComPrintLibrary.DialogPrint)(Sub(dlg)
                                                      Dim document = dlg.Controls.OfType(Of PrintPreviewControl).First().Document

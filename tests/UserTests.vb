@@ -98,7 +98,7 @@ Public Class UserTests
                             "MAIL", "", "PERMISSION", 1, "LOGIN_ID", loginId, "LOGIN_PASSWORD", password, "ENABLED", enabled)
     End Sub
 
-    <Fact(Skip:="In the full run the reloaded list sometimes lacks the new user (Mono grid rebinding); open in issue 6")>
+    <Fact>
     Public Sub UserMaster_AddThroughTheEditor_SavesTheLoginAndTheSalesPermission_AndListsTheUser()
         Dim listed As List(Of String) = Nothing
         Dim result As DialogResult = Run(New FormMasterUser(), DialogResult.OK,
