@@ -67,9 +67,13 @@ Friend Class StepRunner
         Return f.GetType().Name = "MessageBoxForm"
     End Function
 
-    ''' <summary>The window in front: the last open one that is not a message box, when it is visible.</summary>
+    ''' <summary>
+    ''' The window in front: the last open one that is not a message box, when it is visible. Mono keeps some
+    ''' windows that were shown and hidden again in OpenForms (the print status dialog): they are passed over.
+    ''' </summary>
     Public Shared Function Front() As Form
-        Dim last As Form = Application.OpenForms.Cast(Of Form).Where(Function(o) Not IsMessageBox(o)).LastOrDefault()
+        Dim shown As FieldInfo = GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim last As Form = Application.OpenForms.Cast(Of Form).Where(Function(o) Not IsMessageBox(o) AndAlso (o.Visible OrElse Not CBool(shown.GetValue(o)))).LastOrDefault()
         Return If(last IsNot Nothing AndAlso last.Visible, last, Nothing)
     End Function
 
