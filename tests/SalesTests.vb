@@ -37,6 +37,22 @@ Public Class SalesTests
         TestDataBase.Insert("T_SALES_DETAIL", "SALES_ID", 2, "PRODUCT_NO", 0, "PRODUCT_ID", 3, "PRODUCT_NAME", "ぶどう", "AMOUNT", 1, "COST", 980, "PRICE", 980)
     End Sub
 
+    ''' <summary>The search and analysis tabs are for the admin and for users with the sales permission (bit 1).</summary>
+    <Theory>
+    <InlineData(0, "tpCustomer")>
+    <InlineData(1, "tpCustomer,tpSearch,tpAnalyzeDay,tpAnalyzeProduct,tpAnalyzeCustomer,tpAnalyzeTantou")>
+    Public Sub Tabs_SearchAndAnalysisOnlyWithTheSalesPermission(ByVal permission As Integer, ByVal expected As String)
+        Using ma As New MDBAssist(MDBAssist.OpenMode.ReadWrite)
+            ma.UpdateData("M_TANTOU", New Dictionary(Of String, Object) From {{"PERMISSION", permission}}, "TANTOU_ID = 5", True, False)
+            ma.ExecuteReader("SELECT * FROM M_TANTOU WHERE TANTOU_ID = 5")
+            ma.Read()
+            User.Current = New User(ma)
+        End Using
+        Using f As New FormSales()
+            Assert.Equal(expected, String.Join(",", Field(Of TabControl)(f, "tc").TabPages.Cast(Of TabPage).Select(Function(p) p.Name)))
+        End Using
+    End Sub
+
     Private Shared Function Yen(ByVal value As Decimal) As String
         Return value.ToString("C0")
     End Function
