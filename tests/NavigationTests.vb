@@ -7,7 +7,7 @@ Imports TelreLin.Tests.StepRunner
 ''' <summary>
 ''' The navigation panel in the main window: a schedule of today and a received comment listed, a
 ''' double-click on each opening its list through the main window's queue; and the rules of what it lists
-''' (the missing report while Ini.Report.Notify is on, whose schedules a user and the admin see).
+''' (the missing report while Ini.Report.Notify is on, whose schedules and notices a user and the admin see).
 ''' </summary>
 Public Class NavigationTests
     Implements IDisposable
@@ -109,6 +109,34 @@ Public Class NavigationTests
         User.Current = New User()
         check()
         Assert.Equal({True, False, False, False}, flagged.ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' Notices: the open occurrences up to Ini.Event.NaviRange days ahead, or up to the notice's own CALL_RANGE
+    ''' when it has one; a user sees the notices they are staff of, the admin all.
+    ''' </summary>
+    <Fact>
+    Public Sub Notices_OpenOnesWithinTheirRange_AUserTheirOwn_TheAdminAll()
+        Ini.Report.Notify = False
+        Ini.Event.NaviRange = 7
+        For Each e In {New With {.Id = 1, .Staff = "<1>", .Range = 0, .Days = 2, .Status = 0, .Title = "定期点検"},
+                       New With {.Id = 2, .Staff = "<1>", .Range = 0, .Days = 30, .Status = 0, .Title = "先の点検"},
+                       New With {.Id = 3, .Staff = "<1>", .Range = 40, .Days = 30, .Status = 0, .Title = "契約更新"},
+                       New With {.Id = 4, .Staff = "<2>", .Range = 0, .Days = 0, .Status = 0, .Title = "鈴木の点検"},
+                       New With {.Id = 5, .Staff = "<1>", .Range = 0, .Days = 1, .Status = 1, .Title = "済んだ点検"}}
+            TestDataBase.Insert("T_EVENT", "EVENT_ID", e.Id, "CUSTOMER_ID", 1, "TITLE", e.Title, "DETAIL", "", "TANTOU_ID", e.Staff, "CALL_RANGE", e.Range)
+            TestDataBase.Insert("T_EVENT_DATA", "EVENT_ID", e.Id, "SDATE", Today.AddDays(e.Days).ToString("yyyy/MM/dd"), "STATUS", e.Status)
+        Next
+        Dim seen = Function() As String
+                       Using panel As New ucNavigation()
+                           panel.Search()
+                           Return String.Join(",", Rows(panel).Select(Function(r) r.Substring(r.IndexOf("　") + 1)))
+                       End Using
+                   End Function
+        ReportData.LogIn(1)
+        Assert.Equal("定期点検,契約更新", seen())
+        User.Current = New User()
+        Assert.Equal("鈴木の点検,定期点検,契約更新", seen())
     End Sub
 
     ''' <summary>A user sees the schedules they are staff of, shared or not; the admin sees the shared ones.</summary>
