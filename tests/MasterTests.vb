@@ -214,7 +214,7 @@ Public Class MasterTests
                              "2030011,桁違い" & vbLf & "abcdefgh,文字" & vbLf & "20301103" & vbLf & "20301123,勤労感謝の日" & vbLf
         Dim form As New FormMasterHoliday()
         Dim runner As New FormRunner(DialogResult.Yes)
-        Using New HolidayServer(list)
+        Using New WebServerStandIn(True, WebServerStandIn.RunningVersionPlus(0), , list)
             runner.Run(form,
                 Sub()
                     Field(Of Dsr.Controls.DateTimeTextBox)(form, "dttHolidayDate").Text = "2030/05/05"

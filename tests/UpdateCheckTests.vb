@@ -8,7 +8,7 @@ Public Class UpdateCheckTests
     Public Sub CheckUpdate_ComparesTheServersVersionWithTheRunningOne(
             ByVal running As Boolean, ByVal newer As Integer, ByVal expected As ComUpdate.CheckUpdateResult)
         Dim url As String = "http://www.vendor-updates.example/download-" & newer & ".html"
-        Using New UpdateServer(running, UpdateServer.RunningVersionPlus(newer), url)
+        Using New WebServerStandIn(running, WebServerStandIn.RunningVersionPlus(newer), url)
             Assert.Equal(expected, ComUpdate.CheckUpdate)
         End Using
         If expected = ComUpdate.CheckUpdateResult.Update Then Assert.Equal(url, ComUpdate.DownLoadUrl)
@@ -29,7 +29,7 @@ Public Class UpdateCheckTests
                 shownUrl = d.Controls("lblUrl").Text
                 CType(d.Controls("btnCancel"), Button).PerformClick()
             End Sub)
-            Using New UpdateServer(running, UpdateServer.RunningVersionPlus(newer), "http://www.vendor-updates.example/dl.html")
+            Using New WebServerStandIn(running, WebServerStandIn.RunningVersionPlus(newer), "http://www.vendor-updates.example/dl.html")
                 Program.CheckUpdateOnStart(Nothing)
             End Using
         End Using

@@ -2,24 +2,29 @@ Imports System.Net
 
 ''' <summary>
 ''' The web server stand-in (stubs/WebServer) started for a test on a free loopback port, answering from a
-''' versions.csv of the test's own, and made the proxy of the program's web requests while it lives.
+''' versions.csv of the test's own (and a holidays.csv, when given), and made the proxy of the program's web
+''' requests while it lives.
 ''' Stopped (or never started) it leaves the proxy pointing at a port where nothing listens.
 ''' </summary>
-Friend Class UpdateServer
+Friend Class WebServerStandIn
     Implements IDisposable
 
     Private ReadOnly savedProxy As IWebProxy = WebRequest.DefaultWebProxy
     Private ReadOnly folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "updateserver-" & Guid.NewGuid().ToString("N"))
     Private server As Process
 
-    ''' <summary>The stand-in's data: this product at version, with its download page url; nothing when running is False.</summary>
-    Public Sub New(ByVal running As Boolean, Optional ByVal version As String = "", Optional ByVal url As String = "")
+    ''' <summary>
+    ''' The stand-in's data: this product at version, with its download page url, and the holiday list (the
+    ''' shipped one when none is given); nothing when running is False.
+    ''' </summary>
+    Public Sub New(ByVal running As Boolean, Optional ByVal version As String = "", Optional ByVal url As String = "", Optional ByVal holidays As String = Nothing)
         Dim port As Integer = FreePort()
         If running Then
             IO.Directory.CreateDirectory(folder)
             For Each name As String In {"WebServer.exe", "holidays.csv"}
                 IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), IO.Path.Combine(folder, name))
             Next
+            If holidays IsNot Nothing Then IO.File.WriteAllText(IO.Path.Combine(folder, "holidays.csv"), holidays)
             IO.File.WriteAllText(IO.Path.Combine(folder, "versions.csv"), MySetting.ProductCode & "," & version & "," & url & vbLf)
             server = Process.Start(New ProcessStartInfo("mono", """" & IO.Path.Combine(folder, "WebServer.exe") & """ " & port) With {
                 .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
