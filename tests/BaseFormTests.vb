@@ -50,11 +50,7 @@ Public Class BaseFormTests
                     asked += 1
                     box.DialogResult = answer
                 Next
-                If (Now - started).TotalSeconds > 20 Then
-                    For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                        o.Dispose()
-                    Next
-                End If
+                If (Now - started).TotalSeconds > 20 Then FormRunner.CloseAll()
             End Sub
         AddHandler stepTimer.Tick,
             Sub()

@@ -20,11 +20,7 @@ Friend Class DialogDriver(Of T As Form)
                     If seen.Add(box) Then _Asked += 1
                     box.DialogResult = answer
                 Next
-                If (Now - started).TotalSeconds > 30 Then
-                    For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                        o.Dispose()
-                    Next
-                End If
+                If (Now - started).TotalSeconds > 30 Then FormRunner.CloseAll()
             End Sub
         ' A handler may open modal windows of its own; the box timer goes on answering meanwhile.
         AddHandler formTimer.Tick,
