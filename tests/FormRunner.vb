@@ -103,10 +103,15 @@ Friend Class FormRunner
     Public Shared Function [When](Of T As Form)(ByVal act As Action(Of T)) As Action
         Return Sub()
                    Dim last As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible)
-                   Dim shown As FieldInfo = GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance)
-                   If Not TypeOf last Is T OrElse (shown IsNot Nothing AndAlso Not CBool(shown.GetValue(last))) Then Throw New NotYetException()
+                   If Not TypeOf last Is T OrElse Not WasShown(last) Then Throw New NotYetException()
                    act(CType(last, T))
                End Sub
+    End Function
+
+    ''' <summary>Whether the form has raised Shown (Mono's own flag; True where there is none).</summary>
+    Public Shared Function WasShown(ByVal f As Form) As Boolean
+        Dim shown As FieldInfo = GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return shown Is Nothing OrElse CBool(shown.GetValue(f))
     End Function
 
     ''' <summary>A step that waits: it runs again on the next tick until condition holds.</summary>

@@ -415,12 +415,7 @@ Public Class SalesTests
                 SelectRows(Field(Of DataGridView)(f, "dgvSales"), 0, 1)
                 Click(f, "tsbExport")
             End Sub,
-            Until(Function() Application.OpenForms.Cast(Of Form).Any(Function(o) o.GetType().Name = "DialogForm" AndAlso o.Visible)),
-            Sub()
-                Dim save As Form = Application.OpenForms.Cast(Of Form).First(Function(o) o.GetType().Name = "DialogForm")
-                save.Controls.OfType(Of ComboBox).First(Function(c) c.Text = "購買履歴.csv").Text = path
-                save.AcceptButton.PerformClick()
-            End Sub)
+            Until(ReportTests.SaveFileAs(path)))
 
         Dim line As String = """{0}"",""{1}"",""{2}"",""{3}"",""{4}"",""{5}"",""{6}"",""{7}"",""{8}"",""{9}"""
         Assert.Equal({String.Format(line, "売上日", "顧客名", "関係者名", "商品名", "小計", "調整額", "合計", "内消費税額", "売上入力", "備考"),

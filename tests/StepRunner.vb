@@ -72,8 +72,7 @@ Friend Class StepRunner
     ''' windows that were shown and hidden again in OpenForms (the print status dialog): they are passed over.
     ''' </summary>
     Public Shared Function Front() As Form
-        Dim shown As FieldInfo = GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Dim last As Form = Application.OpenForms.Cast(Of Form).Where(Function(o) Not IsMessageBox(o) AndAlso (o.Visible OrElse Not CBool(shown.GetValue(o)))).LastOrDefault()
+        Dim last As Form = Application.OpenForms.Cast(Of Form).Where(Function(o) Not IsMessageBox(o) AndAlso (o.Visible OrElse Not FormRunner.WasShown(o))).LastOrDefault()
         Return If(last IsNot Nothing AndAlso last.Visible, last, Nothing)
     End Function
 
