@@ -754,7 +754,7 @@ Public Class FormEditContact
         Me.dgv.Sort(Me.colSDate, System.ComponentModel.ListSortDirection.Ascending)
 
         '追加した行を選択状態にする.
-        new_row.Selected = False
+        Me.dgv.ClearSelection()
         new_row.Selected = True
 
     End Sub

@@ -114,7 +114,7 @@ Public Class FormEditMasterCommon
             Using ma As New MDBAssist(MDBAssist.OpenMode.Transaction)
                 If thisEditMode = EditMode.Insert Then
                     '新しいIDは最大値＋１
-                    thisId = CInt(ma.ExecuteScalar(String.Format("SELECT MAX({0}_ID) FROM {1}", columnName, tableName), Nothing, 0)) + 1
+                    thisId = Math.Max(CInt(ma.ExecuteScalar(String.Format("SELECT MAX({0}_ID) FROM {1}", columnName, tableName), Nothing, 0)), 0) + 1
                     values(columnName & "_ID") = thisId
                     values("ENABLED") = 1
                     values("LST_ADD_DATE") = values("LST_UPD_DATE")

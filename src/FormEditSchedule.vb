@@ -61,6 +61,8 @@ Public Class FormEditSchedule
                 tsbSave.Visible = False
                 tsbDelete.Visible = True
         End Select
+        ' 管理者のスケジュールは共有（管理者は共有スケジュールで検索する）
+        If User.Current.IsAdmin Then chkShare.Checked = True : chkShare.Enabled = False
 
         IsChanged = False
     End Sub

@@ -384,6 +384,8 @@ Public Class FormMasterTax
         If e.ColumnIndex < 0 Then
             Exit Sub
         End If
+        ' Mono ends an edit of a read-only cell too (EditOnEnter), which nobody could have typed into.
+        If dgv(e.ColumnIndex, e.RowIndex).ReadOnly Then Exit Sub
         ' Mono ends the edit of the new row before the typed value reaches the cell and adds the row
         ' after: the handler runs again once the row is there.
         If dgv.Rows(e.RowIndex).IsNewRow Then

@@ -342,7 +342,7 @@ Public Class ContactTests
     ''' <summary>
     ''' The editor: saving without a title or a customer is refused; a new contact with two dated entries,
     ''' a folder, a due date, the done state, an attachment and the header template is saved; it is edited
-    ''' and deleted again.
+    ''' (an entry added and removed) and deleted again.
     ''' </summary>
     <Fact>
     Public Sub EditContact_AddWithTwoEntries_Edit_Delete_AndTheChecks()
@@ -391,7 +391,10 @@ Public Class ContactTests
         Assert.Equal(header & "見積書を送付", Scalar("SELECT DETAIL FROM T_CONTACT_BODY WHERE CONTACT_ID = 1 AND SDATE = '2024/01/15 15:30:00'"))
 
         Dim entries As Integer
-        Run(New FormEditContact(EditMode.Update, 1, 1), {DialogResult.OK},
+        ' An entry added with 新規 is the one row selected, and 削除 removes it again.
+        Run(New FormEditContact(EditMode.Update, 1, 1), {DialogResult.Yes},
+            Sub() FormRunner.Click(Open(Of FormEditContact)(), "tsbNew"),
+            Sub() FormRunner.Click(Open(Of FormEditContact)(), "tsbDel"),
             Sub()
                 Dim edit As FormEditContact = Open(Of FormEditContact)()
                 entries = F(Of DataGridView)(edit, "dgv").Rows.Count

@@ -87,6 +87,8 @@ Public Class MasterTests
 
         Assert.Contains("テスト", names)
         Assert.Equal("テスト", Value(String.Format("SELECT {0}_NAME FROM {1} WHERE {0}_CODE = '7' AND ENABLED = 1", prefix, table)))
+        ' Staff filters keep ids above 0; the admin's −999 is the only staff row of a new database.
+        Assert.True(0 < CInt(Value(String.Format("SELECT {0}_ID FROM {1} WHERE {0}_CODE = '7'", prefix, table))))
     End Sub
 
     ''' <summary>Edit and delete through FormEditMasterCommon; the list stays open while no negotiation type is left.</summary>
@@ -191,16 +193,21 @@ Public Class MasterTests
         Assert.Equal(12D, SalesConfig.Tax)
         Assert.Equal(SalesConfig.RoundType.Round, SalesConfig.TaxRound)
 
-        ' Opened again: the rounding shows by name, and a changed rate keeps the row's start date.
+        ' Opened again with a past rate before it: the rounding shows by name, a changed rate keeps the row's
+        ' start date, and the past row, read-only, is neither refused nor changed.
+        TestDataBase.Insert("M_TAX", "TAX_ID", 2, "TAX_DATE", "2014/04/01", "TAX_VALUE", 8, "TAX_ROUND", 1)
         Dim again As New FormMasterTax()
         Dim grid As DataGridView = Field(Of DataGridView)(again, "dgv")
         Dim roundShown As Object = Nothing
-        Call New FormRunner(DialogResult.Yes).Run(again,
-            Sub() roundShown = grid(4, 0).FormattedValue,
-            Sub() TypeCell(grid, 0, 3, "8"),
+        Dim againRunner As New FormRunner(DialogResult.Yes)
+        againRunner.Run(again,
+            Sub() roundShown = grid(4, 1).FormattedValue,
+            Sub() TypeCell(grid, 1, 3, "9"),
             Sub() Click(again, "tsbSave"))
         Assert.Equal("四捨五入", roundShown)
-        Assert.Equal(start.ToString("yyyy/MM/dd") & ",8,3", Value("SELECT substr(TAX_DATE, 1, 10) || ',' || TAX_VALUE || ',' || TAX_ROUND FROM M_TAX"))
+        Assert.DoesNotContain(againRunner.Messages, Function(m) m.StartsWith("適用開始日"))
+        Assert.Equal("2014/04/01,8,1;" & start.ToString("yyyy/MM/dd") & ",9,3",
+                     Value("SELECT group_concat(substr(TAX_DATE, 1, 10) || ',' || TAX_VALUE || ',' || TAX_ROUND, ';') FROM (SELECT * FROM M_TAX ORDER BY TAX_DATE)"))
     End Sub
 
     ''' <summary>

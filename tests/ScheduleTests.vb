@@ -67,6 +67,22 @@ Public Class ScheduleTests
         Assert.Equal(0, TestDataBase.Count("T_SCHEDULE"))
     End Sub
 
+    ''' <summary>The admin sees the shared schedules: what the admin saves is shared, and listed.</summary>
+    <Fact>
+    Public Sub Admin_SavesASharedSchedule_ThatTheListShows()
+        User.Current = New User()
+        Dim added As List(Of String)
+        Call New StepRunner(DialogResult.Yes).Run(New FormSchedule(),
+            [On](Of FormSchedule)(Sub(f) Click(f, "tsbInsert")),
+            [On](Of FormEditSchedule)(Sub(edit)
+                                          Field(Of TextBox)(edit, "txtTitle").Text = "全体会議"
+                                          Click(edit, "tsbSave")
+                                      End Sub),
+            [On](Of FormSchedule)(Sub(f) added = Rows(f), Function(f) Rows(f).Count > 0))
+        Assert.Equal({"全体会議:未"}, added.ToArray())
+        Assert.Equal(1L, CLng(Value("SELECT SHARE_TYPE FROM T_SCHEDULE")))
+    End Sub
+
     ''' <summary>What the editor writes, as the panel, the report and the summary read it.</summary>
     <Fact>
     Public Sub Editor_WritesStartAndEndAsDigits_TheStaffAsAnIdList_AndTheSharing()

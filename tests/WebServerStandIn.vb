@@ -27,7 +27,7 @@ Friend Class WebServerStandIn
             If holidays IsNot Nothing Then IO.File.WriteAllText(IO.Path.Combine(folder, "holidays.csv"), holidays)
             IO.File.WriteAllText(IO.Path.Combine(folder, "versions.csv"), MySetting.ProductCode & "," & version & "," & url & vbLf)
             server = Process.Start(New ProcessStartInfo("mono", """" & IO.Path.Combine(folder, "WebServer.exe") & """ " & port) With {
-                .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
+                .UseShellExecute = False, .RedirectStandardOutput = True})
             Assert.StartsWith("listening", server.StandardOutput.ReadLine())
         End If
         WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & port)
@@ -50,8 +50,8 @@ Friend Class WebServerStandIn
     Public Sub Dispose() Implements IDisposable.Dispose
         WebRequest.DefaultWebProxy = savedProxy
         If server Is Nothing Then Return
-        server.StandardInput.Close()
-        If Not server.WaitForExit(5000) Then server.Kill()
+        server.Kill()
+        server.WaitForExit()
         server.Dispose()
         IO.Directory.Delete(folder, True)
     End Sub

@@ -3,7 +3,7 @@
 ' It answers from the data files beside it:
 '   .../holiday_list.php  POST P_CODE  -> the lines of holidays.csv ("yyyyMMdd,name") for a known product
 '   .../version.php       POST P_CODE  -> "version,download url" of that product from versions.csv
-' Usage: mono WebServer.exe [port] (default 8080). Ends when its standard input closes.
+' Usage: mono WebServer.exe [port] (default 8080). Runs until it is stopped.
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
@@ -19,10 +19,7 @@ Module Program
         Dim listener As New TcpListener(IPAddress.Loopback, port)
         listener.Start()
         Console.WriteLine("listening on 127.0.0.1:" & port)
-        Dim server As New Threading.Thread(Sub() Serve(listener)) With {.IsBackground = True}
-        server.Start()
-        Console.In.ReadToEnd()
-        listener.Stop()
+        Serve(listener)
     End Sub
 
     Private Sub Serve(ByVal listener As TcpListener)

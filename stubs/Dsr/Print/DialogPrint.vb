@@ -101,7 +101,10 @@ Namespace ComPrintLibrary
             AddHandler doc.BeginPrint, Sub() i = 0
             AddHandler doc.PrintPage,
                 Sub(s As Object, ev As PrintPageEventArgs)
-                    If i < pages.Count Then ev.Graphics.DrawImage(pages(i), ev.PageBounds)
+                    ' Mono gives a landscape page the paper's upright bounds, as in OnStartPage.
+                    Dim b As Rectangle = ev.PageBounds
+                    If ev.PageSettings.Landscape AndAlso b.Width < b.Height Then b = New Rectangle(b.X, b.Y, b.Height, b.Width)
+                    If i < pages.Count Then ev.Graphics.DrawImage(pages(i), b)
                     i += 1
                     ev.HasMorePages = i < pages.Count
                 End Sub
