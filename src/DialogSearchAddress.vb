@@ -59,6 +59,11 @@ Public Class DialogSearchAddress
         Search()
     End Sub
 
+    Private Sub txtZipCode_PreviewKeyDown(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles txtZipCode.PreviewKeyDown
+        ' Enter searches here instead of answering OK (AcceptButton).
+        If e.KeyCode = Keys.Enter Then e.IsInputKey = True
+    End Sub
+
     Private Sub txtZipCode_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtZipCode.KeyDown
         If e.KeyCode <> Keys.Enter Then Exit Sub
         e.SuppressKeyPress = True

@@ -73,7 +73,9 @@ Public Class FormEditCustomer
         Else
             customer = CustomerData.Load(thisCustomerId)
             If customer Is Nothing Then
+                Text = String.Format(Text, If(thisEditMode = EditMode.Delete, "削除", "修正"))
                 MsgBox("顧客データが見つかりません。", MsgBoxStyle.Exclamation, "顧客情報")
+                IsChanged = False
                 BeginInvoke(New MethodInvoker(AddressOf Close))
                 Return
             End If

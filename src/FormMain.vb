@@ -4,6 +4,8 @@ Imports TelreLin.Utility
 Public Class FormMain
 
     Private Sub FormMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        ' A kept place is not centred again (Mono centres after Load).
+        If 0 < Ini.Windows.Customer.X OrElse 0 < Ini.Windows.Customer.Y Then StartPosition = FormStartPosition.Manual
         Ini.Windows.Customer.LoadProperty(Me)
     End Sub
 
@@ -101,7 +103,11 @@ Public Class FormMain
     End Sub
 
     Private Sub mnuMasterSpecialItems_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuMasterSpecialItems.Click
+        SaveColumnWidths()
         ShowForm(New FormEditMasterSpecialItems())
+        ' The list's headers are the items' names.
+        BuildColumns()
+        Search()
     End Sub
 
     Private Sub mnuMasterContactFolder_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuMasterContactFolder.Click
@@ -212,12 +218,14 @@ Public Class FormMain
     End Sub
 
     ''' <summary>
-    ''' 終了時、バックアップの確認が有効ならデータベースのバックアップを作成するか尋ね、
+    ''' 終了時、自動バックアップが有効なら尋ねずに、バックアップの確認が有効ならデータベースのバックアップを作成するか尋ね、
     ''' 「はい」で環境設定に表示されるバックアップフォルダへコピーを作成する
     ''' </summary>
     Private Sub FormMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
-        If Not Ini.Basic.ConfirmBackup Then Return
-        If MsgBox("データベースのバックアップを作成しますか？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, Me.Text) <> MsgBoxResult.Yes Then Return
+        If Not Ini.Basic.ClosingAutoBackup Then
+            If Not Ini.Basic.ConfirmBackup Then Return
+            If MsgBox("データベースのバックアップを作成しますか？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, Me.Text) <> MsgBoxResult.Yes Then Return
+        End If
 
         ' The folder DialogOption shows: .backup_<assembly name> beside the database.
         Dim fi As New System.IO.FileInfo(Ini.Basic.DataBasePath)

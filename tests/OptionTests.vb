@@ -23,6 +23,7 @@ Public Class OptionTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Ini.Basic.ConfirmBackup = False
+        Ini.Basic.ClosingAutoBackup = False
         main.Dispose()
     End Sub
 
@@ -88,16 +89,19 @@ Public Class OptionTests
                                    LabeledRadioButton.ValueType.Value1, 45D, "本日の業務：" & vbCrLf & "明日の予定："}, shown)
     End Sub
 
+    ''' <summary>The auto backup writes the copy without asking; else ConfirmBackup asks, and Yes writes it.</summary>
     <Theory>
-    <InlineData(DialogResult.Yes, True)>
-    <InlineData(DialogResult.No, False)>
-    Public Sub Closing_WithConfirmBackup_WritesAWorkingCopyIntoTheBackupFolderOnYes(ByVal answer As DialogResult, ByVal expectCopy As Boolean)
+    <InlineData(False, DialogResult.Yes, 1, True)>
+    <InlineData(False, DialogResult.No, 1, False)>
+    <InlineData(True, DialogResult.No, 0, True)>
+    Public Sub Closing_WithAutoOrConfirmBackup_WritesAWorkingCopyIntoTheBackupFolder(ByVal auto As Boolean, ByVal answer As DialogResult, ByVal asked As Integer, ByVal expectCopy As Boolean)
+        Ini.Basic.ClosingAutoBackup = auto
         Ini.Basic.ConfirmBackup = True
         Ini.Basic.LastBackupPath = ""
         ClearBackupFolders()
         Using driver As New DialogDriver(Of Form)(answer, Nothing)
             main.Close()
-            Assert.Equal(1, driver.Asked)
+            Assert.Equal(asked, driver.Asked)
         End Using
 
         Ini.Load()

@@ -530,6 +530,30 @@ Public Class SalesTests
         Assert.Equal({"1回", "1点", "900円", "900円", "900円"}, fromDay2)
     End Sub
 
+    ''' <summary>顧客データ on a sale without a customer: the queued customer form says so and closes, asking nothing.</summary>
+    <Fact>
+    Public Sub SalesList_CustomerOfASaleWithoutOne_IsNotFound_AndNothingIsAsked()
+        MoveForm.List.Clear()
+        Dim list As New FormSales()
+        RunList(list, New FormRunner(),
+            Sub()
+                Dim dgv As DataGridView = Field(Of DataGridView)(list, "dgvSales")
+                Dim column As Integer = Field(Of DataGridViewColumn)(list, "colCustomerId").Index
+                SelectRows(dgv, dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CLng(r.Cells(column).Value) = -1).Index)
+                Click(list, "tsbMove")
+            End Sub)
+        Dim queued As Form = MoveForm.List.Single()
+        MoveForm.List.Clear()
+
+        Dim title As String = Nothing
+        AddHandler queued.FormClosing, Sub() title = queued.Text
+        Dim runner As New FormRunner(DialogResult.Yes)
+        runner.Run(queued, Closed(queued))
+        Assert.True(runner.ClosedBySteps)
+        Assert.Equal({"顧客データが見つかりません。"}, runner.Messages)
+        Assert.Equal("顧客情報－修正－", title)
+    End Sub
+
     ''' <summary>The pages rptSalesList draws for n sales.</summary>
     Private Shared Function PageCount(ByVal n As Integer) As Integer
         Dim data As List(Of rptSalesList.PrintData) = Enumerable.Range(1, n).Select(Function(i) New rptSalesList.PrintData With {.SalesDate = "2024/01/01", .Total = "100"}).ToList()
