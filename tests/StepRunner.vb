@@ -21,28 +21,34 @@ Friend Class StepRunner
 
     Public Function Run(ByVal form As Form, ByVal ParamArray steps() As Func(Of Boolean)) As DialogResult
         Dim timer As New Timer With {.Interval = 60}
+        Dim boxTimer As New Timer With {.Interval = 60}
         Dim started As Date = Now
         Dim i As Integer = 0
         Dim busy As Boolean = False
         Dim timedOut As String = Nothing
-        ' The timer keeps running (Mono loses a timer stopped and started again in its own tick). Message
-        ' boxes are answered on every tick, also while a step or the closing waits in one; a step does not
-        ' start while another runs.
-        AddHandler timer.Tick,
+        Dim answered As Date = Date.MinValue
+        ' The timers keep running (Mono loses a timer stopped and started again in its own tick). Mono fires
+        ' no tick of a timer whose tick waits in a message box that a step opened: boxes and the time limit
+        ' have a timer of their own. A step does not start while another runs, or a box is open or was just
+        ' answered (the code that showed it goes on only after this pass of the timers).
+        AddHandler boxTimer.Tick,
             Sub()
                 For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) IsMessageBox(o) AndAlso o.DialogResult = DialogResult.None).ToList()
                     Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
                     If answers.Count > 0 Then lastAnswer = answers.Dequeue()
                     box.DialogResult = lastAnswer
-                    Return
+                    answered = Now
                 Next
                 If (Now - started).TotalSeconds > 30 Then
-                    timer.Stop()
-                    timedOut = "step " & (i + 1) & " not done in 30 s; open: " &
+                    If timedOut Is Nothing Then timedOut = "step " & (i + 1) & " not done in 30 s; open: " &
                         String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(o) o.GetType().Name & If(o.Visible, "", "(hidden)")))
                     FormRunner.CloseAll()
-                    Return
                 End If
+            End Sub
+        AddHandler timer.Tick,
+            Sub()
+                If timedOut IsNot Nothing OrElse (Now - answered).TotalMilliseconds < 100 OrElse
+                    Application.OpenForms.Cast(Of Form).Any(Function(o) IsMessageBox(o) AndAlso o.DialogResult = DialogResult.None) Then Return
                 If busy Then Return
                 busy = True
                 Try
@@ -56,8 +62,10 @@ Friend Class StepRunner
                 End Try
             End Sub
         timer.Start()
+        boxTimer.Start()
         Dim result As DialogResult = form.ShowDialog()
         timer.Dispose()
+        boxTimer.Dispose()
         form.Dispose()
         If timedOut IsNot Nothing Then Throw New TimeoutException(timedOut)
         Return result

@@ -21,6 +21,10 @@ Namespace Utility
                 If IO.Directory.Exists(initial_directory) = False Then
                     initial_directory = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
                 End If
+                ' The desktop may be missing too: Mono's dialog would say so each time (Windows ignores it).
+                If IO.Directory.Exists(initial_directory) = False Then
+                    initial_directory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+                End If
                 dlg.InitialDirectory = initial_directory
 
                 If dlg.ShowDialog(owner) <> Windows.Forms.DialogResult.OK Then Return False
@@ -49,6 +53,10 @@ Namespace Utility
                 dlg.FileName = filename
                 If IO.Directory.Exists(initial_directory) = False Then
                     initial_directory = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+                End If
+                ' The desktop may be missing too: Mono's dialog would say so each time (Windows ignores it).
+                If IO.Directory.Exists(initial_directory) = False Then
+                    initial_directory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
                 End If
                 dlg.InitialDirectory = initial_directory
 
