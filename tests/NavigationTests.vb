@@ -32,6 +32,14 @@ Public Class NavigationTests
         Return Field(Of DataGridView)(nav, "dgv").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToList()
     End Function
 
+    ''' <summary>The titles a new panel lists for the current user, after the date part of each row.</summary>
+    Private Shared Function Seen() As String
+        Using panel As New ucNavigation()
+            panel.Search()
+            Return String.Join(",", Rows(panel).Select(Function(r) r.Substring(r.IndexOf("　") + 1)))
+        End Using
+    End Function
+
     Private Shared Function Nav(ByVal main As FormMain) As ucNavigation
         Return Field(Of ucNavigation)(main, "nav")
     End Function
@@ -127,16 +135,10 @@ Public Class NavigationTests
             TestDataBase.Insert("T_EVENT", "EVENT_ID", e.Id, "CUSTOMER_ID", 1, "TITLE", e.Title, "DETAIL", "", "TANTOU_ID", e.Staff, "CALL_RANGE", e.Range)
             TestDataBase.Insert("T_EVENT_DATA", "EVENT_ID", e.Id, "SDATE", Today.AddDays(e.Days).ToString("yyyy/MM/dd"), "STATUS", e.Status)
         Next
-        Dim seen = Function() As String
-                       Using panel As New ucNavigation()
-                           panel.Search()
-                           Return String.Join(",", Rows(panel).Select(Function(r) r.Substring(r.IndexOf("　") + 1)))
-                       End Using
-                   End Function
         ReportData.LogIn(1)
-        Assert.Equal("定期点検,契約更新", seen())
+        Assert.Equal("定期点検,契約更新", Seen())
         User.Current = New User()
-        Assert.Equal("鈴木の点検,定期点検,契約更新", seen())
+        Assert.Equal("鈴木の点検,定期点検,契約更新", Seen())
     End Sub
 
     ''' <summary>A user sees the schedules they are staff of, shared or not; the admin sees the shared ones.</summary>
@@ -146,17 +148,11 @@ Public Class NavigationTests
         ReportData.Schedule(2, Today.AddHours(10), "<1><2>", True, "二人の共有予定")
         ReportData.Schedule(3, Today.AddHours(11), "<2>", True, "鈴木の共有予定")
         ReportData.Schedule(4, Today.AddHours(12), "<12>", False, "別人の予定")
-        Dim seen = Function() As String
-                       Using panel As New ucNavigation()
-                           panel.Search()
-                           Return String.Join(",", Rows(panel).Select(Function(r) r.Substring(r.IndexOf("　") + 1)))
-                       End Using
-                   End Function
         ReportData.LogIn(1)
         Ini.Report.Notify = False
-        Assert.Equal("山田の予定,二人の共有予定", seen())
+        Assert.Equal("山田の予定,二人の共有予定", Seen())
         User.Current = New User()
-        Assert.Equal("二人の共有予定,鈴木の共有予定", seen())
+        Assert.Equal("二人の共有予定,鈴木の共有予定", Seen())
     End Sub
 
 End Class
