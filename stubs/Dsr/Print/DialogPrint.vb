@@ -101,14 +101,18 @@ Namespace ComPrintLibrary
             AddHandler doc.BeginPrint, Sub() i = 0
             AddHandler doc.PrintPage,
                 Sub(s As Object, ev As PrintPageEventArgs)
-                    ' Mono gives a landscape page the paper's upright bounds, as in OnStartPage.
-                    Dim b As Rectangle = ev.PageBounds
-                    If ev.PageSettings.Landscape AndAlso b.Width < b.Height Then b = New Rectangle(b.X, b.Y, b.Height, b.Width)
-                    If i < pages.Count Then ev.Graphics.DrawImage(pages(i), b)
+                    If i < pages.Count Then ev.Graphics.DrawImage(pages(i), PageBounds(ev))
                     i += 1
                     ev.HasMorePages = i < pages.Count
                 End Sub
             Return doc
+        End Function
+
+        ''' <summary>The page's bounds, turned for a landscape page: Mono gives it the paper's upright bounds (its margin bounds are turned).</summary>
+        Private Shared Function PageBounds(ByVal e As PrintPageEventArgs) As Rectangle
+            Dim b As Rectangle = e.PageBounds
+            If e.PageSettings.Landscape AndAlso b.Width < b.Height Then b = New Rectangle(b.X, b.Y, b.Height, b.Width)
+            Return b
         End Function
 
         Private Sub ShowPage(ByVal index As Integer)
@@ -153,9 +157,7 @@ Namespace ComPrintLibrary
             End Sub
 
             Public Overrides Function OnStartPage(ByVal document As PrintDocument, ByVal e As PrintPageEventArgs) As Graphics
-                ' Mono gives a landscape page the paper's upright bounds (its margin bounds are turned).
-                Dim size As Size = e.PageBounds.Size
-                If e.PageSettings.Landscape AndAlso size.Width < size.Height Then size = New Size(size.Height, size.Width)
+                Dim size As Size = PageBounds(e).Size
                 owner.pageSize = size
                 Dim image As New Bitmap(size.Width * Scale, size.Height * Scale)
                 image.SetResolution(100, 100)
