@@ -354,14 +354,17 @@ Public Class SalesTests
         Assert.Equal(Yen(tax), shown)
     End Sub
 
-    ''' <summary>Edit and delete from the list: the changed amount is saved, the deleted sale leaves both tables.</summary>
+    ''' <summary>
+    ''' Edit and delete from the list: the changed amount is saved, the deleted sale leaves both tables; a delete
+    ''' answered No leaves the editor open.
+    ''' </summary>
     <Fact>
     Public Sub SalesList_EditsAndDeletesASale()
         Dim f As New FormSales()
         Dim dgvSales As DataGridView = Field(Of DataGridView)(f, "dgvSales")
         Dim afterEdit As List(Of String) = Nothing
         Dim afterDelete As Integer = -1
-        RunList(f, New FormRunner(DialogResult.Yes),
+        RunList(f, New FormRunner(DialogResult.No, DialogResult.Yes),
             Sub()
                 SelectRows(dgvSales, 1)
                 Click(f, "tsbUpdate")
@@ -386,6 +389,7 @@ Public Class SalesTests
                 Click(f, "tsbDelete")
             End Sub,
             Showing(Of FormEditSales)(),
+            Sub() Click(Open(Of FormEditSales)(), "tsbDelete"),
             Sub() Click(Open(Of FormEditSales)(), "tsbDelete"),
             EditorClosed,
             Sub()

@@ -30,6 +30,11 @@ Partial Public Class FormEditSales
     ''' 顧客ID
     ''' </summary>
     Private CustomerId As Long = -1
+
+    ''' <summary>
+    ''' 削除完了フラグ
+    ''' </summary>
+    Private IsDeleted As Boolean = False
 #End Region
 
 
@@ -557,6 +562,7 @@ Partial Public Class FormEditSales
 
         ' Rows(0) is the blank entry row or the first loaded row.
         If Me.dgv.SelectedRows.Count <= 0 Then
+            If Me.dgv.Rows.Count <= 0 Then Exit Sub
             row = Me.dgv.Rows(0)
         Else
             row = Me.dgv.SelectedRows(0)
@@ -1218,6 +1224,9 @@ Partial Public Class FormEditSales
 
             Case EditMode.Delete
                 DeleteData()
+                If IsDeleted = False Then
+                    Exit Sub
+                End If
         End Select
 
         ' 保存後はDirtyをOFF
@@ -1461,6 +1470,7 @@ Partial Public Class FormEditSales
         End Using
 
         ' 完了
+        IsDeleted = True
 
         ' 終了報告とダイアログ終了
         System.Media.SystemSounds.Asterisk.Play()
