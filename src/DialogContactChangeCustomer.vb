@@ -52,12 +52,12 @@ Public Class DialogContactChangeCustomer
         End If
 
         q = "{0:N0}件のデータの顧客とご担当を以下に変更します。" & vbLf & vbLf & _
-            "担当者：" & Me.txtCustomerName.Text & vbLf & _
-            "ご担当：" & Me.cmbOfficialName.Text & vbLf & vbLf & _
+            "担当者：{1}" & vbLf & _
+            "ご担当：{2}" & vbLf & vbLf & _
             "よろしいですか？"
         ' Counts every listed record, not only the selected grid rows. For example, 1234 is shown
         ' as "1,234".
-        q = String.Format(q, Me.details.Count())
+        q = String.Format(q, Me.details.Count(), Me.txtCustomerName.Text, Me.cmbOfficialName.Text)
         If MsgBox(q, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, Me.Text) _
                 <> MsgBoxResult.Yes Then
             Exit Sub
