@@ -286,15 +286,15 @@ Public Class DialogOption
     End Sub
 
     ''' <summary>
-    ''' Scales, adds 0.5 and takes the ceiling. For val 1.23 and length 1: 12.3 + 0.5 = 12.8,
-    ''' ceiling 13, result 1.3.
+    ''' Scales, adds 0.5 and takes the floor. For val 1.23 and length 1: 12.3 + 0.5 = 12.8,
+    ''' floor 12, result 1.2.
     ''' </summary>
     Private Function Round(ByVal val As Double, ByVal length As Integer) As Double
         Dim multiply As Integer = CInt(10 ^ length)
 
         val *= multiply
         val += 0.5
-        val = Math.Ceiling(val)
+        val = Math.Floor(val)
         val /= multiply
 
         Return val
@@ -321,9 +321,9 @@ Public Class DialogOption
         Select Case ret
             Case Utility.ComUpdate.CheckUpdateResult.None
                 MsgBox("アプリケーションは最新です。", MsgBoxStyle.Information, Me.Text)
-            ' An Error result shows the same message as None.
+            ' An Error result tells the user the check could not be completed.
             Case Utility.ComUpdate.CheckUpdateResult.Error
-                MsgBox("アプリケーションは最新です。", MsgBoxStyle.Information, Me.Text)
+                MsgBox("更新の確認に失敗しました。", MsgBoxStyle.Exclamation, Me.Text)
             Case Utility.ComUpdate.CheckUpdateResult.Update
                 Using u As New DialogUpdateConfirm(Utility.ComUpdate.DownLoadUrl)
                     u.ShowDialog(Me)
