@@ -11,6 +11,8 @@ Public Class DialogSelectColumns
     Private columnInfos As Dictionary(Of String, ColumnInfo)
     '表示される項目
     Private savedColumnInfos As List(Of ColumnInfo)
+    '保存できたかどうか
+    Private isSaved As Boolean
 #End Region
 
 #Region "フォームKeyEvent"
@@ -208,8 +210,9 @@ Public Class DialogSelectColumns
         ' 6.
         Dim y As Integer = CInt(e.Bounds.Y + (e.Bounds.Height - sz.Height) / 2)
 
-        Dim br As New SolidBrush(e.ForeColor)
-        e.Graphics.DrawString(item.DisplayName, e.Font, br, New Rectangle(x, y, e.Bounds.Width, e.Bounds.Height))
+        Using br As New SolidBrush(e.ForeColor)
+            e.Graphics.DrawString(item.DisplayName, e.Font, br, New Rectangle(x, y, e.Bounds.Width, e.Bounds.Height))
+        End Using
         e.DrawFocusRectangle()
     End Sub
 
@@ -255,7 +258,11 @@ Public Class DialogSelectColumns
             Exit Sub
         End If
 
+        isSaved = False
         saveListItem()
+        If Not isSaved Then
+            Exit Sub
+        End If
         System.Media.SystemSounds.Asterisk.Play()
         DialogResult = Windows.Forms.DialogResult.OK
         Close()
@@ -294,6 +301,7 @@ Public Class DialogSelectColumns
             mdb.UpdateData("M_SYSTEM", values, "", True, False)
             mdb.Commit()
         End Using
+        isSaved = True
     End Sub
 #End Region
 
