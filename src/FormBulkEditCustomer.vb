@@ -847,7 +847,7 @@ Public Class FormBulkEditCustomer
                 End If
 
             Case sender Is tsbExit
-                DialogResult = Windows.Forms.DialogResult.Cancel
+                DialogResult = editResult
                 Close()
 
         End Select
@@ -1062,7 +1062,8 @@ Public Class FormBulkEditCustomer
             ' The form closes with Cancel after a completed delete.
             DialogResult = Windows.Forms.DialogResult.Cancel
             Close()
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         Finally
             tsbDelete.Text = "削除(&D)"
             ' Reset here so the next delete run does not stop at its first customer.
