@@ -428,10 +428,10 @@ Public Class FormContact
             Exit Sub
         End If
 
+        If Not DataBase.CheckWritePermission(True) Then Exit Sub
+
         ' The mouse-down handler reads this after its DoDragDrop call returns.
         isDropped = True
-
-        If Not DataBase.CheckWritePermission(True) Then Exit Sub
 
         Dim selectedNode As TreeNode = tvFolder.SelectedNode
         If selectedNode.Tag IsNot Nothing Then
