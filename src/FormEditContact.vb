@@ -389,7 +389,7 @@ Public Class FormEditContact
             End If
 
             '最終更新日時 & エラー修正
-            contact_h_set_params("LST_UPD_DATE") = DBNull.Value
+            contact_h_set_params("LST_UPD_DATE") = now_str
 
 
             contact_h_where_prms("CONTACT_ID") = thisContactId
