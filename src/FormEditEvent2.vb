@@ -125,13 +125,18 @@ Public Class FormEditEvent2
         ' Both columns default to NULL, so a date box without a valid date clears them.
         fields("WRITER_ID") = DBNull.Value
         fields("FINISH_DATE") = DBNull.Value
-        ' The finish date and reporter are written whenever the date box holds a date, whether the
-        ' status is 未 or 済.
-        If dttFinishDate.IsDate Then
+        ' The finish date and reporter are written only when the status is 済 and the date box
+        ' holds a date.
+        If rdoStatus1.Checked AndAlso dttFinishDate.IsDate Then
             Dim dt As String
             ' Hour "9" and minute "5" give "... 9:5:00", which CDate reads and which is stored as
             ' "09:05:00".
             dt = dttFinishDate.Text & " " & cmbFinishHour.Text & ":" & cmbFinishMinute.Text & ":00"
+            If Not IsDate(dt) Then
+                MsgBox("完了日時が不正な値です。", MsgBoxStyle.Information, Me.Text)
+                cmbFinishHour.Focus()
+                Return
+            End If
             fields.Item("FINISH_DATE") = CDate(dt).ToString("yyyy/MM/dd HH:mm:ss")
             fields.Item("WRITER_ID") = cmbTantou.SelectedValue
             ' If nothing is selected, -1 is stored instead of Nothing.

@@ -179,7 +179,7 @@ Public Class NoticeTests
     End Sub
 
     <Fact>
-    Public Sub Occurrence_SavesDoneWithTimeAndMemo_AfterRefusingAFinishDateThatIsNoDate()
+    Public Sub Occurrence_SavesDoneWithTimeAndMemo_AfterRefusingAFinishDateOrHourThatIsNone_AndUndoneClearsIt()
         SaveNotice(Sub(f) Fill(f, "点検", RepeatMode.None, "2024/06/03"))
         Dim afterRefusal As String = ""
         Dim runner As New FormRunner()
@@ -192,20 +192,38 @@ Public Class NoticeTests
             End Sub,
             Sub()
                 Dim f As FormEditEvent2 = FormRunner.Open(Of FormEditEvent2)()
-                afterRefusal = Occurrences(1)
                 FormRunner.Field(Of TextBox)(f, "dttFinishDate").Text = "2024/06/04"
+                FormRunner.Field(Of ComboBox)(f, "cmbFinishHour").Text = ""
+                FormRunner.Click(f, "tsbSave")
+            End Sub,
+            Sub()
+                Dim f As FormEditEvent2 = FormRunner.Open(Of FormEditEvent2)()
+                afterRefusal = Occurrences(1)
                 FormRunner.Field(Of ComboBox)(f, "cmbFinishHour").Text = "9"
                 FormRunner.Field(Of ComboBox)(f, "cmbFinishMinute").Text = "5"
                 FormRunner.Field(Of TextBox)(f, "txtMemo").Text = "電話済"
                 FormRunner.Click(f, "tsbSave")
             End Sub)
-        Assert.Equal({"完了日時が不正な値です。"}, runner.Messages)
+        Assert.Equal({"完了日時が不正な値です。", "完了日時が不正な値です。"}, runner.Messages)
         Assert.Equal("2024/06/03", afterRefusal)
         Assert.Equal(DialogResult.OK, result)
         Using ma As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
             ma.ExecuteReader("SELECT * FROM T_EVENT_DATA")
             ma.Read()
             Assert.Equal({"1", "2024/06/04 09:05", "電話済"}, {CStr(ma("STATUS")), CDate(ma("FINISH_DATE")).ToString("yyyy/MM/dd HH:mm"), CStr(ma("MEMO1"))})
+        End Using
+
+        ' Set back to 未, it keeps no finish date or reporter.
+        Call New FormRunner().Run(New FormEditEvent2(1, #6/3/2024#),
+            Sub()
+                Dim f As FormEditEvent2 = FormRunner.Open(Of FormEditEvent2)()
+                FormRunner.Field(Of RadioButton)(f, "rdoStatus0").Checked = True
+                FormRunner.Click(f, "tsbSave")
+            End Sub)
+        Using ma As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
+            ma.ExecuteReader("SELECT * FROM T_EVENT_DATA")
+            ma.Read()
+            Assert.Equal({"0", "", ""}, {CStr(ma("STATUS")), CStr(ma("FINISH_DATE", "")), CStr(ma("WRITER_ID", ""))})
         End Using
     End Sub
 
