@@ -802,6 +802,10 @@ Public Class FormEvent
         Me.txtEvent2SDate.Text = ""
         Me.txtEvent2Title.Text = ""
         Me.txtEvent2Detail.Text = ""
+        Me.txtEvent2Memo.Text = ""
+        Me.txtEvent2FinishDate.Text = ""
+        Me.txtEvent2WriterName.Text = ""
+        Me.txtEvent2TantouNames.Text = ""
 
         tsbMove.Enabled = False
 
