@@ -506,12 +506,14 @@ Public Class FormMasterTax
         If e.ColumnIndex = colDeleteButton.Index Then
             ' The deleted date is remembered because the row disappears from the grid before
             ' saving.
-            Dim tmpDate As String = CDate(dgv.Rows(e.RowIndex).Cells(colStartDate.Index).Value).ToString("yyyy/MM/dd")
+            If IsDate(dgv.Rows(e.RowIndex).Cells(colStartDate.Index).Value) Then
+                Dim tmpDate As String = CDate(dgv.Rows(e.RowIndex).Cells(colStartDate.Index).Value).ToString("yyyy/MM/dd")
 
-            If EditMinDate = "" Then
-                EditMinDate = tmpDate
-            ElseIf CDate(EditMinDate) > CDate(tmpDate) Then
-                EditMinDate = tmpDate
+                If EditMinDate = "" Then
+                    EditMinDate = tmpDate
+                ElseIf CDate(EditMinDate) > CDate(tmpDate) Then
+                    EditMinDate = tmpDate
+                End If
             End If
 
             dgv.Rows.RemoveAt(e.RowIndex)

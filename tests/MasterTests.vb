@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports Dsr.DB
 Imports TelreLin
 Imports TelreLin.Tests.FormRunner
@@ -164,9 +165,12 @@ Public Class MasterTests
         Assert.Equal(3D, SalesConfig.AdjustPrice(2.5D, 0))
     End Sub
 
-    ''' <summary>A new rate from a later date: the question about later sales, declined then accepted.</summary>
+    ''' <summary>
+    ''' A new rate from a later date: the question about later sales, declined then accepted; then a later rate
+    ''' deleted after its date was cleared.
+    ''' </summary>
     <Fact>
-    Public Sub TaxMaster_SavesANewRate_AfterAskingAboutLaterSales()
+    Public Sub TaxMaster_SavesANewRate_AfterAskingAboutLaterSales_AndDeletesOneWithItsDateCleared()
         Dim start As Date = Today.AddYears(1)
         TestDataBase.Insert("T_SALES", "SALES_ID", 1, "CUSTOMER_ID", -1, "SALES_DATE", start.AddDays(10).ToString("yyyy/MM/dd"), "TOTAL", 1000)
         SalesConfig.Load()
@@ -208,6 +212,16 @@ Public Class MasterTests
         Assert.DoesNotContain(againRunner.Messages, Function(m) m.StartsWith("適用開始日"))
         Assert.Equal("2014/04/01,8,1;" & start.ToString("yyyy/MM/dd") & ",9,3",
                      Value("SELECT group_concat(substr(TAX_DATE, 1, 10) || ',' || TAX_VALUE || ',' || TAX_ROUND, ';') FROM (SELECT * FROM M_TAX ORDER BY TAX_DATE)"))
+
+        ' The later row with its start date cleared is still deleted by its button.
+        Dim third As New FormMasterTax()
+        Dim thirdGrid As DataGridView = Field(Of DataGridView)(third, "dgv")
+        Call New FormRunner(DialogResult.Yes).Run(third,
+            Sub() TypeCell(thirdGrid, 1, 2, ""),
+            Sub() GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(
+                thirdGrid, {New DataGridViewCellEventArgs(Field(Of DataGridViewColumn)(third, "colDeleteButton").Index, 1)}),
+            Sub() Click(third, "tsbSave"))
+        Assert.Equal("2014/04/01", Value("SELECT group_concat(substr(TAX_DATE, 1, 10)) FROM M_TAX"))
     End Sub
 
     ''' <summary>
