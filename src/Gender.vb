@@ -28,7 +28,7 @@ Public Class Gender
                 Return "1"
             Case "女性"
                 Return "2"
-            Case "その他"
+            Case "その他", "その他（企業など）"
                 Return "3"
             Case Else
                 Return "0"
