@@ -78,7 +78,7 @@ Namespace Utility
                 Dim str As String = cmb.Text
                 Dim n As Integer = 0
                 If IsNumeric(str) = True Then
-                    n = CInt(str)
+                    n = CInt(Math.Max(0, Math.Min(23, CDbl(str))))
                 End If
 
                 n = If(n < 0, 0, If(23 < n, 23, n))
@@ -98,7 +98,7 @@ Namespace Utility
                 Dim str As String = cmb.Text
                 Dim n As Integer = 0
                 If IsNumeric(str) = True Then
-                    n = CInt(str)
+                    n = CInt(Math.Max(0, Math.Min(59, CDbl(str))))
                 End If
 
                 n = If(n < 0, 0, If(59 < n, 59, n))
