@@ -958,7 +958,7 @@ Public Class ucNavigation
         ' The suffix 9999 places report comments last within their day, after the missing-report
         ' row (9998).
         Dim sort_key As String = sdate.ToString("yyyyMMdd9999")
-        Dim showMsg As String = String.Format("{0}：{1}　{2}", showDate, tantouName, NaviTypes.Comment)
+        Dim showMsg As String = String.Format("{0}：{1}　{2}", showDate, tantouName, detail)
 
         Dim rNo As Integer = Me.dgv.Rows.Add(New Object() {sort_key, showMsg, NaviTypes.Comment})
         Dim row As DataGridViewRow = Me.dgv.Rows(rNo)

@@ -89,7 +89,7 @@ Public Class NavigationTests
                                      End Sub),
             [On](Of FormReport)(Sub(f) Click(f, "tsbExit")),
             [On](Of FormMain)(Sub(main) after = Rows(Nav(main)), Function(main) Rows(Nav(main)).Count = 0))
-        Assert.Equal({Today.ToString("MM/dd(ddd)") & "：鈴木　Comment"}, before.ToArray())
+        Assert.Equal({Today.ToString("MM/dd(ddd)") & "：鈴木　お疲れさまでした"}, before.ToArray())
         Assert.Equal("お疲れさまでした", opened)
         Assert.Empty(after)
         Using ma As New MDBAssist(MDBAssist.OpenMode.ReadOnly)
