@@ -985,6 +985,16 @@ Public Class ucSummaryList
                     SetSales1(ma, ma2)
                 End If
 
+                If ShowProject Then
+                    ma.ExecuteReader(sqlProject1)
+                    SetProject1(ma)
+                End If
+
+                If ShowEstimate Then
+                    ma.ExecuteReader(sqlEstimate1)
+                    SetMitsumori1(ma, ma2)
+                End If
+
                 ' 他の項目と切り離し
                 For Each report In Me.reports
                     ' TantouName holds "<id>" tokens until this loop replaces them with names
