@@ -1641,7 +1641,7 @@ Partial Public Class FormEditSales
                     .Text = CStr(0)
                 Else
                     ' 0 以上 24 未満でないならば 0 とする
-                    point = CInt(.Text)
+                    point = CInt(Math.Max(-1, Math.Min(24, CDbl(.Text))))
 
                     ' Out-of-range hours (outside 0–23) and minutes (outside 0–59) fall back to 0,
                     ' as does non-numeric text, so the save string always forms a valid time.
@@ -1658,7 +1658,7 @@ Partial Public Class FormEditSales
                     .Text = CStr(0)
                 Else
                     ' 0 以上 60 未満でないならば 0 とする
-                    point = CInt(.Text)
+                    point = CInt(Math.Max(-1, Math.Min(60, CDbl(.Text))))
 
                     If point < 0 OrElse 60 <= point Then
                         .Text = CStr(0)
