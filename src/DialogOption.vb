@@ -170,9 +170,6 @@ Public Class DialogOption
     End Sub
 
     Private Sub SetData()
-        ' On failure nothing is written to either the config file or the database, but
-        ' btnFunction_Click still closes with OK.
-        If DataBase.CheckWritePermission(True) = False Then Return
         Ini.Basic.AutoVersionCheck = chkAutoUpdateCheck.Checked
         Ini.Basic.ConfirmBackup = chkConfirmBackup.Checked
 
@@ -304,6 +301,9 @@ Public Class DialogOption
     Private Sub btnFunction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click, btnCancel.Click
         Select Case True
             Case sender Is btnOK
+                ' Without write access nothing is written to either the config file or the
+                ' database, and the dialog stays open.
+                If DataBase.CheckWritePermission(True) = False Then Return
                 Call SetData()
 
                 Me.DialogResult = Windows.Forms.DialogResult.OK
