@@ -1184,8 +1184,8 @@ Public Class FormBulkEditCustomer
             Dim dgvListColumnName As String = dgv.Name & "_TantouNames"
             Dim dgvListIdColumnName As String = dgv.Name & "_TantouId"
             Dim tantouId As String
-            Dim tanotoCell As DataGridViewCell
-            Dim tanotoNameCell As DataGridViewCell
+            Dim tantouIdCell As DataGridViewCell
+            Dim tantouNameCell As DataGridViewCell
 
             ' In delete mode the staff dialog is not offered.
             If thisEditMode = EditMode.Delete Then
@@ -1198,9 +1198,9 @@ Public Class FormBulkEditCustomer
                 Exit Sub
             End If
 
-            tanotoCell = row.Cells(dgvListIdColumnName)
-            tanotoNameCell = row.Cells(dgvListColumnName)
-            tantouId = tanotoCell.Value
+            tantouIdCell = row.Cells(dgvListIdColumnName)
+            tantouNameCell = row.Cells(dgvListColumnName)
+            tantouId = tantouIdCell.Value
 
             Using dlg As New DialogSelectCustomerTantou(-1, tantouId)
                 If dlg.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
@@ -1211,19 +1211,19 @@ Public Class FormBulkEditCustomer
             End Using
 
             '表示用のデータ生成
-            tanotoCell.Value = tantouId
+            tantouIdCell.Value = tantouId
             ' Tag True marks the ID cell as changed, so tsbSet copies the new ID from the bulk row
             ' to every listed customer.
-            tanotoCell.Tag = True
+            tantouIdCell.Tag = True
 
             '再索引
             getTantouName()
 
             ' The name cell is flagged too, so the names shown in the bulk row are copied along
             ' with the ID.
-            tanotoNameCell.Style.ForeColor = Color.White
-            tanotoNameCell.Style.BackColor = Color.Firebrick
-            tanotoNameCell.Tag = True
+            tantouNameCell.Style.ForeColor = Color.White
+            tantouNameCell.Style.BackColor = Color.Firebrick
+            tantouNameCell.Tag = True
         End If
     End Sub
 

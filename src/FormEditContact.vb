@@ -64,7 +64,7 @@ Public Class FormEditContact
     '*********************************************************************
     'Loadイベント.
     '*********************************************************************
-    Private Sub FormEditContactT_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FormEditContact_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' The customer is resolved first because the folder combo below is filled using
         ' thisCustomerId.
@@ -121,9 +121,9 @@ Public Class FormEditContact
 
         ' An ini value of 0 means single pane, with the entry list hidden. Any other value means
         ' double pane.
-        Dim c_single_pain As Boolean = (Utility.Ini.Contact.EditMode = 0)
-        Me.tsbSinglePain.Checked = c_single_pain  '非表示
-        Me.tsbDoublePain.Checked = Not c_single_pain  '表示
+        Dim c_single_pane As Boolean = (Utility.Ini.Contact.EditMode = 0)
+        Me.tsbSinglePain.Checked = c_single_pane  '非表示
+        Me.tsbDoublePain.Checked = Not c_single_pane  '表示
 
         changeViewMode()
         ' Loading and the view-mode setup change controls, so the flag is cleared last. Otherwise
@@ -133,13 +133,13 @@ Public Class FormEditContact
     '*********************************************************************
     'Shownイベント.
     '*********************************************************************
-    Private Sub FormEditContactT_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
+    Private Sub FormEditContact_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
         Utility.Limitter.CountOpenWindow(WindowTypes.ContactUsData)
     End Sub
     '*********************************************************************
     'フォームクローズ時（それぞれのフォームで処理を継承する場合はオーバーライドする）.
     '*********************************************************************
-    Private Sub FormEditContactT_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub FormEditContact_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' The pane mode is saved as 0 for single and 1 for double, matching how Load reads it.
         TelreLin.Utility.Ini.Contact.EditMode = If(Me.tsbSinglePain.Checked, 0, 1)
@@ -806,7 +806,7 @@ Public Class FormEditContact
     '*********************************************************************
     'メニューのイベント.
     '*********************************************************************
-    Private Sub _tsvViewMode_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub _tsbViewModeItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles tsbSinglePain.Click, tsbDoublePain.Click
 
         Select Case True
@@ -831,9 +831,9 @@ Public Class FormEditContact
 
         ' The checks are reapplied so the two menu items are always mutually exclusive, whatever
         ' state Load left them in.
-        Dim single_pain As Boolean = tsbSinglePain.Checked
-        tsbSinglePain.Checked = single_pain
-        tsbDoublePain.Checked = Not single_pain
+        Dim single_pane As Boolean = tsbSinglePain.Checked
+        tsbSinglePain.Checked = single_pane
+        tsbDoublePain.Checked = Not single_pane
 
         ' Mono makes the grid's window anew when the border below changes, and the grid then selects
         ' its first row: the entry in the editor is written back first and selected again after.
@@ -842,8 +842,8 @@ Public Class FormEditContact
 
         ' Single pane hides the entry list and shows the header insert button. Double pane does
         ' the reverse.
-        Me.scBody.Panel1Collapsed = single_pain
-        If (single_pain) Then
+        Me.scBody.Panel1Collapsed = single_pane
+        If (single_pane) Then
             Me.scBody.BorderStyle = BorderStyle.None
             Me.btnInsertHeader.Visible = True
 
@@ -1129,14 +1129,14 @@ Public Class FormEditContact
     '*********************************************************************
     '表示モードのボタンクリック.
     '*********************************************************************
-    Private Sub tsvViewMode_ButtonClick(sender As Object, e As EventArgs) Handles tsbViewMode.ButtonClick
+    Private Sub tsbViewMode_ButtonClick(sender As Object, e As EventArgs) Handles tsbViewMode.ButtonClick
         ' Clicking the main part of the split button opens its menu instead of running an action.
         Me.tsbViewMode.ShowDropDown()
     End Sub
     '*********************************************************************
     'キーボードショートカットからの保存要求.
     '*********************************************************************
-    Private Sub FormEditContactT_NeedToSave(sender As Object, e As EventArgs) Handles Me.NeedToSave
+    Private Sub FormEditContact_NeedToSave(sender As Object, e As EventArgs) Handles Me.NeedToSave
         ' The shortcut goes through the save button so it runs the same flush and checks.
         Me.tsbSave.PerformClick()
     End Sub

@@ -11,7 +11,7 @@ Public Class FormEditMasterSpecialItems
 
     End Sub
 
-    Private Sub FormEditMatserSpecialItems_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormEditMasterSpecialItems_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         SpecialItem.Reload()
 
@@ -131,7 +131,7 @@ Public Class FormEditMasterSpecialItems
 
     End Function
 
-    Private Sub FormEditMatserSpecialItems_NeedToSave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.NeedToSave
+    Private Sub FormEditMasterSpecialItems_NeedToSave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.NeedToSave
         ' Saving from here goes through the same checks as the save button.
         tsbSave.PerformClick()
     End Sub

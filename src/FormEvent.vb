@@ -369,8 +369,8 @@ Public Class FormEvent
         Dim SDate2 As String = CStr(dgvEvent1(colEvent1SDate.Index, e.RowIndex2).Value)
 
 
-        Dim szort1 As Integer = 99
-        Dim szort2 As Integer = 99
+        Dim sort1 As Integer = 99
+        Dim sort2 As Integer = 99
 
         ' Rows with a month-end setting are displayed as "yyyy年MM月末日". Replacing 末 with 01 gives
         ' the first of that month, and one month later minus a day gives its last day. For
@@ -387,12 +387,12 @@ Public Class FormEvent
             date2 = CDate(SDate2)
         End If
 
-        szort1 = GetSortValue(RepeatMode1)
-        szort2 = GetSortValue(RepeatMode2)
+        sort1 = GetSortValue(RepeatMode1)
+        sort2 = GetSortValue(RepeatMode2)
 
         ' Rows sort first by repeat-mode rank and then by date within the same rank.
-        If szort1 <> szort2 Then
-            e.SortResult = szort1.CompareTo(szort2)
+        If sort1 <> sort2 Then
+            e.SortResult = sort1.CompareTo(sort2)
             e.Handled = True
             Exit Sub
         End If

@@ -237,9 +237,9 @@ Public Class FormMasterCommon
                 If dgv.SelectedRows.Count <= 0 Then
                     Return
                 End If
-                Dim selecetedId As Integer = dgv.SelectedRows.Item(0).Cells.Item(colId.Index).Value
+                Dim selectedId As Integer = dgv.SelectedRows.Item(0).Cells.Item(colId.Index).Value
                 'データを編集画面に渡して、編集する
-                Using f As New FormEditMasterCommon(thisMasterType, EditMode.Update, selecetedId)
+                Using f As New FormEditMasterCommon(thisMasterType, EditMode.Update, selectedId)
                     If f.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
                         Return
                     End If
@@ -252,9 +252,9 @@ Public Class FormMasterCommon
                 If dgv.SelectedRows.Count <= 0 Then
                     Return
                 End If
-                Dim selecetedId As Integer = dgv.SelectedRows.Item(0).Cells.Item(colId.Index).Value
+                Dim selectedId As Integer = dgv.SelectedRows.Item(0).Cells.Item(colId.Index).Value
                 'データを編集画面に渡して、編集する
-                Using f As New FormEditMasterCommon(thisMasterType, EditMode.Delete, selecetedId)
+                Using f As New FormEditMasterCommon(thisMasterType, EditMode.Delete, selectedId)
                     If f.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
                         Return
                     End If

@@ -28,14 +28,14 @@ Public Class FormMasterContactFolder
     ''' This replaces any DialogResult set elsewhere, including the Cancel set on exit. The caller
     ''' gets OK once any edit was confirmed.
     ''' </summary>
-    Private Sub FormMasterContactType_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormMasterContactFolder_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         '戻り値
         Me.DialogResult = Me.editResult
 
     End Sub
 
-    Private Sub FormMasterContactType_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormMasterContactFolder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         getList()
 

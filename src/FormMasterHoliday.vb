@@ -127,7 +127,7 @@ Public Class FormMasterHoliday
             Exit Sub
         End If
 
-        Dim M_PRODUCTS As String = ""
+        Dim holidayText As String = ""
 
         Dim values As New Dictionary(Of String, String)
         Dim M As String
@@ -150,7 +150,7 @@ Public Class FormMasterHoliday
 
             values("P_CODE") = MySetting.ProductCode
 
-            M_PRODUCTS = Communications.SubmitPostData( _
+            holidayText = Communications.SubmitPostData( _
                 "http://www.vendor-updates.example/PRODUCTS/CustomerManager/upd/holiday_list.php", _
                 values, _
                 "" _
@@ -170,16 +170,16 @@ Public Class FormMasterHoliday
 
         ' A failed download also leaves this empty, so the user sees this message after the
         ' failure message.
-        If M_PRODUCTS = "" Then
+        If holidayText = "" Then
             M = "更新可能なデータがありませんでした。"
             MsgBox(M, MsgBoxStyle.Information, Me.Text)
             Exit Sub
         End If
 
-        Dim new_m_prd As New List(Of Dictionary(Of String, Object))
+        Dim newHolidays As New List(Of Dictionary(Of String, Object))
 
         Dim words() As String
-        For Each line As String In M_PRODUCTS.Split(New Char() {Chr(10)})
+        For Each line As String In holidayText.Split(New Char() {Chr(10)})
 
             ' Strips carriage returns so CRLF and LF responses split into the same lines.
             line = line.Replace(Chr(13), "")
@@ -204,7 +204,7 @@ Public Class FormMasterHoliday
                         d("HOLIDAY_TYPE") = 0
                         d("LST_UPD_DATE") = Now.ToString("yyyy/MM/dd HH:mm:ss")
 
-                        new_m_prd.Add(d)
+                        newHolidays.Add(d)
 
                     End If
                 End If
@@ -216,7 +216,7 @@ Public Class FormMasterHoliday
         Dim values2 As New Dictionary(Of String, Object)
         Using db As New MDBAssist(MDBAssist.OpenMode.Transaction)
 
-            For Each dict As Dictionary(Of String, Object) In new_m_prd
+            For Each dict As Dictionary(Of String, Object) In newHolidays
                 values2.Clear()
                 values2("@wh_HOLIDAY_DATE") = dict("HOLIDAY_DATE")
 
@@ -252,7 +252,7 @@ Public Class FormMasterHoliday
             Next
 
             ' Commits only when at least one line parsed.
-            If 0 < new_m_prd.Count Then db.Commit()
+            If 0 < newHolidays.Count Then db.Commit()
         End Using
         IsChanged = True
 

@@ -108,12 +108,12 @@ Public Class FormReport
 
     End Sub
 
-    Private Sub FormDailyReport_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub FormReport_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Disposed
         Me.reports.Clear()
         GC.Collect()
     End Sub
 
-    Private Sub FormDailyReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Reloaded before the first paint, so the date colours use current holiday data.
         Holiday.Reload()

@@ -531,7 +531,7 @@ Public Class ucCustomerEvent
     ' 戻値：
     ' 備考：
     '=========================================================================
-    Private Sub dgvList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvEvent1.CellDoubleClick
+    Private Sub dgvEvent1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvEvent1.CellDoubleClick
         UpdateData()
     End Sub
 

@@ -314,7 +314,7 @@ Public Class ucCustomerSales
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub dttBasicDate_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dttBaseDateS.Leave, dttBaseDateE.Leave
+    Private Sub dttBaseDate_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dttBaseDateS.Leave, dttBaseDateE.Leave
         '実績を取得
         getActualResult()
     End Sub

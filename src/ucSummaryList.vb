@@ -365,7 +365,7 @@ Public Class ucSummaryList
     ''' </summary>
     ''' <param name="sender">イベント発生源。</param>
     ''' <param name="e">イベント引数。</param>
-    Private Sub ucReportList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucSummaryList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Nothing runs in the designer.
         If Me.DesignMode Then
             Exit Sub

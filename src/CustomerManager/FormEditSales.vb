@@ -86,7 +86,7 @@ Partial Public Class FormEditSales
     ''' <summary>
     ''' フォーム読込処理
     ''' </summary>
-    Private Sub DialogSales_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FormEditSales_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' 読込中はユーザー行追加は不可
         dgv.AllowUserToAddRows = False
@@ -95,7 +95,7 @@ Partial Public Class FormEditSales
         dgv.AllowUserToAddRows = True
 
         Dim title_mode As String = ""
-        Dim current_customer_name As String
+        Dim current_official_name As String
 
         ' 担当コンボボックス初期化
         Master.InitTantouComboBox(Me.cmbTantou, "")
@@ -174,12 +174,12 @@ Partial Public Class FormEditSales
 
         ' InitOfficialComboBox may replace the combo's text, so the contact name loaded from the
         ' record is saved and put back.
-        current_customer_name = cmbOfficial.Text
+        current_official_name = cmbOfficial.Text
 
         ' 官公庁名称コンボボックス初期化
         Call InitOfficialComboBox(cmbOfficial, CustomerId, "")
 
-        cmbOfficial.Text = current_customer_name
+        cmbOfficial.Text = current_official_name
 
         ' DataGridViewのDragEnterイベントにイベントを関連付ける
         AddHandler dgv.DragEnter, AddressOf ComFunction.ProductsDataGridView_DragEnter
@@ -189,7 +189,7 @@ Partial Public Class FormEditSales
     ''' <summary>
     ''' フォーム表示後処理
     ''' </summary>
-    Private Sub DialogSales_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub FormEditSales_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' 読込時にOFFにしたデータ変更フラグをONに
         IsChanged = False
     End Sub
@@ -650,10 +650,10 @@ Partial Public Class FormEditSales
                 Dim price As Decimal = 0
                 ' IsChanged is captured before the cells are rewritten and restored afterwards, so
                 ' the reformatting and recalculation leave the flag as it was when editing ended.
-                Dim data_update_enabled_temo As Boolean
+                Dim is_changed As Boolean
 
                 'データが変更される
-                data_update_enabled_temo = IsChanged
+                is_changed = IsChanged
 
                 '対象データ行
                 row = Me.dgv.Rows(e.RowIndex)
@@ -698,7 +698,7 @@ Partial Public Class FormEditSales
                 CalculationTotal()
 
                 'データが変更される
-                IsChanged = data_update_enabled_temo
+                IsChanged = is_changed
 
         End Select
     End Sub

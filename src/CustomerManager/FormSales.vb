@@ -262,7 +262,7 @@ Partial Public Class FormSales
     ''' 売上情報を一通りクリアする
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub CleraSalesDataGridView()
+    Private Sub ClearSalesDataGridView()
         Me.usc.Clear()
         Me.dgvSales.Rows.Clear()
         Me.txtDisplaySummary.Text = ""
@@ -277,7 +277,7 @@ Partial Public Class FormSales
     ''' <remarks></remarks>
     Private Sub tc_Selecting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TabControlCancelEventArgs) Handles tc.Selecting
         ' Every tab change empties the customer list, the sales grid and both summaries.
-        CleraSalesDataGridView()
+        ClearSalesDataGridView()
         ' Indices assume the customer tab is first and the search tab second; both tabs share
         ' pnlSales, which is moved onto the selected tab's panel.
         Select Case e.TabPageIndex
@@ -302,7 +302,7 @@ Partial Public Class FormSales
         Me.tss.Visible = b
     End Sub
 
-    Private Sub tcSales_Selected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles tc.Selected
+    Private Sub tc_Selected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles tc.Selected
     End Sub
 
     Private Sub tc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tc.SelectedIndexChanged
