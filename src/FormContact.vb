@@ -547,7 +547,7 @@ Public Class FormContact
     Private Sub dgvmde_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.SelectionChanged
         ' When all selected rows share one customer, that customer's personal folders are added to
         ' the tree. Rows from customers 5 and 7 give -1.
-        If CType(tc.SelectedTab, TabPage) Is tpFolder AndAlso dgv.SelectedRows.Count > 0 AndAlso Not isDragging Then
+        If tc.SelectedTab Is tpFolder AndAlso dgv.SelectedRows.Count > 0 AndAlso Not isDragging Then
             Dim cid As Long = -1
             Dim prevId As Long = -1
             For Each row As DataGridViewRow In dgv.SelectedRows
@@ -1235,7 +1235,7 @@ Public Class FormContact
 
         ' The argument order must match the grid's column order set in the designer, from
         ' colContactId through colWriterName. The folder name goes into colContactType.
-        Dim rc As Integer = dgv.Rows.Add( _
+        dgv.Rows.Add( _
             cid, _
             customerId, _
             status, _

@@ -719,7 +719,7 @@ Public Class FormEvent
                     Data.Add(ma1("FINISH_DATE", Nothing))
                     Data.Add(ma1("MEMO1", ""))
 
-                    Dim rowIndex = dgvEvent2.Rows.Add(Data.ToArray)
+                    dgvEvent2.Rows.Add(Data.ToArray)
 
                 End While
 

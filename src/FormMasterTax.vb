@@ -41,7 +41,7 @@ Public Class FormMasterTax
     End Sub
 
     Private Sub InitTaxRoundToDgvComboBox()
-        Dim tr As DataGridViewComboBoxColumn = DirectCast(dgv.Columns(colTaxRound.Index), DataGridViewComboBoxColumn)
+        Dim tr As DataGridViewComboBoxColumn = colTaxRound
         ' DataSource is cleared before Items.Clear because the items of a data-bound combo column
         ' cannot be changed while it is bound.
         tr.DataSource = Nothing
@@ -469,7 +469,7 @@ Public Class FormMasterTax
             If IsNumeric(strMoney) Then
                 ' CInt rounds to the nearest even integer: 8.5 gives 8 and 9.5 gives 10.
                 ' Fractional rates never survive here.
-                dgv(e.ColumnIndex, e.RowIndex).Value = CStr(CInt(strMoney).ToString("N0") & "％")
+                dgv(e.ColumnIndex, e.RowIndex).Value = CInt(strMoney).ToString("N0") & "％"
             Else
                 '数値として設定したが、数値にできない場合
                 dgv(e.ColumnIndex, e.RowIndex).Value = ""

@@ -656,7 +656,7 @@ Public Class FormReport
 
         ' Printing uses the list as currently filtered and sorted.
         Using rpt As New rptDailyReports(Me.reports)
-            rpt.UserName = CStr(selectedItem.Name)
+            rpt.UserName = selectedItem.Name
 
             Using dlg As New DialogPrint("日報印刷", rpt, False)
                 dlg.ShowDialog(Me)
@@ -780,15 +780,12 @@ Public Class FormReport
                                         ByVal body_id As Long
                                         ) As System.Windows.Forms.Form
 
-        Dim form As New FormEditContact(EditMode.Update, customer_id, contact_id, body_id)
-
-        Return form
+        Return New FormEditContact(EditMode.Update, customer_id, contact_id, body_id)
 
     End Function
 
     Private Function makeFormEditEvent2(ByVal event_id As Long, ByVal sdate As DateTime) As System.Windows.Forms.Form
-        Dim form As New FormEditEvent2(event_id, sdate)
-        Return form
+        Return New FormEditEvent2(event_id, sdate)
     End Function
 
     ''' <summary>
@@ -805,17 +802,13 @@ Public Class FormReport
             Return Nothing
         End If
 
-        Dim form As New FormEditEvent2(CLng(args(0)), CDate(args(1)))
-
-        Return form
+        Return New FormEditEvent2(CLng(args(0)), CDate(args(1)))
 
     End Function
 
     Private Function makeFormEditSales(ByVal sales_id As Long, ByVal customer_id As Long) As System.Windows.Forms.Form
 
-        Dim form As New CustomerManager.FormEditSales(EditMode.Update, sales_id, customer_id, True)
-
-        Return form
+        Return New CustomerManager.FormEditSales(EditMode.Update, sales_id, customer_id, True)
 
     End Function
 
@@ -992,7 +985,6 @@ Public Class FormReport
     Private Sub adjustDataGridViewSize()
 
         Dim width As Int64 = 0
-        Dim detail As String = ""
 
         For Each col As System.Windows.Forms.DataGridViewColumn In Me.dgvList.Columns
             ' AllCells in virtual mode asks for every cell's value, so this costs more as the
@@ -1563,8 +1555,6 @@ Public Class FormReport
             ' FINISH_DATE is non-null for the same reason: the query selects on it.
             Dim fdate As Date = CDate(ma("FINISH_DATE", ""))
             Dim contact_id As Long = CType(ma("CONTACT_ID", -1), Long)
-
-            Dim body_id As Long = -1
 
             Dim status As Integer = CType(ma("STATUS", 0), Integer)
 

@@ -227,7 +227,7 @@ Public Class ucCustomerContact
                     Dim tantou_name As String = String.Join(", ", tantou_names)
 
                     ' Only STATUS = 1 counts as done. NULL and any other value show as not done.
-                    Dim action_status As Boolean = CBool(CInt(mdb.DbValue("STATUS", 0)) = 1)
+                    Dim action_status As Boolean = CInt(mdb.DbValue("STATUS", 0)) = 1
                     Dim is_action As Boolean = False
                     ' Limit dates are cut to yyyy/MM/dd. Text that is not a date becomes empty
                     ' rather than failing.
@@ -286,8 +286,6 @@ Public Class ucCustomerContact
                             is_first = False
                         End If
 
-                        Dim detail_class As String = ""
-
                         Dim bodySdate As Object = mdb2.DbValue("SDATE", MySetting.MinDate)
                         Dim bodyWriter As String = mdb2.DbValue("TANTOU_NAME", "")
                         Dim bodyDetail As String = mdb2.DbValue("DETAIL", "")
@@ -327,7 +325,7 @@ Public Class ucCustomerContact
                     datas.Add(last_tantou_name)
                     datas.Add(contact_folder_id2)
 
-                    Dim r_idx As Integer = dgv.Rows.Add(datas.ToArray)
+                    dgv.Rows.Add(datas.ToArray)
                 End While
             End Using
 

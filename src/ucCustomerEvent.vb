@@ -338,7 +338,7 @@ Public Class ucCustomerEvent
                     ' The memo is added straight onto the end of the title, with no separator.
                     If irregular_memo.Trim() <> "" Then
                         '不定期のお知らせの際、概要にメモを追加
-                        title &= String.Format("{0}", irregular_memo)
+                        title &= irregular_memo
                     End If
                     ' A status of 1 counts as done, and any other value shows as not done.
                     Dim complete_flg As Boolean = (db("STATUS", 0) = 1)

@@ -721,12 +721,10 @@ Public Class ucSummaryList
 #End Region
 
     Private Function MakeFormEditContact(customer_id As Long, contact_id As Long, body_id As Long) As Form
-        Dim ret As New FormEditContact(EditMode.Update, customer_id, contact_id, body_id)
-        Return ret
+        Return New FormEditContact(EditMode.Update, customer_id, contact_id, body_id)
     End Function
     Private Function MakeFormEditEvent2(event_id As Long, sdate As Date) As Form
-        Dim ret As New FormEditEvent2(event_id, sdate)
-        Return ret
+        Return New FormEditEvent2(event_id, sdate)
     End Function
     ''' <summary>
     ''' 明細画面起動
@@ -739,12 +737,10 @@ Public Class ucSummaryList
         If Not CType(args, Object()).Length = 2 Then
             Return Nothing
         End If
-        Dim ret As New FormEditEvent2(CType(args(0), Long), CType(args(1), Date))
-        Return ret
+        Return New FormEditEvent2(CType(args(0), Long), CType(args(1), Date))
     End Function
     Private Function MakeFormEditSales(sales_id As Long, customer_id As Long) As Form
-        Dim ret As New CustomerManager.FormEditSales(EditMode.Update, sales_id, customer_id, True)
-        Return ret
+        Return New CustomerManager.FormEditSales(EditMode.Update, sales_id, customer_id, True)
     End Function
     Private Function MakeFormEditProject(project_id As Long, detail_id As Long) As Form
         Return Nothing
@@ -1318,9 +1314,9 @@ Public Class ucSummaryList
             ' of its day. A timed schedule uses the 12-character START_DATE itself as its key.
             ' That key is a prefix of any 14-character key for the same minute, so it sorts before
             ' a contact or sale at that minute.
-            Dim sortkey As String = If(0 < all_day, (CType(sdate, Date)).ToString("yyyyMMdd999920"), start_date)
+            Dim sortkey As String = If(0 < all_day, sdate.ToString("yyyyMMdd999920"), start_date)
             Dim status As Integer = ma("STATUS", 0)
-            Dim displayTime As String = If(0 < all_day, "終日", (CType(sdate, Date)).ToString("HH:mm"))
+            Dim displayTime As String = If(0 < all_day, "終日", sdate.ToString("HH:mm"))
             Dim detail As String = ma("DETAIL", "")
 
             Dim rd As New ScheduleReportData

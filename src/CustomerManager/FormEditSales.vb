@@ -365,9 +365,7 @@ Partial Public Class FormEditSales
             " " & vbLf & _
             " "
 
-        Dim sql_array As String() = New String() {str_select_header, str_detail}
-
-        Return sql_array
+        Return New String() {str_select_header, str_detail}
 
     End Function
 
@@ -804,7 +802,7 @@ Partial Public Class FormEditSales
                                    "   M_PRODUCT" & vbLf & _
                                    " WHERE" & vbLf & _
                                    "   PRODUCT_CODE = @wh_PRODUCT_CODE" & vbLf & _
-                                   "   AND ENABLED = " & CInt(1).ToString() & vbLf & _
+                                   "   AND ENABLED = 1" & vbLf & _
                                    " " & vbLf & _
                                    " "
 
@@ -1052,8 +1050,7 @@ Partial Public Class FormEditSales
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub dgv_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles dgv.DragDrop
-        Dim rows As DataGridViewSelectedRowCollection = ComFunction.ProductsDataGridView_DragDrop(e)
-        SetDropItems(rows)
+        SetDropItems(ComFunction.ProductsDataGridView_DragDrop(e))
     End Sub
 
 #End Region
@@ -1395,9 +1392,7 @@ Partial Public Class FormEditSales
         Dim param As New Dictionary(Of String, Object)
 
         param("@wh_ID") = Me.CustomerId
-        Dim res As String = CType(ma.ExecuteScalar(str_select_customer, param, ""), String)
-
-        Return res
+        Return CType(ma.ExecuteScalar(str_select_customer, param, ""), String)
     End Function
 
     ''' <summary>
