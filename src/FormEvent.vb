@@ -410,20 +410,20 @@ Public Class FormEvent
         ' Ranks give the order 100, 200, 400, 700, 300, 500, 800, 0, 600, 900. Any other code
         ' ranks 99 and sorts last.
         Select Case rMode
-            Case 0 : Return 8
-            Case 100 : Return 1
-            Case 200 : Return 2
-            Case 400 : Return 3
-            Case 700 : Return 4
+            Case RepeatMode.None : Return 8
+            Case RepeatMode.EveryDay : Return 1
+            Case RepeatMode.EveryWeek : Return 2
+            Case RepeatMode.EveryMonth : Return 3
+            Case RepeatMode.EveryYear : Return 4
 
-            Case 300 : Return 5
-            Case 500 : Return 6
+            Case RepeatMode.ConstantWeek : Return 5
+            Case RepeatMode.ConstantMonth : Return 6
 
-            Case 800 : Return 7
+            Case RepeatMode.ConstantYear : Return 7
 
-            Case 600 : Return 9
+            Case RepeatMode.SelectMonth : Return 9
 
-            Case 900 : Return 10
+            Case RepeatMode.Irregular : Return 10
 
         End Select
         Return 99

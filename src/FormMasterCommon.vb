@@ -126,7 +126,7 @@ Public Class FormMasterCommon
                                     "JOB_ID", "JOB_CODE", "JOB_NAME", "M_JOB")
             Case MasterType.Tantou
                 sql = String.Format("SELECT {0} AS ID, {1} AS CODE, {2} AS NAME FROM {3} WHERE ENABLED = 1 AND TANTOU_ID <> {4} ORDER BY VAL({1}) ASC", _
-                                    "TANTOU_ID", "TANTOU_CODE", "TANTOU_NAME", "M_TANTOU", -999)
+                                    "TANTOU_ID", "TANTOU_CODE", "TANTOU_NAME", "M_TANTOU", Utility.User.ADMIN_USER_ID)
 
             Case MasterType.OfficialType
                 sql = String.Format("SELECT {0} AS ID, {1} AS CODE, {2} AS NAME FROM {3} WHERE ENABLED = 1 ORDER BY VAL({1}) ASC", _

@@ -50,9 +50,9 @@ Public Class FormMasterTax
         ' These ids are the TAX_ROUND values stored in M_TAX. getTaxList falls back to 1 when the
         ' column is null.
         Dim list As New List(Of ComboItem)()
-        list.Add(New ComboItem(1, "切り捨て"))
-        list.Add(New ComboItem(2, "切り上げ"))
-        list.Add(New ComboItem(3, "四捨五入"))
+        list.Add(New ComboItem(CInt(SalesConfig.RoundType.Floor), "切り捨て"))
+        list.Add(New ComboItem(CInt(SalesConfig.RoundType.Ceiling), "切り上げ"))
+        list.Add(New ComboItem(CInt(SalesConfig.RoundType.Round), "四捨五入"))
 
         tr.ValueMember = "Id"
         tr.DisplayMember = "Name"

@@ -48,7 +48,7 @@ Public Class FormMasterUser
                                "WHERE ENABLED = " & 1
         If Not Utility.User.Current.IsAdmin Then
             ' Rows with this ID are listed only for administrators.
-            strSQL &= " AND TANTOU_ID <> " & -999
+            strSQL &= " AND TANTOU_ID <> " & Utility.User.ADMIN_USER_ID
         End If
 
         ''''選択IDを保持
@@ -254,7 +254,7 @@ Public Class FormMasterUser
             Get
                 ' Bit 1 of the permission flag grants sales rights; for example 3 shows ○ and 2
                 ' shows ×.
-                If 0 < (Me._permission And 1) Then
+                If 0 < (Me._permission And Utility.User.Permissions.Sales) Then
                     Return "○"
                 End If
                 Return "×"

@@ -66,7 +66,7 @@ Public Class SalesConfig
             If db.Read Then
                 _tax = CDec(db("TAX", 5))
                 _taxDigit = CInt(db("TAX_DIGIT", 0))
-                _taxRound = CType(CInt(db("TAX_ROUND", 1)), RoundType)
+                _taxRound = CType(CInt(db("TAX_ROUND", RoundType.Floor)), RoundType)
             End If
 
             db.ExecuteReader("SELECT TOP 1 * FROM M_TAX WHERE TAX_DATE <= @wh_TAX_DATE ORDER BY TAX_DATE DESC", prm)

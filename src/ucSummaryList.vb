@@ -1254,7 +1254,7 @@ Public Class ucSummaryList
             rd.DisplayTime = sDate.ToString("HH:mm")
             rd.CustomerName = ma("OFFICIAL_NAME", "")
             ' A STATUS of 0 means open; any other value adds the completion mark on a second line.
-            rd.DataTypeName = "対応履歴" & If(status = 0, "", vbCrLf & "（完）")
+            rd.DataTypeName = "対応履歴" & If(status = 0, "", vbCrLf & COMPLETE)
             rd.Capture = ma("CONTACT_FOLDER_NAME", "")
             rd.Detail = ma("TITLE", "") & vbCrLf & ma("DETAIL", "")
             ' 担当者(複数可)
@@ -1296,7 +1296,7 @@ Public Class ucSummaryList
             rd.DisplayDate = finishDate.ToString(YMDD_FORMAT)
             rd.DisplayTime = finishDate.ToString("HH:mm")
             rd.CustomerName = ma("OFFICIAL_NAME", "")
-            rd.DataTypeName = "対応履歴" & If(status = 0, "", vbCrLf & "（完）")
+            rd.DataTypeName = "対応履歴" & If(status = 0, "", vbCrLf & COMPLETE)
             rd.Capture = ma("CONTACT_FOLDER_NAME", "")
             rd.Detail = ma("TITLE", "") & vbCrLf & "完了日時情報"
             rd.TantouName = ma("TANTOU_ID", "<-1>")
@@ -1328,7 +1328,7 @@ Public Class ucSummaryList
             rd.DisplayDate = sdate.ToString(YMDD_FORMAT)
             rd.DisplayTime = displayTime
             rd.CustomerName = ""
-            rd.DataTypeName = "スケジュール" & If(status = 0, "", vbCrLf & "（完）")
+            rd.DataTypeName = "スケジュール" & If(status = 0, "", vbCrLf & COMPLETE)
             rd.Capture = ""
             rd.Detail = (ma("TITLE", "") + vbCrLf + detail)
             rd.TantouName = ma("TANTOU_ID", "<-1>")
@@ -1358,7 +1358,7 @@ Public Class ucSummaryList
             rd.DisplayDate = sDate.ToString(YMDD_FORMAT)
             rd.DisplayTime = ""
             rd.CustomerName = ""
-            rd.DataTypeName = "お知らせ" & If(status = 0, "", vbCrLf & "（完）")
+            rd.DataTypeName = "お知らせ" & If(status = 0, "", vbCrLf & COMPLETE)
             rd.Capture = ""
             rd.Detail = (ma("TITLE", "") + vbCrLf + detail)
             rd.TantouName = ma("TANTOU_ID", "<-1>")

@@ -138,7 +138,7 @@ Public Class JetRulesTests
     Public Sub EditContact_KeyBoundByPosition_SecondQueryOnTheSameObject()
         TestDataBase.Create("contact")
         TestDataBase.Insert("T_CONTACT_HEAD", "CONTACT_ID", 5, "TITLE", "見積依頼")
-        TestDataBase.Insert("T_CONTACT_BODY", "CONTACT_ID", 5, "BODY_ID", 1, "SDATE", "2024/01/15 9:05:00", "DETAIL", "電話", "WRITER_ID", -999)
+        TestDataBase.Insert("T_CONTACT_BODY", "CONTACT_ID", 5, "BODY_ID", 1, "SDATE", "2024/01/15 9:05:00", "DETAIL", "電話", "WRITER_ID", User.ADMIN_USER_ID)
         Dim select_sql As String = "SELECT * FROM T_CONTACT_HEAD WHERE CONTACT_ID = @wh_ID"
         Dim select_body_sql As String = "SELECT * FROM T_CONTACT_BODY TCB LEFT OUTER JOIN M_TANTOU MT ON TCB.WRITER_ID = MT.TANTOU_ID WHERE CONTACT_ID = @wh_ID"
         Dim params As New Dictionary(Of String, Object)()

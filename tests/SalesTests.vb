@@ -29,7 +29,7 @@ Public Class SalesTests
         TestDataBase.Insert("M_CUSTOMER", "CUSTOMER_ID", 1, "CUSTOMER_NAME", "顧客A")
         TestDataBase.Insert("M_TANTOU", "TANTOU_ID", 5, "TANTOU_NAME", "佐藤", "LOGIN_ID", "sato", "ENABLED", 1)
         TestDataBase.Insert("T_SALES", "SALES_ID", 1, "CUSTOMER_ID", -1, "CUSTOMER_NAME", "山田商店", "SALES_DATE", day1.AddHours(10),
-                            "SUBTOTAL", 1500, "TAX", 71, "ADJUST", 0, "TOTAL", 1500, "DETAIL_CNT", 2, "TANTOU_ID", -999, "MEMO", "")
+                            "SUBTOTAL", 1500, "TAX", 71, "ADJUST", 0, "TOTAL", 1500, "DETAIL_CNT", 2, "TANTOU_ID", User.ADMIN_USER_ID, "MEMO", "")
         TestDataBase.Insert("T_SALES_DETAIL", "SALES_ID", 1, "PRODUCT_NO", 0, "PRODUCT_ID", 1, "PRODUCT_NAME", "りんご", "AMOUNT", 2, "COST", 150, "PRICE", 300)
         TestDataBase.Insert("T_SALES_DETAIL", "SALES_ID", 1, "PRODUCT_NO", 1, "PRODUCT_ID", 2, "PRODUCT_NAME", "みかん", "AMOUNT", 1, "COST", 1200, "PRICE", 1200)
         TestDataBase.Insert("T_SALES", "SALES_ID", 2, "CUSTOMER_ID", 1, "CUSTOMER_NAME", "顧客A", "SALES_DATE", day2.AddHours(15),

@@ -93,7 +93,7 @@ Partial Public Class FormSales
         ' この呼び出しは、Windows フォーム デザイナで必要です。
         InitializeComponent()
         ' Users who are neither admin nor hold permission bit 1 lose the search and analysis tabs.
-        If Not User.Current.IsAdmin AndAlso (User.Current.Permission And 1) <= 0 Then
+        If Not User.Current.IsAdmin AndAlso (User.Current.Permission And User.Permissions.Sales) <= 0 Then
             Lock()
         End If
         ' Escape triggers the exit button.
