@@ -388,7 +388,7 @@ Public Class FormEditContact
                 contact_h_set_params("FINISH_DATE") = DBNull.Value
             End If
 
-            '最終更新日時 & エラー修正
+            '最終更新日時
             contact_h_set_params("LST_UPD_DATE") = now_str
 
 
@@ -1090,7 +1090,7 @@ Public Class FormEditContact
         ' Time fields are padded, so 9:05:07 gives 09, 05 and 07.
         header = DataBase.Master.GetContactHeader()
 
-        'δ-r-19 タグから値へ置き換え
+        'タグから値へ置き換え
 
         '年 
         header = header.Replace("{Y}", Now.Year)

@@ -72,7 +72,7 @@ Public Class FormEditMasterSpecialItems
 
     Private Function CheckInput() As Boolean
 
-        'Ver2.6.1.0 重複チェックに追加
+        '入力済みの名称（重複チェック用）
         Dim listInput As New List(Of String)
 
         ' Each key is the field name shown in the error messages.
@@ -91,7 +91,6 @@ Public Class FormEditMasterSpecialItems
         d.Add("マスター１", txtSpecialMaster1)
         d.Add("マスター２", txtSpecialMaster2)
 
-        'Ver2.6.1.0 ＤＢサイズに収めるため大幅に改造
         For Each name As String In d.Keys
 
             Dim tb As TextBox = d(name)

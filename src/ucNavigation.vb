@@ -438,8 +438,6 @@ Public Class ucNavigation
         title = ma.Item("TITLE", "")
         detail = ma.Item("DETAIL", "")
 
-        '2023.11.22 #08 start
-
         '顧客略称2、なければ顧客の正式名称を表示
         If String.IsNullOrEmpty(customerName) = True Then
           customerName = ma.Item("TS.CUSTOMER_NAME", "")
@@ -469,8 +467,6 @@ Public Class ucNavigation
         Me.dgv.Rows(rNo).Cells(1).Style.ForeColor = Color.Black
         Me.dgv.Rows(rNo).Cells(1).Style.SelectionForeColor = Color.Black
         Me.dgv.Rows(rNo).Tag = contactId
-
-        '2023.11.22 #08 end
 
         '件数
         nCnt += 1
