@@ -16,8 +16,7 @@ Public Class FormEvent
     Private ReadOnly Property IrregularWidth() As Integer
         Get
 
-            ' A group box narrower than the offset would give a negative width, so the result is
-            ' held at 1 or more.
+            ' A group box narrower than the offset would give a negative width, which becomes 1.
             Dim lngWidth As Integer = Me.gbAlermData.Width - 286
 
             If lngWidth < 0 Then

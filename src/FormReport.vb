@@ -873,8 +873,8 @@ Public Class FormReport
             param1("@wh_SDATE2") = ed.ToString("yyyy/MM/dd 23:59:59")
 
             param2("@wh_SDATE3") = sd.ToString("yyyyMMdd000000")
-            ' START_DATE is compared as a 14-digit string. The upper bound ends in 999999, which
-            ' is above any HHmmss of the end day, so the whole day is included.
+            ' START_DATE is 12-digit yyyyMMddHHmm text compared as a string. The upper bound ends
+            ' in 999999, which sorts above any HHmm of the end day, so the whole day is included.
             param2("@wh_SDATE4") = ed.ToString("yyyyMMdd999999")
 
             Me.getData(sqlArray, param1, param2)
@@ -1601,7 +1601,7 @@ Public Class FormReport
     End Sub
 
     ''' <summary>
-    ''' START_DATE is a 14-digit text value, as the bounds in param2 show.
+    ''' START_DATE is 12-digit yyyyMMddHHmm text.
     ''' </summary>
     Private Sub setSchedule1(ByVal ma As Dsr.DB.MDBAssist)
 
@@ -1610,8 +1610,8 @@ Public Class FormReport
             Dim str_sdate As String = CStr(ma("START_DATE", "999999999999"))
             Dim all_day_setting As Integer = CInt(ma("ALL_DAY_SETTING", 0))
             Dim sdate As Date = CDate(Utility.Format.ToLongDateString(str_sdate))
-            ' A timed schedule uses the stored 14-digit START_DATE string as its key. That has the
-            ' same yyyyMMddHHmmss shape as the other keys, so it interleaves with them by time.
+            ' A timed schedule uses the stored 12-digit START_DATE string as its key. It is a prefix
+            ' of the 14-digit keys of the same minute, so it interleaves with them by time.
             Dim key As String = If(0 < all_day_setting, sdate.ToString("yyyyMMdd999920"), str_sdate)
             Dim display_time As String = If(0 < all_day_setting, "終日", sdate.ToString("HH:mm"))
             Dim status As Integer = CType(ma("STATUS", 0), Integer)

@@ -170,7 +170,7 @@ Public Class ucCustomerContact
             vbLf & "   TCH.CUSTOMER_ID = @wh_CUSTOMER_ID" & _
             vbLf & " " & _
             vbLf & " "
-        ' Nothing loads every record of the customer. A negative id (the root node's Tag "-1")
+        ' Nothing loads every record of the customer. A negative id (the 未分類 node's Tag -1)
         ' loads records whose folder id is negative or NULL. Any other id loads that folder only.
         If contact_folder_id IsNot Nothing Then
             If CType(contact_folder_id, Integer) < 0 Then
@@ -524,8 +524,8 @@ Public Class ucCustomerContact
 
         Dim dstNode As TreeNode = tv.SelectedNode
         If dstNode.Tag IsNot Nothing Then
-            ' The node Tag is converted to a folder id. Dropping on the root stores -1, which the
-            ' root's filter (negative or NULL) shows again.
+            ' The node Tag is converted to a folder id. Dropping on 未分類 stores -1, which its
+            ' filter (negative or NULL) shows again.
             Dim contact_folder_id As Long = dstNode.Tag
 
             Dim rows() As DataGridViewRow = e.Data.GetData(GetType(DataGridViewRow()))

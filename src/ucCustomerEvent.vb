@@ -214,8 +214,8 @@ Public Class ucCustomerEvent
 
                     '日付の末日かどうかでフォーマット変更
                     s_date_fmt = "yyyy年MM月dd日"
-                    ' A positive LAST_DAY switches the display to month-end text. SortCompare
-                    ' parses that text at 1043.
+                    ' A positive LAST_DAY switches the display to month-end text, which
+                    ' dgvEvent1_SortCompare parses.
                     If 0 < last_day Then
                         s_date_fmt = "yyyy年MM月末日"
                     End If
@@ -226,8 +226,8 @@ Public Class ucCustomerEvent
                     list.Add(db("EVENT_ID", -1))
                     list.Add(db("CUSTOMER_ID", -1))
                     list.Add(db("REPEAT_MODE", 0))
-                    ' This number is only a placeholder. The sort at 859 reorders the rows, and
-                    ' 867 renumbers them.
+                    ' This number is only a placeholder. The sort after the loop reorders the
+                    ' rows, and the loop after it renumbers them.
                     list.Add(Me.dgvEvent1.Rows.Count + 1)
                     list.Add(db("TITLE", ""))
                     list.Add(s_date.ToString(s_date_fmt))
@@ -454,8 +454,8 @@ Public Class ucCustomerEvent
 
         ' A month-end date is shown as text such as "2024年02月末日". Replacing 末 with 01 gives the
         ' first of that month, and adding a month and subtracting a day gives the real end date,
-        ' 2024/02/29. The text comes from the format chosen at 838, so the two must change
-        ' together.
+        ' 2024/02/29. The text comes from the format chosen in getEventData, so the two must
+        ' change together.
         If sdate1_s.Contains("末") Then
             sdate1 = CDate(sdate1_s.Replace("末", "01")).AddMonths(1).AddDays(-1)
         Else
@@ -562,8 +562,8 @@ Public Class ucCustomerEvent
         ElseIf e.ColumnIndex = Me.colEvent2ChangeButton.Index Then
             '### 変更ボタン
             Call event2DoubleClickFunction()
-            ' The edit form reloads the grid itself when it returns OK, so there is no need to
-            ' reload again here.
+            ' event2DoubleClickFunction reloads the grid when the edit form returns OK, so there is
+            ' no need to reload again here.
             Exit Sub
         End If
 

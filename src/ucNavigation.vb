@@ -908,9 +908,9 @@ Public Class ucNavigation
       End Using
 
       If Id Is Nothing Then
-        ' Sort keys are compared as text. Schedules, events, contacts and projects end their keys
-        ' in 0000, so this row with suffix 9998 sorts after all of them on the same day, and
-        ' report comments (9999) sort after it. For example, 202401150000 < 202401159998 <
+        ' Sort keys are compared as text. Events, contacts and projects end their keys in 0000 and
+        ' schedules in their HHmm, so this row with suffix 9998 sorts after all of them on the same
+        ' day, and report comments (9999) sort after it. For example, 202401150000 < 202401159998 <
         ' 202401159999.
         Dim sort_key As String = Now.ToString("yyyyMMdd9998")
         Dim rNo As Integer = Me.dgv.Rows.Add(New Object() {sort_key, Now.ToString("MM/dd(ddd)") & ":日報未報告", NaviTypes.Report})
