@@ -11,8 +11,6 @@ Public Class DialogSelectColumns
     Private columnInfos As Dictionary(Of String, ColumnInfo)
     '表示される項目
     Private savedColumnInfos As List(Of ColumnInfo)
-    '保存できたかどうか
-    Private isSaved As Boolean
 #End Region
 
 #Region "フォームKeyEvent"
@@ -258,9 +256,7 @@ Public Class DialogSelectColumns
             Exit Sub
         End If
 
-        isSaved = False
-        saveListItem()
-        If Not isSaved Then
+        If Not saveListItem() Then
             Exit Sub
         End If
         System.Media.SystemSounds.Asterisk.Play()
@@ -268,9 +264,9 @@ Public Class DialogSelectColumns
         Close()
     End Sub
 
-    Private Sub saveListItem()
+    Private Function saveListItem() As Boolean
         If Not DataBase.CheckWritePermission(True) Then
-            Exit Sub
+            Return False
         End If
 
         Dim listItems As New List(Of String)
@@ -301,8 +297,8 @@ Public Class DialogSelectColumns
             mdb.UpdateData("M_SYSTEM", values, "", True, False)
             mdb.Commit()
         End Using
-        isSaved = True
-    End Sub
+        Return True
+    End Function
 #End Region
 
 End Class

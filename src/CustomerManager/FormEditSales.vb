@@ -30,11 +30,6 @@ Partial Public Class FormEditSales
     ''' 顧客ID
     ''' </summary>
     Private CustomerId As Long = -1
-
-    ''' <summary>
-    ''' 削除完了フラグ
-    ''' </summary>
-    Private IsDeleted As Boolean = False
 #End Region
 
 
@@ -1220,8 +1215,7 @@ Partial Public Class FormEditSales
                 End If
 
             Case EditMode.Delete
-                DeleteData()
-                If IsDeleted = False Then
+                If DeleteData() = False Then
                     Exit Sub
                 End If
         End Select
@@ -1437,9 +1431,9 @@ Partial Public Class FormEditSales
     ''' データベースにDelete情報を更新
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub DeleteData()
+    Private Function DeleteData() As Boolean
         'データベース書き込みを許可されていない場合
-        If DataBase.CheckWritePermission(True) = False Then Exit Sub
+        If DataBase.CheckWritePermission(True) = False Then Return False
 
         ' 確認ダイアログ
         Dim msg As String = "現在表示中のデータを削除します。" & vbLf & vbLf & _
@@ -1447,7 +1441,7 @@ Partial Public Class FormEditSales
 
         ' 「はい」を選択した場合
         If MsgBox(msg, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Me.Text) <> MsgBoxResult.Yes Then
-            Exit Sub
+            Return False
         End If
 
         ' パラメータ配列
@@ -1465,11 +1459,11 @@ Partial Public Class FormEditSales
         End Using
 
         ' 完了
-        IsDeleted = True
 
         ' 終了報告とダイアログ終了
         System.Media.SystemSounds.Asterisk.Play()
-    End Sub
+        Return True
+    End Function
 
 #End Region
 
