@@ -1054,8 +1054,6 @@ Public Class FormEditContact
         ' minute of "75" becomes 59 and "-3" becomes 0. Minutes are not rounded to steps of 5, so
         ' "37" stays 37.
         Dim val As Integer = If(IsNumeric(cmb.Text), CInt(Math.Max(min_val, Math.Min(max_val, CDbl(cmb.Text)))), default_val)
-        If (val < min_val) Then val = min_val
-        If (max_val < val) Then val = max_val
         cmb.Text = val
 
     End Sub

@@ -81,8 +81,6 @@ Namespace Utility
                     n = CInt(Math.Max(0, Math.Min(23, CDbl(str))))
                 End If
 
-                n = If(n < 0, 0, If(23 < n, 23, n))
-
                 Dim r = n.ToString("00")
 
                 cmb.Text = r
@@ -100,8 +98,6 @@ Namespace Utility
                 If IsNumeric(str) = True Then
                     n = CInt(Math.Max(0, Math.Min(59, CDbl(str))))
                 End If
-
-                n = If(n < 0, 0, If(59 < n, 59, n))
 
                 Dim r = n.ToString("00")
 
