@@ -197,7 +197,7 @@ Public Class ucCustomerContact
                     Dim customer_code As String = mdb.DbValue("CUSTOMER_CODE", "")
                     Dim customer_name As String = mdb.DbValue("CUSTOMER_NAME", "")
                     Dim contact_folder_name As String = ""
-                    Dim contact_folder_id2 As Long = mdb.DbValue("CONTACT_FOLDER_ID", "")
+                    Dim contact_folder_id2 As Long = mdb.DbValue("CONTACT_FOLDER_ID", -1)
                     contact_folder_name = mdb.DbValue("CONTACT_FOLDER_NAME", "")
                     Dim action_title As String = mdb.DbValue("TITLE", "")
                     Dim file_path As String = mdb.DbValue("FILE_PATH", "")

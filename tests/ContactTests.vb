@@ -607,12 +607,16 @@ Public Class ContactTests
 
     ''' <summary>
     ''' The customer form's 対応履歴 tab (ucCustomerContact): it lists that customer's contacts under its
-    ''' folder tree (with its own folder), the done tick and a drop on a folder write at once, and the
-    ''' form's delete goes through the editor.
+    ''' folder tree (with its own folder), a contact with no folder id among them; the done tick and a drop
+    ''' on a folder write at once, and the form's delete goes through the editor.
     ''' </summary>
     <Fact>
     Public Sub CustomerForm_ContactTab_ListsTicksFilesAndDeletes()
         ThreeContacts()
+        Using ma As New MDBAssist(MDBAssist.OpenMode.Transaction)
+            ma.UpdateData("T_CONTACT_HEAD", New Dictionary(Of String, Object) From {{"CONTACT_FOLDER_ID", DBNull.Value}}, "CONTACT_ID = 2", True, False)
+            ma.Commit()
+        End Using
         Dim form As New FormEditCustomer(EditMode.Update, 1) With {.SelectedTabIndex = CustomerTabIndex.Contact}
         Dim uc As ucCustomerContact = Nothing
         Dim listed As List(Of String) = Nothing, tree As List(Of String) = Nothing, afterDelete As Integer
