@@ -615,7 +615,9 @@ Public Class ucCustomerEvent
     ' 備考：
     '=========================================================================
     Private Sub chkShowAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkShowAll.CheckedChanged
-        ' Reloading here keeps the selected reminder selected if it is still listed.
+        ' Reloading here keeps the selected reminder selected if it is still listed. As in Reload,
+        ' nothing loads until a customer is set.
+        If Customer Is Nothing Then Exit Sub
         getEventDetailData()
     End Sub
 
