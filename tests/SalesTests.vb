@@ -236,11 +236,12 @@ Public Class SalesTests
     End Sub
 
     ''' <summary>
-    ''' A new sale for customer 1: lines by code (Enter looks the code up and moves on), an amount, the ▼
-    ''' button, an adjustment; saved with its header, its lines in the order shown and the tax of 5 %.
+    ''' A new sale for customer 1: lines by code (Enter looks the code up and moves on), an amount that the
+    ''' product master button keeps, the ▼ button, an adjustment, an hour typed as 9.30; saved with its
+    ''' time, its header, its lines in the order shown and the tax of 5 %.
     ''' </summary>
     <Fact>
-    Public Sub EditSales_EntersLinesByCode_AndSavesThem()
+    Public Sub EditSales_EntersLinesByCode_KeepsThemThroughTheProductMaster_AndSavesThem()
         Dim f As New FormEditSales(EditMode.Insert, -1, 1)
         Dim dgv As DataGridView = Field(Of DataGridView)(f, "dgv")
         Dim shown As List(Of String) = Nothing
@@ -252,16 +253,23 @@ Public Class SalesTests
                 dgv.EditingControl.Text = "2"
                 PressEnter(dgv)
             End Sub,
+            Sub() Click(f, "tsbProductMaster"),
+            Sub() Click(Open(Of FormMasterProduct)(), "tsbExit"),
             Sub() TypeCode(f, "A002"),
             Sub() Raise(dgv, "OnCellContentClick", New DataGridViewCellEventArgs(Field(Of DataGridViewColumn)(f, "colDown").Index, 0)),
             Sub()
                 Field(Of TextBox)(f, "ltbAdjust").Text = "-100"
                 Raise(Field(Of TextBox)(f, "ltbAdjust"), "OnLeave", EventArgs.Empty)
+                For Each time In {"cmbHour", "cmbMinute"}
+                    Field(Of ComboBox)(f, time).Text = If(time = "cmbHour", "9.30", "5")
+                    Raise(Field(Of ComboBox)(f, time), "OnLeave", EventArgs.Empty)
+                Next
                 shown = Lines(dgv)
                 Click(f, "tsbSave")
             End Sub)
 
         Assert.Equal(DialogResult.OK, result)
+        Assert.Equal(Today.AddHours(9).AddMinutes(5), CDate(Query("SELECT SALES_DATE FROM T_SALES WHERE SALES_ID = 3", "SALES_DATE")(0)))
         Assert.Equal({"1|A002|みかん|1|" & Yen(1200) & "|" & Yen(1200), "2|A001|りんご|2|" & Yen(150) & "|" & Yen(300)}, shown)
         Assert.Equal({"1|顧客A|1500|-100|1400|66|2"},
                      Query("SELECT * FROM T_SALES WHERE SALES_ID = 3", "CUSTOMER_ID", "CUSTOMER_NAME", "SUBTOTAL", "ADJUST", "TOTAL", "TAX", "DETAIL_CNT"))
@@ -309,15 +317,19 @@ Public Class SalesTests
         Assert.Equal({"A001", "A002", "B001"}, afterDrop)
     End Sub
 
-    ''' <summary>The editor's checks: a date that is no date, a code with no product; nothing is saved.</summary>
+    ''' <summary>The editor's checks: a date that is no date, a code with no product, also once ▲ has moved its
+    ''' line; nothing is saved.</summary>
     <Theory>
     <InlineData("date", "売上日が設定されていません。")>
     <InlineData("code", "商品コードが正しく入力されていない行があります。")>
+    <InlineData("moved", "商品コードが正しく入力されていない行があります。")>
     Public Sub EditSales_RefusesABadDateOrAnUnknownCode(ByVal fault As String, ByVal message As String)
         Dim f As New FormEditSales(EditMode.Insert, -1, 1)
         Dim runner As New FormRunner(DialogResult.OK)
         runner.Run(f,
             Sub() TypeCode(f, If(fault = "code", "ZZZ", "A001")),
+            Sub() If fault = "moved" Then TypeCode(f, "ZZZ"),
+            Sub() If fault = "moved" Then Raise(Field(Of DataGridView)(f, "dgv"), "OnCellContentClick", New DataGridViewCellEventArgs(Field(Of DataGridViewColumn)(f, "colUp").Index, 1)),
             Sub()
                 If fault = "date" Then Field(Of TextBox)(f, "dttSalesDate").Text = "2024/13/45"
                 Click(f, "tsbSave")

@@ -482,7 +482,9 @@ Partial Public Class FormEditSales
         Else
 
             '追加行フラグOFF
-            row.Tag = True
+            ' A row added with no Tag counts as looked up; a row moved by ▲/▼ keeps its Tag, so a
+            ' failed lookup still blocks saving.
+            If row.Tag Is Nothing Then row.Tag = True
             ' With row-adding off, the last row is the one just added, so its № is the row count.
             cnt = Me.dgv.Rows.Count
             Me.dgv.Rows(cnt - 1).Cells(colNo.Index).Value = cnt
@@ -666,6 +668,7 @@ Partial Public Class FormEditSales
                 '数量を四捨五入
                 '====================================================
                 '数量
+                amount = Math.Round(amount, MidpointRounding.AwayFromZero)
                 row.Cells(colAmount.Index).Value = amount.ToString("N0")
 
                 '=====================================================
@@ -1061,10 +1064,20 @@ Partial Public Class FormEditSales
         ' 再表示
         For Each row As DataGridViewRow In Me.dgv.Rows
             If row.IsNewRow Then Continue For
-            ' Every row is looked up again, which resets its amount to 1 and its cost to the
-            ' master price. A product now missing or disabled leaves its row with Tag False.
+            ' Every row is looked up again. A row whose product is still there keeps the amount,
+            ' cost and price entered; a product now missing or disabled leaves its row with Tag False.
+            Dim found As Boolean = row.Tag = True
+            Dim amount As Object = row.Cells(colAmount.Index).Value
+            Dim cost As Object = row.Cells(colCost.Index).Value
+            Dim price As Object = row.Cells(colPrice.Index).Value
             Me.GetProductInformation(row.Index)
+            If found AndAlso row.Tag = True Then
+                row.Cells(colAmount.Index).Value = amount
+                row.Cells(colCost.Index).Value = cost
+                row.Cells(colPrice.Index).Value = price
+            End If
         Next
+        CalculationTotal()
     End Sub
 
     ' 検索ボタンイベント
@@ -1633,9 +1646,12 @@ Partial Public Class FormEditSales
                     point = CInt(Math.Max(-1, Math.Min(24, CDbl(.Text))))
 
                     ' Out-of-range hours (outside 0–23) and minutes (outside 0–59) fall back to 0,
-                    ' as does non-numeric text, so the save string always forms a valid time.
+                    ' as does non-numeric text, and a fraction is rounded ("9.30" becomes 9), so the
+                    ' save string always forms a valid time.
                     If point < 0 OrElse 24 <= point Then
                         .Text = CStr(0)
+                    Else
+                        .Text = CStr(point)
                     End If
                 End If
             End With
@@ -1651,6 +1667,8 @@ Partial Public Class FormEditSales
 
                     If point < 0 OrElse 60 <= point Then
                         .Text = CStr(0)
+                    Else
+                        .Text = CStr(point)
                     End If
                 End If
             End With
