@@ -260,10 +260,10 @@ Public Class SalesTests
             Sub()
                 Field(Of TextBox)(f, "ltbAdjust").Text = "-100"
                 Raise(Field(Of TextBox)(f, "ltbAdjust"), "OnLeave", EventArgs.Empty)
-                For Each time In {"cmbHour", "cmbMinute"}
-                    Field(Of ComboBox)(f, time).Text = If(time = "cmbHour", "9.30", "5")
-                    Raise(Field(Of ComboBox)(f, time), "OnLeave", EventArgs.Empty)
-                Next
+                Field(Of ComboBox)(f, "cmbHour").Text = "9.30"
+                Raise(Field(Of ComboBox)(f, "cmbHour"), "OnLeave", EventArgs.Empty)
+                Field(Of ComboBox)(f, "cmbMinute").Text = "5"
+                Raise(Field(Of ComboBox)(f, "cmbMinute"), "OnLeave", EventArgs.Empty)
                 shown = Lines(dgv)
                 Click(f, "tsbSave")
             End Sub)
